@@ -8,7 +8,6 @@ Partial Public Class frmCalibration
 
 #Region " Developer Defined Variables "
 
-    Friend Property Calibration As clsCalibration
 
 #End Region
 

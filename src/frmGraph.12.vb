@@ -14,35 +14,6 @@ Imports System.Drawing.Imaging
 Partial Public Class frmGraph
     Inherits System.Windows.Forms.Form
 
-#Region "   VARIABLES   "
-    Dim TimeWindow() As Double
-    Friend _IsModified As Boolean
-    Dim _IsBuildCancelled As Boolean
-    Dim _Axis As clsAxis
-#End Region
-
-#Region "   CONTROLS   "
-    Friend WithEvents mnuToolsManage As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tbMain As WRDB.Controls.ToolStripEx
-    Friend WithEvents splitMain As WRDB.Controls.CollapsibleSplitter
-    Friend WithEvents lstSeries As System.Windows.Forms.CheckedListBox
-    Friend WithEvents mnuToolsBuildMultiSP As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuToolsBuildMultiP As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuToolsBuildSingle As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuViewProperties As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents cboAxis As System.Windows.Forms.ComboBox
-    Friend WithEvents cboAxisIndex As System.Windows.Forms.ComboBox
-    Friend WithEvents pgAxes As System.Windows.Forms.PropertyGrid
-    Friend WithEvents mnuToolsAnnotateStats As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuToolsAnnotateLimits As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuToolsBuildCalib As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tbBuildSingle As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tbBuildMultiSP As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tbBuildMultiP As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tbBuildCalib As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TabGraph As WRDB.Controls.TabControlEx
-#End Region
-
 #Region "  MENU CONTROL "
 
 #Region "   TOOLS MENU  "

@@ -20,7 +20,7 @@ Partial Public Class frmGraph
     Public Property GISForm As Form = Nothing
     Dim FormIsLoaded As Boolean = False
     Dim LoadLast As Boolean = False
-    Dim LoadFile As String = ""
+    Friend LoadFile As String = ""
 
     Dim FormCaption As String = "WRDB Graph 6.0"
     Private WithEvents AnimTimer As New Timer
@@ -119,8 +119,8 @@ Partial Public Class frmGraph
             mnuViewZoomMode.Enabled = GraphsDisplayed
             ' Profile graphs cannot be animated, so both the animate command and its speed menu
             ' stay off for them.
-            mnuViewAnimate.Enabled = GraphsDisplayed And (ActiveGraphTab.GraphType <> eGraphType.Profile)
-            mnuViewAnimateSpeed.Enabled = GraphsDisplayed And (ActiveGraphTab.GraphType <> eGraphType.Profile)
+            mnuViewAnimate.Enabled = GraphsDisplayed And (ActiveGraphTab.GraphType <> enumGraphType.Profile)
+            mnuViewAnimateSpeed.Enabled = GraphsDisplayed And (ActiveGraphTab.GraphType <> enumGraphType.Profile)
             mnuViewGridlines.Enabled = GraphsDisplayed
             mnuViewLegend.Enabled = GraphsDisplayed
             mnuViewData.Enabled = GraphsDisplayed

@@ -563,7 +563,7 @@ Partial Public Class frmGraph
             gt.Series.Clear() 'Remove all series
             gt.Zed.GraphPane.CurveList.Clear()
             gt.GraphType = GraphType 'Set the new graph type for the active tab
-            LoadSettings(Nothing) 'Changes the tab text, if necessary
+            LoadSettings(CType(Nothing, IniFile.clsIniFile)) 'Changes the tab text, if necessary
 
             gt.ResetYAxes()
             gt.Zed.AxisChange()

@@ -2,7 +2,6 @@ Imports WRDB.DBProviders
 Imports WRDB.IniFile
 Imports WRDB.Controls
 Imports WRDB.Controls.DGVEditor
-Imports WRDB.Controls.DGVEditor.enumColumnTypes
 Imports System.IO
 Imports ZedGraph
 Imports System.Data.OleDb

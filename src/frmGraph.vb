@@ -33,7 +33,7 @@ Partial Public Class frmGraph
     ''' <summary>
     ''' The group of tables that are currently being graphed.
     ''' </summary>
-    Friend _OpenTables As List(Of clsTable)
+    Friend _OpenTables As New List(Of clsTable)
 
     ''' <summary>
     '''	Flag to determine if changes have been made so we know to prompt the user during close.
@@ -61,6 +61,43 @@ Partial Public Class frmGraph
     ''' Nothing.
     ''' </summary>
     Private _Axis As clsAxis
+
+    ''' <summary>
+    ''' Graph type last chosen from the Graph | Type menu or shown by the active tab.
+    ''' </summary>
+    Private _GraphType As modGraph.enumGraphType
+
+    ''' <summary>
+    ''' When True, output and format changes apply to every graph tab.
+    ''' </summary>
+    Friend ApplyToAllTabs As Boolean
+
+    ''' <summary>
+    ''' Program started when the form closes (an update's install script).
+    ''' </summary>
+    Friend ShutdownCommandline As String = ""
+
+    ''' <summary>
+    ''' Asks whether to save the changes to the graph file before they are lost.
+    ''' </summary>
+    Friend Function SaveChangesWarning(ByVal FileName As String) As DialogResult
+        Return MessageBox.Show(String.Format("Do you want to save the changes to {0}?", If(String.IsNullOrEmpty(FileName), "this graph", IO.Path.GetFileName(FileName))), FormCaption, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+    End Function
+
+    ''' <summary>
+    ''' The open calibration table of this name, or Nothing.
+    ''' </summary>
+    Friend Function CalibrationTable(ByVal Name As String) As clsTable
+        Return OpenTables.FirstOrDefault(Function(t) t.TableType = clsTable.enumTableType.Calibration AndAlso t.Calibration.Name = Name)
+    End Function
+
+    Friend Sub SaveSettings(ByVal FileName As String, ByVal FormatOnly As Boolean, ByVal NewFromTemplate As Boolean)
+        Throw New NotImplementedException("issue F")
+    End Sub
+
+    Friend Function UpdatesInstalled(ByVal ShowIsUpdatedMsg As Boolean) As Boolean
+        Throw New NotImplementedException("issue M")
+    End Function
 
 #End Region
 

@@ -35,26 +35,26 @@ Partial Public Class frmSeries
                 .AllowRowChange = False
                 .DataGridView.RowHeadersVisible = True
                 .DataGridView.ShowRowErrors = False
-                .DataGridView.Columns(enumCol.SerLabel).ValueType = GetType(String)
-                .DataGridView.Columns(enumCol.TableName).DefaultCellStyle.Alignment = MiddleLeft
-                .DataGridView.Columns(enumCol.SerLabel).DefaultCellStyle.Alignment = MiddleLeft
+                .DataGridView.Columns(enumCol.Label).ValueType = GetType(String)
+                .DataGridView.Columns(enumCol.TblNm).DefaultCellStyle.Alignment = MiddleLeft
+                .DataGridView.Columns(enumCol.Label).DefaultCellStyle.Alignment = MiddleLeft
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.StaIX)
-                .SetColumnFormat(.enumColumnTypes.Text, enumCol.PcodeX)
+                .SetColumnFormat(.enumColumnTypes.Text, enumCol.PCodX)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.StaID)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.PCode)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.Dates)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.TmWin)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.TmAgg)
-                .SetColumnFormat(.enumColumnTypes.Text, enumCol.TableName)
-                .SetColumnFormat(.enumColumnTypes.CheckBox, enumCol.Show)
+                .SetColumnFormat(.enumColumnTypes.Text, enumCol.TblNm)
+                .SetColumnFormat(.enumColumnTypes.CheckBox, enumCol.Visbl)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.XAxis, XAxisList)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.YAxis, YAxisList)
-                .SetColumnFormat(.enumColumnTypes.Text, enumCol.YIx, IndexList)
+                .SetColumnFormat(.enumColumnTypes.Text, enumCol.YIndx, IndexList)
                 .SetColumnFormat(.enumColumnTypes.Color, enumCol.LColr) 'allow color change by clicking on cell
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.LStyl, StyleList)
-                .SetColumnFormat(.enumColumnTypes.Text, enumCol.LWidth, WidthList)
+                .SetColumnFormat(.enumColumnTypes.Text, enumCol.LWdth, WidthList)
                 .SetColumnFormat(.enumColumnTypes.Text, enumCol.SType, SymbolList)
-                .SetColumnFormat(.enumColumnTypes.Text, enumCol.SWidthHt, SizeList) '.Width or .Height, but word Width is reserved
+                .SetColumnFormat(.enumColumnTypes.Text, enumCol.SSize, SizeList) '.Width or .Height, but word Width is reserved
 
                 Dim strHelp() As String = {"Station identifier for the X axis of the scatter plot.", _
                                            "Parameter code for the X axis of the scatter plot.", _
@@ -85,7 +85,7 @@ Partial Public Class frmSeries
                     Next
                     ' Frozen columns stay in view when the grid scrolls sideways.
                     .Columns(enumCol.StaIX).Frozen = True
-                    .Columns(enumCol.PcodeX).Frozen = True
+                    .Columns(enumCol.PCodX).Frozen = True
                     .Columns(enumCol.StaID).Frozen = True
                     .Columns(enumCol.PCode).Frozen = True
                     .Columns(enumCol.Dates).Frozen = True
@@ -163,7 +163,7 @@ Partial Public Class frmSeries
             With dgSeries
                 ' Optional columns are hidden first so each graph type only has to show its own.
                 .Columns(enumCol.StaIX).Visible = False
-                .Columns(enumCol.PcodeX).Visible = False
+                .Columns(enumCol.PCodX).Visible = False
                 .Columns(enumCol.Dates).Visible = False
                 .Columns(enumCol.TmWin).Visible = False
                 .Columns(enumCol.TmAgg).Visible = False
@@ -171,7 +171,7 @@ Partial Public Class frmSeries
                 Select Case GraphType
                     Case enumGraphType.Scatter
                         .Columns(enumCol.StaIX).Visible = True
-                        .Columns(enumCol.PcodeX).Visible = True
+                        .Columns(enumCol.PCodX).Visible = True
                         .Columns(enumCol.TmWin).Visible = True
                     Case enumGraphType.Profile, enumGraphType.Depth, enumGraphType.Width
                         .Columns(enumCol.Dates).Visible = True
@@ -286,7 +286,7 @@ Partial Public Class frmSeries
         ' This branch never runs because the condition starts with False, so the PCode list is
         ' always queried from the table.
         If False And lstFiles.Text = GraphForm.SeriesLists.TableName And cboBranch.SelectedIndex = 0 And lstStations.SelectedIndex = 0 And lstStations.SelectedItems.Count = 1 Then  'no need to re-query data namelist from table
-            For Each str In GraphForm.SeriesLists.PCodes
+            For Each str As String In GraphForm.SeriesLists.PCodes
                 ' Like is made case-insensitive by upper-casing both sides; an empty filter
                 ' matches everything, and ?, # or [ in the filter act as wildcards.
                 If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)
@@ -300,7 +300,7 @@ Partial Public Class frmSeries
                 lstStaIDs.Add(StringSplit(itm, " - ")(0))
             Next
 
-            For Each str In OpenTables(lstFiles.SelectedIndex).GetPCodeList(lstStaIDs.ToArray)
+            For Each str As String In OpenTables(lstFiles.SelectedIndex).GetPCodeList(lstStaIDs.ToArray)
                 ' Like is made case-insensitive by upper-casing both sides; an empty filter
                 ' matches everything, and ?, # or [ in the filter act as wildcards.
                 If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)

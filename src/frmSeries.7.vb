@@ -242,7 +242,7 @@ Partial Public Class frmSeries
                     ComputeProbFit(enumProbFit.LogNormal, CType(selSeries, clsSeriesProbability).ProbOption, selSeries.ZedCurve, newCurve, newUnit)
                     newCurve.Label.Text &= " - Log-Normal Fit"
                 ElseIf sender Is mnuCalcProbLogPearson Then
-                    ComputeProbFit(enumProbFit.LogPearson, CType(selSeries, clsSeriesProbability).ProbOption, selSeries.ZedCurve, newCurve, newUnit)
+                    ComputeProbFit(enumProbFit.LogPearson3, CType(selSeries, clsSeriesProbability).ProbOption, selSeries.ZedCurve, newCurve, newUnit)
                     newCurve.Label.Text &= " - Log-Pearson III Fit"
                 End If
                 gt.AddSeries(selSeries, newCurve, newUnit, False)

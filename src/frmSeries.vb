@@ -81,6 +81,11 @@ Partial Public Class frmSeries
     ''' Not initialized here, so it holds the enum's zero value until assigned.
     ''' </summary>
     Private GraphType As enumGraphType
+
+    ''' <summary>
+    ''' The first-scatter-series message is shown once a session.
+    ''' </summary>
+    Private Shared AlreadyPromptedAddScatter As Boolean
     ''' <summary>
     ''' Index 0 is "Bottom" and index 1 is "Top". YAxisList below uses the same order, with "Left"
     ''' first.

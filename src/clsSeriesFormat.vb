@@ -1,0 +1,2 @@
+Friend Class clsSeriesFormat
+End Class

@@ -1,0 +1,56 @@
+' Stand-in for the maker's controls library (WRDB.Controls.TabControlEx): a tab control whose tab
+' headers can be hidden.
+Namespace Global.WRDB.Controls
+
+    ''' <summary>
+    ''' TabControl with HideTabs, which shrinks the tab headers away and shows the pages only.
+    ''' </summary>
+    Public Class TabControlEx
+        Inherits TabControl
+
+        Private blnHideTabs As Boolean
+        Private szItem As Size
+
+        Public Property HideTabs As Boolean
+            Get
+                Return blnHideTabs
+            End Get
+            Set(ByVal value As Boolean)
+                If value = blnHideTabs Then Return
+                blnHideTabs = value
+                If value Then szItem = ItemSize
+                Appearance = If(value, TabAppearance.FlatButtons, TabAppearance.Normal)
+                SizeMode = If(value, TabSizeMode.Fixed, TabSizeMode.Normal)
+                ItemSize = If(value, New Size(0, 1), szItem)
+            End Set
+        End Property
+
+        Private Reselecting As Boolean
+
+        ''' <summary>
+        ''' Shows the selected page: a page inserted at or before the selected index takes that
+        ''' index, so it must be the one on show. The index is moved away and back without raising
+        ''' events.
+        ''' </summary>
+        Private Sub ShowSelectedPage()
+            Dim i As Integer = SelectedIndex
+            If TabCount < 2 OrElse i < 0 OrElse Not IsHandleCreated Then Return
+            Reselecting = True
+            SelectedIndex = If(i = 0, 1, 0)
+            SelectedIndex = i
+            Reselecting = False
+        End Sub
+
+        Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            ' The page takes its place in the list only after this event, so the check waits.
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf ShowSelectedPage))
+        End Sub
+
+        Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
+            If Not Reselecting Then MyBase.OnSelectedIndexChanged(e)
+        End Sub
+
+    End Class
+
+End Namespace
