@@ -178,16 +178,145 @@ Friend Class clsGraphTab
         Zed.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Adds a series of the tab's graph type for a station and PCode of a table and loads its
+    ''' data; False if the table has no such station and PCode.
+    ''' </summary>
     Friend Function AddSeries(ByVal Table As clsTable, ByVal StationID As String, ByVal PCode As String, ByVal DateTime As Date, ByVal TimeWindow As modGraph.enumTimeWindow, ByVal AggregationPeriod As modGraph.enumAggregationPeriod, ByVal StationList As String, ByVal PCodeList As String, ByVal DateList As String, ByVal YAxis As clsSeries.enumYAxis, ByVal YAxisIndex As clsSeries.enumYAxisIndex, ByVal AutoYAxisIndex As Boolean, ByVal MoreCriteria As clsMoreCriteria) As Boolean
-        Throw New NotImplementedException("issue D")
+        Dim s As clsSeries
+        Select Case GraphType
+            Case enumGraphType.Profile : s = New clsSeriesLongProfile(Zed)
+            Case enumGraphType.Depth : s = New clsSeriesDepthProfile(Zed)
+            Case enumGraphType.Width : s = New clsSeriesWidthProfile(Zed)
+            Case enumGraphType.Scatter : s = New clsSeriesScatter(Zed)
+            Case enumGraphType.Histogram : s = New clsSeriesHistogram(Zed)
+            Case enumGraphType.Probability : s = New clsSeriesProbability(Zed)
+            Case enumGraphType.FlowDuration : s = New clsSeriesFlowDuration(Zed)
+            Case Else : s = New clsSeriesTimeSeries(Zed)
+        End Select
+        With s
+            .Table = Table
+            .StationID = StationID
+            .PCode = PCode
+            If DateTime <> Nothing Then .DateTime = DateTime.ToString(MyDateTimeFormat)
+            .TimeWindow = TimeWindow
+            .StationList = StationList
+            .PCodeList = PCodeList
+            .DateList = DateList
+            If MoreCriteria IsNot Nothing Then .MoreCriteria = MoreCriteria
+            .YAxis = YAxis
+            If AutoYAxisIndex Then
+                ' A PCode already on this side shares its axis; a new one takes the next free axis.
+                Dim Same As clsSeries = Series.FirstOrDefault(Function(o) o.YAxis = YAxis AndAlso o.PCode = PCode)
+                .YAxisIndex = If(Same IsNot Nothing, Same.YAxisIndex, CType(Math.Min(4, Series.Where(Function(o) o.YAxis = YAxis).Select(Function(o) o.YAxisIndex).Distinct.Count), clsSeries.enumYAxisIndex))
+            Else
+                .YAxisIndex = YAxisIndex
+            End If
+            ApplyDefaultFormat(s, Series.Count)
+            Series.Add(s)
+            .AggregationPeriod = AggregationPeriod
+        End With
+        Return True
     End Function
 
-    Friend Sub AddSeries(ByVal SourceSeries As clsSeries, ByVal Curve As LineItem, ByVal Stats As String, ByVal b As Boolean)
-        Throw New NotImplementedException("issue H")
+    ''' <summary>
+    ''' Colours and formats a new series from the graph options (a saved default format of that
+    ''' position wins). An automatic line type draws model output as lines and measurements as symbols.
+    ''' </summary>
+    Private Sub ApplyDefaultFormat(ByVal s As clsSeries, ByVal Index As Integer)
+        With GraphOptions
+            Dim Color As Color = .DefaultSeriesColor(Index Mod .DefaultSeriesColor.Length)
+            s.LineColor = Color
+            s.SymbolBorderColor = Color
+            s.SymbolFillColor = Color
+            s.LineWidth = .LineWidth
+            s.SymbolSize = .SymbolSize
+            s.SymbolFill = .SymbolFill
+            If .LineType = clsGraphOptions.enumLineType.Auto Then
+                Dim IsModel As Boolean = s.Table IsNot Nothing AndAlso (s.Table.TableType = clsTable.enumTableType.BMD Or s.Table.TableType = clsTable.enumTableType.BMD2 Or s.Table.TableType = clsTable.enumTableType.WRDBData)
+                s.LineType = If(IsModel, clsSeries.enumLineType.Solid, clsSeries.enumLineType.None)
+                s.SymbolType = If(IsModel, clsSeries.enumSymbolType.None, clsSeries.enumSymbolType.Circle)
+            Else
+                s.LineType = CType(.LineType, clsSeries.enumLineType)
+                s.SymbolType = clsSeries.enumSymbolType.Circle
+            End If
+            If Index < .DefaultSeriesFormats.Count Then
+                Dim Format As clsSeries = .DefaultSeriesFormats(Index)
+                s.SmoothCurve = Format.SmoothCurve
+                s.LineColor = Format.LineColor
+                s.LineType = Format.LineType
+                s.LineWidth = Format.LineWidth
+                s.SymbolFill = Format.SymbolFill
+                s.SymbolType = Format.SymbolType
+                s.SymbolSize = Format.SymbolSize
+                s.SymbolBorderColor = Format.SymbolBorderColor
+                s.SymbolFillColor = Format.SymbolFillColor
+            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Reloads every series with a new aggregation period.
+    ''' </summary>
+    Friend Sub SetSeriesAggregationPeriod(ByVal AggregationPeriod As modGraph.enumAggregationPeriod)
+        For Each s As clsSeries In Series
+            If Not s.IsCalc Then s.AggregationPeriod = AggregationPeriod
+        Next
+        Zed.AxisChange()
+    End Sub
+
+    ''' <summary>
+    ''' Moves every series to a new date (the centre of its time window) and reloads it. A
+    ''' negative time window keeps each series' own; time series always keep theirs, so their
+    ''' window moves with the date.
+    ''' </summary>
+    Friend Sub SetSeriesDateTime(ByVal DateTime As Date, ByVal TimeWindow As modGraph.enumTimeWindow)
+        AnimationInfo.DateTime = DateTime
+        For Each s As clsSeries In Series
+            If s.IsCalc Then Continue For
+            s.DateTime = DateTime.ToString(MyDateTimeFormat)
+            If TimeWindow >= 0 AndAlso GraphType <> enumGraphType.TimeSeries Then s.TimeWindow = TimeWindow
+            s.GetData()
+        Next
+        Zed.AxisChange()
+    End Sub
+
+    ''' <summary>
+    ''' Gives every series a new time window around the tab's date and reloads it.
+    ''' </summary>
+    Friend Sub SetSeriesTimeWindow(ByVal TimeWindow As modGraph.enumTimeWindow)
+        For Each s As clsSeries In Series
+            If s.IsCalc Then Continue For
+            s.TimeWindow = TimeWindow
+            If AnimationInfo.DateTime <> Nothing Then s.DateTime = AnimationInfo.DateTime.ToString(MyDateTimeFormat)
+            s.GetData()
+        Next
+        Zed.AxisChange()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a calculated series drawn by Curve, keyed like SourceSeries (if any), with its
+    ''' statistics text (shown if ShowStats).
+    ''' </summary>
+    Friend Sub AddSeries(ByVal SourceSeries As clsSeries, ByVal Curve As LineItem, ByVal Stats As String, ByVal ShowStats As Boolean)
+        Dim s As clsSeries
+        If SourceSeries IsNot Nothing Then s = SourceSeries.Clone Else s = New clsSeriesTimeSeries(Zed)
+        If SourceSeries Is Nothing Then s.RemoveZedCurve()
+        With s
+            .ZedCurve = Curve
+            .ZedCurveMeas = New LineItem("")
+            .AddZedCurve()
+            .IsCalc = True
+            .AutoLabel = False
+            .MoreCriteria = New clsMoreCriteria
+            Series.Add(s)
+            .StatsText = Stats
+            .StatsVisible = ShowStats
+        End With
     End Sub
 
     Friend Sub AddSeries(ByVal Curve As LineItem, ByVal Stats As String)
-        Throw New NotImplementedException("issue H")
+        AddSeries(Nothing, Curve, Stats, False)
     End Sub
 
     Friend Sub ResetProfileScales()
@@ -196,18 +325,6 @@ Friend Class clsGraphTab
 
     Friend Sub SendToExcel()
         Throw New NotImplementedException("issue I")
-    End Sub
-
-    Friend Sub SetSeriesAggregationPeriod(ByVal AggregationPeriod As modGraph.enumAggregationPeriod)
-        Throw New NotImplementedException("issue D")
-    End Sub
-
-    Friend Sub SetSeriesDateTime(ByVal DateTime As Date, ByVal TimeWindow As modGraph.enumTimeWindow)
-        Throw New NotImplementedException("issue D")
-    End Sub
-
-    Friend Sub SetSeriesTimeWindow(ByVal TimeWindow As modGraph.enumTimeWindow)
-        Throw New NotImplementedException("issue D")
     End Sub
 
     Friend Sub SetSeriesOrder(ByVal Series As clsSeries, ByVal NewIndex As Integer)

@@ -180,10 +180,10 @@ Partial Public Class frmGraph
     ''' <summary>show/hide a series in the graph</summary>
     Private Sub lstSeries_ItemCheck(sender As Object, e As ItemCheckEventArgs)
         Try
-            If lstSeries.SelectedIndex <> -1 Then
+            If e.Index <> -1 Then
                 ' ItemCheck fires before the checked state changes, so the new visibility comes
                 ' from e.NewValue, not from the list's current state.
-                ActiveGraphTab.Series(lstSeries.SelectedIndex).Visible = (e.NewValue <> CheckState.Unchecked)
+                ActiveGraphTab.Series(e.Index).Visible = (e.NewValue <> CheckState.Unchecked)
                 With ActiveGraphTab.Zed
                     ' AxisChange rescales the axes so that hiding or showing a series updates the
                     ' ranges before the redraw.

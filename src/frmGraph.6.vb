@@ -59,12 +59,12 @@ Partial Public Class frmGraph
                     Case enumGraphType.TimeSeries
                         For i As Integer = 0 To TimeRange.Length - 1
                             With .Zed.GraphPane.XAxis.Scale
-                                ' The x-axis span is compared in days, so each TimeRange entry is
-                                ' divided by 24 first, with a tolerance of 0.001 day. For example,
-                                ' an entry of 48 becomes 2.0, so a span of 2.0004 ticks that item.
-                                ' Each menu needs at least as many items as TimeRange has entries.
-                                DirectCast(mnuGraphTimeRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - TimeRange(i) / 24) < 0.001
-                                DirectCast(tbTimeRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - TimeRange(i) / 24) < 0.001
+                                ' The x-axis span and the TimeRange entries are both in days,
+                                ' compared with a tolerance of 0.001 day. For example, an entry of
+                                ' 2 ticks a span of 2.0004. Each menu needs at least as many items
+                                ' as TimeRange has entries.
+                                DirectCast(mnuGraphTimeRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - TimeRange(i)) < 0.001
+                                DirectCast(tbTimeRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - TimeRange(i)) < 0.001
                             End With
                         Next
                         If .Series.Count > 0 Then
@@ -76,8 +76,8 @@ Partial Public Class frmGraph
                     Case enumGraphType.Profile
                         For i As Integer = 0 To RMRange.Length - 1
                             With .Zed.GraphPane.XAxis.Scale
-                                DirectCast(mnuGraphRMileRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - RMRange(i) / 24) < 0.001
-                                DirectCast(tbRMileRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - RMRange(i) / 24) < 0.001
+                                DirectCast(mnuGraphRMileRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - RMRange(i)) < 0.001
+                                DirectCast(tbRMileRange.DropDownItems(i), ToolStripMenuItem).Checked = Math.Abs(.Max - .Min - RMRange(i)) < 0.001
                             End With
                         Next
                         If .Series.Count > 0 Then

@@ -242,6 +242,40 @@ Public Module modGraph
         Throw New NotImplementedException("issue M")
     End Sub
 
+    ''' <summary>
+    ''' SQL conditions (" AND ...") for the extra criteria of a series, with their values added
+    ''' to Values as the next @p parameters. Dta is the data table's alias.
+    ''' </summary>
+    Friend Function CriteriaClause(ByVal Criteria As clsMoreCriteria, ByVal Values As List(Of Object)) As String
+        If Criteria Is Nothing Then Return ""
+        Dim sb As New Text.StringBuilder
+        Dim Add As Action(Of String, Object) = Sub(Condition, Value)
+                                                   sb.AppendFormat(" AND " & Condition, "@p" & Values.Count)
+                                                   Values.Add(Value)
+                                               End Sub
+        With Criteria
+            If .MinDate <> Date.MinValue Then Add("Dta.Date_Time >= {0}", .MinDate.ToString(SqlDateFormat))
+            If .MaxDate <> Date.MaxValue Then Add("Dta.Date_Time <= {0}", .MaxDate.ToString(SqlDateFormat))
+            If .MinDepth <> Double.MinValue Then Add("Dta.Depth_M >= {0}", .MinDepth)
+            If .MaxDepth <> Double.MaxValue Then Add("Dta.Depth_M <= {0}", .MaxDepth)
+            If .MinWidth <> Double.MinValue Then Add("Dta.LEW_Pct >= {0}", .MinWidth)
+            If .MaxWidth <> Double.MaxValue Then Add("Dta.LEW_Pct <= {0}", .MaxWidth)
+            For i As Integer = 1 To 4
+                Dim Codes As List(Of String) = Choose(i, .lstCCodes, .lstLCodes, .lstSCodes, .lstQCodes)
+                If Codes.Count = 0 Then Continue For
+                Dim First As Integer = Values.Count
+                sb.Append(" AND IFNULL(Dta." & Choose(i, "CCode", "LCode", "SCode", "QCode") & ",'') IN (" & String.Join(",", Codes.Select(Function(c, k) "@p" & (First + k))) & ")")
+                Values.AddRange(Codes)
+            Next
+        End With
+        Return sb.ToString
+    End Function
+
+    ''' <summary>
+    ''' How dates are written in SQL parameters (as the data tables store them).
+    ''' </summary>
+    Friend Const SqlDateFormat As String = "yyyy-MM-dd HH:mm:ss"
+
 #End Region
 
 End Module

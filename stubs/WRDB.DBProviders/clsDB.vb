@@ -1,12 +1,15 @@
 ' Stand-in for the maker's database-provider library (WRDB.DBProviders.clsDB): the connection to
-' a project database and the queries run on it.
+' a project database (here a SQLite file, through Mono.Data.Sqlite) and the queries run on it.
 Imports System.Data.Common
+Imports Mono.Data.Sqlite
 Namespace Global.WRDB.DBProviders
 
     ''' <summary>
-    ''' A database connection; SQL is given as a format string with its arguments.
+    ''' A database connection; the program's SQL is given as a format string with its arguments,
+    ''' new SQL as text with @p0, @p1... parameters and their values.
     ''' </summary>
     Public Class clsDB
+        Implements IDisposable
 
         Public Enum enumDBType
             MSAccess
@@ -15,29 +18,75 @@ Namespace Global.WRDB.DBProviders
 
         Public Property Connection As DbConnection
 
+        ''' <summary>
+        ''' Opens (or creates) the SQLite database file.
+        ''' </summary>
+        Public Sub New(ByVal DatabaseFile As String)
+            Connection = New SqliteConnection("Data Source=" & DatabaseFile & ";Version=3")
+            Connection.Open()
+        End Sub
+
+        Private Function NewCommand(ByVal Sql As String, ByVal Values As Object()) As DbCommand
+            Dim cmd As DbCommand = Connection.CreateCommand
+            cmd.CommandText = Sql
+            For i As Integer = 0 To Values.Length - 1
+                Dim prm As DbParameter = cmd.CreateParameter
+                prm.ParameterName = "@p" & i
+                prm.Value = If(Values(i), DBNull.Value)
+                cmd.Parameters.Add(prm)
+            Next
+            Return cmd
+        End Function
+
         Public Function ExecuteReader(ByVal SqlFormat As String, ByVal ParamArray Args As Object()) As DbDataReader
-            Throw New NotImplementedException("issue C")
+            Return NewCommand(String.Format(SqlFormat, Args), {}).ExecuteReader
         End Function
 
         Public Function ExecuteReader(ByVal Sql As String, ByVal Behavior As CommandBehavior) As DbDataReader
-            Throw New NotImplementedException("issue C")
+            Return NewCommand(Sql, {}).ExecuteReader(Behavior)
         End Function
 
         Public Function ExecuteScalar(ByVal SqlFormat As String, ByVal ParamArray Args As Object()) As Object
-            Throw New NotImplementedException("issue C")
+            Return NewCommand(String.Format(SqlFormat, Args), {}).ExecuteScalar
+        End Function
+
+        ''' <summary>
+        ''' Runs SQL whose values are the parameters @p0, @p1... given in order.
+        ''' </summary>
+        Public Function ExecuteParamReader(ByVal Sql As String, ByVal ParamArray Values As Object()) As DbDataReader
+            Return NewCommand(Sql, Values).ExecuteReader
+        End Function
+
+        Public Function ExecuteParamNonQuery(ByVal Sql As String, ByVal ParamArray Values As Object()) As Integer
+            Return NewCommand(Sql, Values).ExecuteNonQuery
         End Function
 
         Public Function AddBrackets(ByVal Name As String) As String
-            Throw New NotImplementedException("issue C")
+            If Name.StartsWith("[") Then Return Name
+            Return "[" & Name & "]"
         End Function
 
         Public Function TableExists(ByVal TableName As String) As Boolean
-            Throw New NotImplementedException("issue C")
+            Return CLng(NewCommand("SELECT COUNT(*) FROM sqlite_master WHERE type IN ('table','view') AND name=@p0 COLLATE NOCASE", {TableName.Trim("["c, "]"c)}).ExecuteScalar) > 0
         End Function
 
+        ''' <summary>
+        ''' Distinct non-null values of a field, in order; WhereClause is the program's own SQL condition (may be blank).
+        ''' </summary>
         Public Function GetRecordList(ByVal TableName As String, ByVal FieldName As String, ByVal WhereClause As String) As List(Of String)
-            Throw New NotImplementedException("issue C")
+            Dim lst As New List(Of String)
+            Using rdr As DbDataReader = ExecuteReader("SELECT DISTINCT {1} FROM {0} WHERE {1} IS NOT NULL{2} ORDER BY {1}", AddBrackets(TableName), AddBrackets(FieldName), If(String.IsNullOrWhiteSpace(WhereClause), "", " AND " & WhereClause))
+                While rdr.Read
+                    lst.Add(CStr(rdr.GetValue(0)))
+                End While
+            End Using
+            Return lst
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Connection IsNot Nothing Then Connection.Dispose()
+            Connection = Nothing
+        End Sub
 
     End Class
 
