@@ -124,11 +124,11 @@ Partial Public Class frmCalibration
         End With
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
 
-    Private Sub btnNewBranch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNewBranch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewBranch.Click
         With Calibration
             Dim NewBranchName As String = InputBox("Enter name of new branch:")
             ' A cancelled or blank InputBox returns an empty string, and no branch is added.
@@ -149,7 +149,7 @@ Partial Public Class frmCalibration
         End With
     End Sub
 
-    Private Sub btnDeleteBranch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDeleteBranch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteBranch.Click
         If cboBranch.SelectedIndex <> -1 Then
             With cboBranch
                 Calibration.dictBranches.Remove(.Text)
@@ -161,7 +161,7 @@ Partial Public Class frmCalibration
         End If
     End Sub
 
-    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBranch.SelectedIndexChanged
         FillStationList()
 
         With Calibration
@@ -174,7 +174,7 @@ Partial Public Class frmCalibration
 
     End Sub
 
-    Private Sub cboTableMeas_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTableMeas_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTableMeas.SelectedIndexChanged
         For Each myTable As clsTable In OpenTables
             If myTable.TableName = cboTableMeas.Text Then
 
@@ -222,7 +222,7 @@ Partial Public Class frmCalibration
         UpdateLabels()
     End Sub
 
-    Private Sub cboTableSim_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTableSim_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTableSim.SelectedIndexChanged
         Try
             UpdateSimTab()
         Catch ex As Exception

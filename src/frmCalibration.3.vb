@@ -20,7 +20,7 @@ Partial Public Class frmCalibration
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub chk_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chk_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkStationsMeas.SelectedIndexChanged, chkParmsMeas.SelectedIndexChanged, chkStationsSim.SelectedIndexChanged, chkParmsSim.SelectedIndexChanged
         Try
             Dim clb As System.Windows.Forms.CheckedListBox = CType(sender, System.Windows.Forms.CheckedListBox)
             ' With nothing selected there is no item to check or map.
@@ -85,7 +85,7 @@ Partial Public Class frmCalibration
         End Try
     End Sub
 
-    Private Sub lnkBuildMeas_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub lnkBuildMeas_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkBuildMeas.LinkClicked
         Call BuildStations()
     End Sub
 
@@ -246,7 +246,7 @@ Partial Public Class frmCalibration
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub lstParmsAgg_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub lstParmsAgg_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstParmsAgg.SelectedIndexChanged
         Try
             '-- store (and overwrite) checklist selections for the previous parameter
             Call UpdateChecklists()
@@ -275,7 +275,7 @@ Partial Public Class frmCalibration
         End Try
     End Sub
 
-    Private Sub lstStationsAgg_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub lstStationsAgg_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstStationsAgg.SelectedIndexChanged
         Dim strParm As String
         Dim objStation As clsStation
         Try
@@ -325,7 +325,7 @@ Partial Public Class frmCalibration
         End Try
     End Sub
 
-    Private Sub mnuStaList_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuStaList_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuStaList.ItemClicked
         '-- handle new/delete menu item clicks for aggregated stations
         If e.ClickedItem Is mnuNewSta Then
             Call NewStation()
@@ -621,7 +621,7 @@ Partial Public Class frmCalibration
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mnuChkList_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuChkList_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuChkList.ItemClicked
         ' The sender is the context menu, and SourceControl is the checked list it was opened
         ' on, so one menu serves every checked list.
         Dim lst As CheckedListBox = CType(CType(sender, System.Windows.Forms.ContextMenuStrip).SourceControl, CheckedListBox)
@@ -642,7 +642,7 @@ Partial Public Class frmCalibration
 
 #Region " Buttons On Right Side "
 
-    Private Sub txtLength_Validated(sender As Object, e As EventArgs)
+    Private Sub txtLength_Validated(sender As Object, e As EventArgs) Handles txtLength.Validated
         ' Val reads leading numeric text and returns 0 when there is none. For example, "12.5
         ' km" gives 12.5 and "abc" gives 0.
         ActiveStation.Length = Val(txtLength.Text)

@@ -134,7 +134,7 @@ Partial Public Class frmCalibration
         End If
     End Sub
 
-    Private Sub cboEFDC_SelectedIndexCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboEFDC_SelectedIndexCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEFDCMinI.SelectionChangeCommitted, cboEFDCMaxI.SelectionChangeCommitted, cboEFDCMinJ.SelectionChangeCommitted, cboEFDCMaxJ.SelectionChangeCommitted
         GetCheckedStations()
     End Sub
 
@@ -189,7 +189,7 @@ Partial Public Class frmCalibration
         End If
     End Sub
 
-    Private Sub cboEFDC_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboEFDC_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboEFDCMinI.SelectedIndexChanged, cboEFDCMaxI.SelectedIndexChanged
         If cboEFDCMinI.SelectedIndex <> -1 And cboEFDCMaxI.SelectedIndex <> -1 Then
             'get min and max I values
             Dim minI As Integer = cboEFDCMinI.Text
@@ -232,11 +232,11 @@ Partial Public Class frmCalibration
         End If
     End Sub
 
-    Private Sub cboEFDCWeightingParm_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboEFDCWeightingParm_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboEFDCWeightingParm.SelectionChangeCommitted
         If sender.SelectedIndex <> -1 Then Calibration.WeightingParameter = cboEFDCWeightingParm.Text
     End Sub
 
-    Private Sub chkEFDCDepth_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkEFDCDepth_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEFDCDepth.SelectedIndexChanged
         Dim chk As CheckedListBox = chkEFDCDepth
         With chk
             If .SelectedIndex = -1 Then
@@ -268,7 +268,7 @@ Partial Public Class frmCalibration
         End With
     End Sub
 
-    Private Sub chkEFDCParms_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkEFDCParms_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEFDCParms.SelectedIndexChanged
         Dim chk As CheckedListBox = sender
         With chk
             If .SelectedIndex = -1 Then

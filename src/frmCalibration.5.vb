@@ -313,7 +313,7 @@ Partial Public Class frmCalibration
     End Sub
 
     'Disable checking/deleting stations/parameters once on the group tab
-    Private Sub tabMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tabMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabMain.SelectedIndexChanged
         ' Only the first two tabs allow editing of aggregates and building measured data.
         ' Selecting tab 3 also refreshes the group list.
         Dim doEnable As Boolean = Me.tabMain.SelectedIndex < 2

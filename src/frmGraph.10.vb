@@ -809,7 +809,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuDrawColor_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuDrawColor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDrawColor.Click
 
         Dim frm As New ColorDialog
 
@@ -903,7 +903,7 @@ Partial Public Class frmGraph
 
 #Region " Animation"
 
-    Private Sub trkAnim_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub trkAnim_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trkAnim.VisibleChanged
 
         ' Because the time range for the animation slider is dependent on the graph tab,
         '  we must handle this dynamically

@@ -18,7 +18,7 @@ Partial Public Class frmGraph
 #Region " Project Menu "
 
     ''' <summary>create an archive file that contains the GRAPH file as well as all the data files accessed by the various objects</summary>
-    Private Sub mnuFileArchive_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileArchive_Click(sender As Object, e As EventArgs) Handles mnuFileArchive.Click
 
         Try
             'check to see if group file has a filename specified
@@ -129,13 +129,13 @@ Partial Public Class frmGraph
 #Region " View Menu "
 
     ''' <summary>setting the zoom option adds automatically zoom scroll bars to all the tabs</summary>
-    Private Sub mnuViewZoomMode_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub mnuViewZoomMode_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles mnuViewZoomMode.DropDownItemClicked
         ' The menu items must stay in the same order as the enumZoomOptions values, since the
         ' clicked item's position plus one becomes the option: the first item gives 1.
         ActiveGraphTab.GraphOptions.ZoomOption = mnuViewZoomMode.DropDownItems.IndexOf(e.ClickedItem) + 1
     End Sub
 
-    Private Sub mnuViewZoomMode_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub mnuViewZoomMode_DropDownOpening(sender As Object, e As EventArgs) Handles mnuViewZoomMode.DropDownOpening
         'deactivate all menu commands
         For Each mnu As ToolStripMenuItem In mnuViewZoomMode.DropDownItems
             ' Everything is unchecked first so at most one zoom mode shows as checked; an
@@ -159,7 +159,7 @@ Partial Public Class frmGraph
 #End Region
 
     ''' <summary>Handle any click command before the menus are opened</summary>
-    Private Sub mnu_DropDownOpening(sender As Object, e As EventArgs) Handles mnuDraw.DropDownOpening
+    Private Sub mnu_DropDownOpening(sender As Object, e As EventArgs) Handles mnuDraw.DropDownOpening, mnuFile.DropDownOpening, mnuView.DropDownOpening, mnuGraph.DropDownOpening, mnuTools.DropDownOpening, mnuHelp.DropDownOpening
         'disable menus that cannot be used at the current time
         EnableMenus()
 
@@ -168,7 +168,7 @@ Partial Public Class frmGraph
     End Sub
 
     ''' <summary>Handle any click command before the menus are opened</summary>
-    Private Sub mnuTabGraph_Opening(sender As Object, e As CancelEventArgs)
+    Private Sub mnuTabGraph_Opening(sender As Object, e As CancelEventArgs) Handles mnuTabGraph.Opening
 
         'disable slider bar if it is running
         tbAnimPause.PerformClick()
@@ -178,7 +178,7 @@ Partial Public Class frmGraph
 #Region " Series Window "
 
     ''' <summary>show/hide a series in the graph</summary>
-    Private Sub lstSeries_ItemCheck(sender As Object, e As ItemCheckEventArgs)
+    Private Sub lstSeries_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles lstSeries.ItemCheck
         Try
             If e.Index <> -1 Then
                 ' ItemCheck fires before the checked state changes, so the new visibility comes
@@ -197,12 +197,12 @@ Partial Public Class frmGraph
     End Sub
 
     ''' <summary>shows the properties of the selected series in the series property grid</summary>
-    Private Sub lstSeries_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub lstSeries_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstSeries.SelectedIndexChanged
         pgSeries.SelectedObject = ActiveGraphTab.Series(lstSeries.SelectedIndex)
         pgGraphOptions.SelectedObject = ActiveGraphTab.GraphOptions
     End Sub
 
-    Private Sub pg_PropertyValueChanged(s As Object, e As PropertyValueChangedEventArgs)
+    Private Sub pg_PropertyValueChanged(s As Object, e As PropertyValueChangedEventArgs) Handles pgSeries.PropertyValueChanged, pgGraphOptions.PropertyValueChanged, pgAxes.PropertyValueChanged
         Try
             ' The Y axes are rebuilt before AxisChange so the edited settings take effect in the
             ' rescale.
@@ -224,7 +224,7 @@ Partial Public Class frmGraph
     ''' <summary>
     ''' keeps tabprperties open during resize unless user closes it intentionally
     ''' </summary>
-    Private Sub tabProperties_Resize(sender As Object, e As EventArgs)
+    Private Sub tabProperties_Resize(sender As Object, e As EventArgs) Handles tabProperties.Resize
         ' A width of zero would hide the panel entirely, so it is kept at 10 pixels to stay
         ' reachable.
         If tabProperties.Width = 0 Then tabProperties.Width = 10
@@ -232,7 +232,7 @@ Partial Public Class frmGraph
 
 #Region " Status Bar "
 
-    Private Sub Statusbar_Click(sender As Object, e As EventArgs)
+    Private Sub Statusbar_Click(sender As Object, e As EventArgs) Handles Statusbar.Click
         'cancel any long processes when user clicks cancel button in status bar
         _IsLoadCancelled = True
         _IsBuildCancelled = True

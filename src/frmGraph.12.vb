@@ -17,7 +17,7 @@ Partial Public Class frmGraph
 #Region "  MENU CONTROL "
 
 #Region "   TOOLS MENU  "
-    Private Sub mnuToolsBuild_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuToolsBuild_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuToolsBuildSingle.Click, mnuToolsBuildMultiSP.Click, mnuToolsBuildMultiP.Click, mnuToolsBuildCalib.Click, tbBuildSingle.Click, tbBuildMultiSP.Click, tbBuildMultiP.Click, tbBuildCalib.Click
         Try
 
             Dim tblObs As clsTable = GetTable(sender Is mnuToolsBuildCalib Or sender Is tbBuildCalib)
@@ -483,13 +483,13 @@ Partial Public Class frmGraph
         End Try
 
     End Sub
-    Private Sub mnuViewProperties_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuViewProperties_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewProperties.Click
         splitMain.ToggleState()
     End Sub
 #End Region
 
 #Region "  SPLITTERS  "
-    Private Sub splitMain_SplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs)
+    Private Sub splitMain_SplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs) Handles splitMain.SplitterMoved
         ' The menu check mark stays true exactly while the splitter is not collapsed.
         mnuViewProperties.Checked = splitMain.IsCollapsed = False
     End Sub
@@ -500,7 +500,7 @@ Partial Public Class frmGraph
     ''' Indices 0 and 1 are X axes with a single index. Indices 2 and 3 are Y axes with five
     ''' indices.
     ''' </summary>
-    Private Sub cboAxis_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cboAxis_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles cboAxis.SelectionChangeCommitted
         Try
             With cboAxisIndex
                 .Items.Clear()
@@ -520,7 +520,7 @@ Partial Public Class frmGraph
             ErrorMsg("", ex)
         End Try
     End Sub
-    Private Sub cboAxisIndex_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cboAxisIndex_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboAxisIndex.SelectedIndexChanged
         SetAxisProperties()
     End Sub
 #End Region
@@ -546,10 +546,10 @@ Partial Public Class frmGraph
 #End Region
 
 #Region "  SERIES PROPERTIES TAB  "
-    Private Sub btnManage_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnManage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnManage.Click
         mnuToolsManage.PerformClick()
     End Sub
-    Private Sub btnRemove_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnRemove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRemove.Click
         Try
             With ActiveGraphTab()
                 ' The list box order must match the order of .Series, so the selected index picks
@@ -574,7 +574,7 @@ Partial Public Class frmGraph
 #End Region
 
 #Region "   MENU CUSTOMIZE  "
-    Private Sub mnuCustomize_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuCustomize_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCustomize.Click
         Dim dlg As New frmToolbar(tbMain)
         dlg.ShowDialog(Me)
         dlg.Dispose()

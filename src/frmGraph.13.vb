@@ -100,7 +100,7 @@ Partial Public Class frmGraph
     Next
   End Sub
 
-  Private Sub mnuToolsAnnotate_Click(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub mnuToolsAnnotate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuToolsAnnotateTitles.Click, mnuToolsAnnotateStats.Click, mnuToolsAnnotateLimits.Click
 
     Try
       If sender Is mnuToolsAnnotateTitles Then
@@ -217,7 +217,7 @@ Partial Public Class frmGraph
 
   End Sub
 
-  Private Sub mnuFileCalibration_Click(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub mnuFileCalibration_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileCalibration.Click
     'configure reading of data from a calibration table
 
     If OpenTables.Count < 2 Then
@@ -238,7 +238,7 @@ Partial Public Class frmGraph
 
   End Sub
 
-  Private Sub mnuFileOpenExternal_Click(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub mnuFileOpenExternal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFileOpenExternal.Click
     Try
       frmInfoMsg.ShowInfoMsg("Open External Database", "This tool is used to manage connections to non-WRDB databases for the purpose of graphing the data. To create this connection, you must know the database type, location, name, and username and password. This is only available for client-server databases like SQL Server, Oracle, Firebird, and MySQL.\n\nAfter configuring the connection to the database, you can create a new or edit an existing table mapping using the Field Mapping Form to map fields in the external database table to standard WRDB fields.\n\nNote that data from the external database are imported to a temporary table for graphing and the source data will not be altered in any way.")
       Dim DB As Project.clsProject = Nothing
@@ -253,7 +253,7 @@ Partial Public Class frmGraph
 
 #Region "Sidebar Tools"
 
-  Private Sub mnuToolsGIS_Click(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub mnuToolsGIS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuToolsGIS.Click
 
     Dim DLLFile As String = String.Format("{0}\WRDBGisLib.dll", My.Application.Info.DirectoryPath)
     If Not My.Computer.FileSystem.FileExists(DLLFile) Then
@@ -273,7 +273,7 @@ Partial Public Class frmGraph
 
   End Sub
 
-  Private Sub mnuToolsPaste_Click(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub mnuToolsPaste_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuToolsPaste.Click
 
     frmInfoMsg.ShowInfoMsg("Paste Series", "This feature allows you to quickly add a new series to this graph using X-Y values found in the clipboard. The values should be tab-delimited and columnar (such as you get when copying two columns of data out of a spreadsheet) and may or may not contain column headings. This operation is similar to adding a variable calculated series using the Calculate button on the Manage Series form.")
 
@@ -337,7 +337,7 @@ Partial Public Class frmGraph
 
   End Sub
 
-  Private Sub mnuToolsBMDUtil_Click(sender As Object, e As EventArgs)
+  Private Sub mnuToolsBMDUtil_Click(sender As Object, e As EventArgs) Handles mnuToolsBMDUtil.Click
     'run BMD Util
     Try
       ' A missing executable makes Process.Start throw, which is reported through ErrorMsg.

@@ -110,7 +110,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub mnuFileClose_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileClose_Click(sender As Object, e As EventArgs) Handles mnuFileClose.Click
         Try
             Dim Frm As New frmClose
             For Each Tbl As clsTable In OpenTables
@@ -157,7 +157,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub mnuFileReplace_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileReplace_Click(sender As Object, e As EventArgs) Handles mnuFileReplace.Click
         Try
             If ExpertMode = False AndAlso WarningMsg("This routine will replace an loaded data table or file with a new one that you select. Each series on all tabs will be examined and have its assigned data table/file replaced if appropriate, the selected StationID and PCode will be retained if possible, however if they are not found in the new data table/file, they will be reset without warning. Therefore, you should select a 'compatible' data file to retain series assignments.\n\nDo you want to continue?") = Windows.Forms.DialogResult.Cancel Then Return
             Dim ReplaceThis As String
@@ -240,7 +240,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub mnuFileExcel_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileExcel_Click(sender As Object, e As EventArgs) Handles mnuFileExcel.Click
         Try
             Dim I As Integer, J As Integer
             ' With ApplyToAllTabs every graph tab is exported; otherwise only the selected tab.
@@ -259,11 +259,11 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
         Me.Close()
     End Sub
 
-    Private Sub mnuFileNew_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileNew_Click(sender As Object, e As EventArgs) Handles mnuFileNew.Click
         Try
             If _IsModified = True Then
                 ' PromptSave returning False means the user cancelled, so nothing is cleared.
@@ -318,7 +318,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub mnuFileOpen_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileOpen_Click(sender As Object, e As EventArgs) Handles mnuFileOpen.Click, mnuFileOpenTable.Click
         Try
             ' This handler is shared, and the sender decides whether "File" or "Table" is stored
             ' as the last open type.
@@ -329,7 +329,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub mnuFileOpenGroup_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileOpenGroup_Click(sender As Object, e As EventArgs) Handles mnuFileOpenGroup.Click
         Try
             Dim Path As String = ""
             Dim Ext As String = ""
@@ -471,7 +471,7 @@ Partial Public Class frmGraph
         End If
     End Sub
 
-    Private Sub mnuFileOpenLast_Click(sender As Object, e As EventArgs)
+    Private Sub mnuFileOpenLast_Click(sender As Object, e As EventArgs) Handles mnuFileOpenLast.Click
         Try
             ' Reopening the last file clicks the first entry of the Recent menu; if the menu is
             ' empty, nothing happens.

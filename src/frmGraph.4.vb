@@ -167,7 +167,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click
 
         Try
 
@@ -237,7 +237,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuFilePrintSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFilePrintSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrintSetup.Click
         Dim frm As New frmLayout()
         frm.DefaultLayoutName = ActiveLayoutName
         frm.chkHide.Visible = False
@@ -245,7 +245,7 @@ Partial Public Class frmGraph
         frm.Dispose()
     End Sub
 
-    Private Sub mnuFileSaveGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFileSaveGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileSaveGroup.Click
 
         ' With no file name yet, saving goes through Save As so a name is chosen first.
         If String.IsNullOrEmpty(modGraph.GroupFileName) Then
@@ -326,7 +326,7 @@ Partial Public Class frmGraph
 
     End Function
 
-    Private Sub mnuGraphDateTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuGraphDateTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGraphDateTime.Click
 
         Try
 
@@ -356,7 +356,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuGraphIntervals_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuGraphIntervals_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGraphIntervals.Click
 
         Try
             Dim gt As clsGraphTab = ActiveGraphTab()
@@ -390,7 +390,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuGraphPlotVersus_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuGraphPlotVersus_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuGraphPlotVersus.DropDownItemClicked, tbPlotVersus.DropDownItemClicked
 
         Try
 
@@ -447,7 +447,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuGraphRMileRange_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuGraphRMileRange_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuGraphRMileRange.DropDownItemClicked, tbRMileRange.DropDownItemClicked
 
         Try
 
@@ -472,7 +472,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuGraphTimeRange_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuGraphTimeRange_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuGraphTimeRange.DropDownItemClicked, tbTimeRange.DropDownItemClicked
 
         Try
 
@@ -517,7 +517,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuGraphTimeWindow_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuGraphTimeWindow_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuGraphTimeWindow.DropDownItemClicked, tbTimeWindow.DropDownItemClicked
 
         Try
 
@@ -538,7 +538,7 @@ Partial Public Class frmGraph
 
     End Sub
 
-    Private Sub mnuGraphType_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuGraphType_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuGraphType.DropDownItemClicked, tbGraphType.DropDownItemClicked
 
         _GraphType = CType(CType(sender, ToolStripDropDownItem).DropDownItems.IndexOf(e.ClickedItem), enumGraphType)
         If ChangeGraphType(_GraphType) Then Me.mnuToolsManage.PerformClick() 'Load a selection list of series to plot.
@@ -595,7 +595,7 @@ Partial Public Class frmGraph
     End Function
 
     Private Sub mnuToolbarAnim_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
-    mnuTbAnim.CheckedChanged
+    mnuTbAnim.CheckedChanged, mnuToolbarAnim.CheckedChanged
 
         'Displays or hides the toolbar
 
@@ -612,7 +612,7 @@ Partial Public Class frmGraph
     End Sub
 
     Private Sub mnuToolbarMain_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
-    mnuTbMain.CheckedChanged
+    mnuTbMain.CheckedChanged, mnuToolbarMain.CheckedChanged
 
         'Displays or hides the toolbar
         mnuToolbarMain.Checked = CType(sender, ToolStripMenuItem).Checked

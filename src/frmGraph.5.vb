@@ -8,14 +8,14 @@ Imports WRDB.Series
 Partial Public Class frmGraph
     Inherits System.Windows.Forms.Form
 
-    Private Sub mnuToolbarStatus_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuTbStatus.CheckedChanged
+    Private Sub mnuToolbarStatus_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuTbStatus.CheckedChanged, mnuToolbarStatus.CheckedChanged
         ' Keeps the menu bar item and the toolbar context item in step.
         mnuToolbarStatus.Checked = CType(sender, ToolStripMenuItem).Checked
         mnuTbStatus.Checked = CType(sender, ToolStripMenuItem).Checked
         statusMain.Visible = mnuToolbarStatus.Checked
     End Sub
 
-    Private Sub mnuToolbarText_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuTbText.CheckedChanged
+    Private Sub mnuToolbarText_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuTbText.CheckedChanged, mnuToolbarText.CheckedChanged
         ' Sets size of toolbar buttons
         mnuToolbarText.Checked = CType(sender, ToolStripMenuItem).Checked
         mnuTbText.Checked = CType(sender, ToolStripMenuItem).Checked
@@ -70,7 +70,7 @@ Partial Public Class frmGraph
 
     End Property
 
-    Private Sub mnuToolsManage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuToolsManage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolsManage.Click
         Try
             ManageSeries(False)
         Catch ex As Exception
@@ -102,12 +102,12 @@ Partial Public Class frmGraph
         If tblAnim.Visible Then ResetAnimationLimits()
     End Sub
 
-    Private Sub mnuToolsOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuToolsOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuToolsOptions.Click
         Dim SubForm As New frmOptions
         SubForm.ShowDialog(Me)
     End Sub
 
-    Private Sub mnuView_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub mnuView_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuView.DropDownItemClicked
         Try
             If ActiveGraphTab() Is Nothing Then Exit Sub
             Dim Control As ZedGraph.ZedGraphControl = ActiveGraphTab.Zed
@@ -242,7 +242,7 @@ Partial Public Class frmGraph
         ResetTitleBar()
     End Sub
 
-    Private Sub mnuFileMovie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuFileMovie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileMovie.Click
         Dim Manager As AviFile.AviManager = Nothing
         Dim VideoStream As AviFile.VideoStream
         Dim MovieFileName As String = ""

@@ -214,7 +214,7 @@ Partial Class frmGraph
         End With
 
     End Sub
-    Private Sub tbTabs_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub tbTabs_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tbTabs.DropDownItemClicked
 
         With TabGraph
             If e.ClickedItem.Text = "New..." Then
@@ -454,7 +454,7 @@ Partial Class frmGraph
         End Try
 
     End Function
-    Private Sub tbAnim_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub tbAnim_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tbAnim.ItemClicked
 
         Try
 
@@ -512,7 +512,7 @@ Partial Class frmGraph
         End Try
 
     End Function
-    Private Sub tbAnimSpeed_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub tbAnimSpeed_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tbAnimSpeed.DropDownItemClicked, mnuViewAnimateSpeed.DropDownItemClicked
 
         Dim i As Integer = sender.DropDownItems.IndexOf(e.ClickedItem)
 

@@ -12,7 +12,7 @@ Partial Public Class frmGraph
 
 #Region "Toolbar & Trackbar"
 
-    Private Sub tbMain_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub tbMain_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tbMain.ItemClicked
         ' Every toolbar command pauses the animation first, so no command runs while the graphs
         ' are still stepping.
         tbAnimPause.PerformClick()
@@ -66,11 +66,11 @@ Partial Public Class frmGraph
     ''' <summary>
     ''' Grabbing the slider stops playback so the timer does not fight the user's position.
     ''' </summary>
-    Private Sub trkAnim_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub trkAnim_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles trkAnim.MouseDown
         AnimTimer.Enabled = False
     End Sub
 
-    Private Sub trkAnim_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub trkAnim_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles trkAnim.ValueChanged
         Try
             With ActiveGraphTab()
                 With .AnimationInfo
@@ -120,7 +120,7 @@ Partial Public Class frmGraph
 
 #Region "Graph Tab Standard Menu Items (New Graph, Copy Graph, Remove Graph, Rename), AutoGenerate Pop-up Menus for Move & Apply All"
 
-    Private Sub mnuTabGraph_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuTabGraphCopy.Click, mnuTabGraphApplyAll.Click, mnuTabAdd.Click, mnuTabCopy.Click, mnuTabRemove.Click, mnuTabRemoveAllButThis.Click, mnuTabRename.Click, mnuTabApplyAll.Click
+    Private Sub mnuTabGraph_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuTabGraphCopy.Click, mnuTabGraphApplyAll.Click, mnuTabAdd.Click, mnuTabCopy.Click, mnuTabRemove.Click, mnuTabRemoveAllButThis.Click, mnuTabRename.Click, mnuTabApplyAll.Click, mnuTabGraphAdd.Click, mnuTabGraphRemove.Click, mnuTabGraphRemoveAllButThis.Click, mnuTabGraphRemoveAll.Click, mnuTabRemoveAll.Click, mnuTabGraphRename.Click
         Try
             With TabGraph
                 If sender Is mnuTabGraphAdd Or sender Is mnuTabAdd Then
@@ -217,7 +217,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub mnuTabGraphMove_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuTabMove.DropDownItemClicked
+    Private Sub mnuTabGraphMove_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuTabMove.DropDownItemClicked, mnuTabGraphMove.DropDownItemClicked
         Try
             With TabGraph
                 Dim nMove As Integer = .SelectedIndex
@@ -297,7 +297,7 @@ Partial Public Class frmGraph
 
 #Region "Help"
 
-    Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelpContents.Click, mnuHelpWhatsThis.Click, mnuHelpWeb.Click, mnuHelpEMail.Click, mnuHelpUpdates.Click, mnuHelpAbout.Click
         Try
             ' Cases follow each item's position among all the Help dropdown items, so adding or
             ' removing any item shifts every case after it. Positions 2 and 5 fall to Case Else.

@@ -273,7 +273,7 @@ Partial Public Class frmSeries
 
     End Sub
 
-    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddLeft.Click, btnAddRight.Click
         ' Any sender other than btnAddLeft adds to the right axis; the Y axis index is chosen
         ' automatically only when more than one parameter is selected.
         AddSeries(sender Is btnAddLeft, (lstPCodes.SelectedIndices.Count > 1))
@@ -349,7 +349,7 @@ Partial Public Class frmSeries
         End With
     End Sub
 
-    Private Sub btnCalculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCalculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculate.Click
         'display context menu - different menu items and functions for each series type
         Try
             With btnCalculate
@@ -432,7 +432,7 @@ Partial Public Class frmSeries
         End Try
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         GraphForm.Statusbar.PerformClick()
         ' IsClosing is set before Close so the add loops stop at their next check after each
         ' series.
@@ -440,7 +440,7 @@ Partial Public Class frmSeries
         Me.Close()
     End Sub
 
-    Private Sub btnFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileClose.Click
         'need to remove series and data from graph
         'and delete table, also remove from open tables list
 

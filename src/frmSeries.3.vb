@@ -6,7 +6,7 @@ Imports WRDB.Table
 Partial Public Class frmSeries
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnFileOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFileOpen.Click
         Try
             ' Get last open method and directory
             Dim LastOpen As String = GetSetting(REGAPP, "General", "LastOpenType", "File")
@@ -189,7 +189,7 @@ Partial Public Class frmSeries
 
     End Sub
 
-    Private Sub btnSeriesRemove_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnSeriesRemove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSeriesRemove.Click
         Try
             Dim gp As GraphPane = ActiveGraphTab.Zed.GraphPane
 
@@ -239,7 +239,7 @@ Partial Public Class frmSeries
         End Try
     End Sub
 
-    Private Sub btnSeriesSelect_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnSeriesSelect_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSeriesSelect.Click
         Try
             dgSeries.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
             For i As Integer = 0 To dgSeries.RowCount - 1
@@ -278,7 +278,7 @@ Partial Public Class frmSeries
         End Try
     End Sub
 
-    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cboBranch_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboBranch.SelectedIndexChanged
         'Update selected files list and station list
         Try
             Cursor = Cursors.WaitCursor
@@ -335,7 +335,7 @@ Partial Public Class frmSeries
         tbl = Nothing
     End Sub
 
-    Private Sub cboGraphType_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cboGraphType_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboGraphType.SelectedIndexChanged
         If cboGraphType.Text = "Depth Profile" Then
             'Horizontal graph type
             btnAddLeft.Text = "   Add to\n&Bottom Axis".Replace("\n", Chr(13))
@@ -352,7 +352,7 @@ Partial Public Class frmSeries
         End If
     End Sub
 
-    Private Sub cboGraphType_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cboGraphType_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles cboGraphType.SelectionChangeCommitted
         Try
             ' The combo index is cast straight to enumGraphType, so the item order must match the
             ' enum. If the change is refused, the combo reverts to the tab's current type;

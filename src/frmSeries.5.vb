@@ -206,7 +206,7 @@ Partial Public Class frmSeries
     '-----Arguments:     sender
     '-----               e
     '-----
-    Private Sub dgSeries_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgSeries_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgSeries.CellValidated
 
         ' The value was already saved when the cell turned dirty, so this only redraws.
         ActiveGraphTab.Zed.Refresh()
@@ -217,7 +217,7 @@ Partial Public Class frmSeries
     '-----
     '-----Arguments:   sender
     '-----
-    Private Sub dgSeries_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgSeries_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgSeries.CurrentCellDirtyStateChanged
 
         Try
 
@@ -482,7 +482,7 @@ Partial Public Class frmSeries
     '-----Arguments:   sender
     '-----             e
     '-----
-    Private Sub dgSeries_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+    Private Sub dgSeries_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgSeries.RowsAdded
 
         If Me.dgSeries.Visible Then EnableSeriesButtons()
 
@@ -493,7 +493,7 @@ Partial Public Class frmSeries
     '-----Arguments:   sender
     '-----             e
     '-----
-    Private Sub dgSeries_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+    Private Sub dgSeries_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles dgSeries.RowsRemoved
 
         If Me.dgSeries.Visible Then EnableSeriesButtons()
 
@@ -504,7 +504,7 @@ Partial Public Class frmSeries
     '-----Arguments:   sender
     '-----             e
     '-----
-    Private Sub dgSeries_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgSeries_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgSeries.SelectionChanged
 
         If Me.dgSeries.Visible Then EnableSeriesButtons()
 

@@ -201,7 +201,7 @@ Partial Public Class frmSeries
         End Try
     End Sub
 
-    Private Sub lstFiles_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub lstFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstFiles.SelectedIndexChanged
         Try
             btnCriteria.Visible = False
             If lstFiles.SelectedIndex = -1 Then Exit Sub
@@ -245,12 +245,12 @@ Partial Public Class frmSeries
         End Try
     End Sub
 
-    Private Sub lstPCodes_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub lstPCodes_DoubleClick(sender As Object, e As EventArgs) Handles lstPCodes.DoubleClick
         ' Double-clicking a PCode adds it on the left axis.
         btnAddLeft.PerformClick()
     End Sub
 
-    Private Sub lstPCodes_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub lstPCodes_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstPCodes.SelectedIndexChanged
         ' For profiles the count is in branches: with branch index 0 selected, every other branch
         ' counts (for example, 4 branch items and 2 PCodes give 3 x 2 = 6); any other branch
         ' counts as 1, and an empty or one-item list still counts as 1.
@@ -261,7 +261,7 @@ Partial Public Class frmSeries
         btnAddRight.Enabled = b
     End Sub
 
-    Private Sub lstStations_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub lstStations_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstStations.SelectedIndexChanged
         Try
             If lstFiles.SelectedIndex = -1 Then Exit Sub
             If lstStations.SelectedIndex = -1 Then Exit Sub
@@ -326,7 +326,7 @@ Partial Public Class frmSeries
         btnPCodes.Enabled = (lstPCodes.Items.Count > 0)
     End Sub
 
-    Private Sub mnuOpenFile_Click(sender As Object, e As EventArgs)
+    Private Sub mnuOpenFile_Click(sender As Object, e As EventArgs) Handles mnuOpenFile.Click, mnuOpenTable.Click
         ' The menu item stores "File" and any other sender stores "Table", so the open button uses
         ' the last choice.
         SaveSetting(REGAPP, "General", "LastOpenType", IIf(sender Is mnuOpenFile, "File", "Table"))

@@ -12,7 +12,7 @@ Imports AviFile
 Partial Public Class frmSeries
     Inherits System.Windows.Forms.Form
 
-    Private Sub mnuCalc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCalcScatterOneToOne.Click, mnuCalcVariable.Click, mnuCalcDuplicate.Click, mnuCalcEdit.Click
+    Private Sub mnuCalc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCalcScatterOneToOne.Click, mnuCalcVariable.Click, mnuCalcDuplicate.Click, mnuCalcEdit.Click, mnuCalcConst.Click, mnuCalcPCodeLimit.Click, mnuCalcMovingAvg.Click, mnuCalcDailyAvgMinMax.Click, mnuCalcSine.Click, mnuCalcAdjust.Click, mnuCalcAdd.Click, mnuCalcSubtract.Click, mnuCalcScatterLinear.Click, mnuCalcScatterPower.Click, mnuCalcScatterExponential.Click, mnuCalcProbNormal.Click, mnuCalcProbLogNormal.Click, mnuCalcProbLogPearson.Click
         Dim rw As Integer
         Try
             Dim gt As clsGraphTab = ActiveGraphTab()
@@ -273,7 +273,7 @@ Partial Public Class frmSeries
         End Try
     End Sub
 
-    Private Sub mnuAddExisting_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuAddExisting_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAddExisting.Click, mnuAddCreate.Click
         ' The menu is opened from a button, so SourceControl tells which add button was used.
         ' DirectCast throws if the menu is opened from any other control.
         Dim ctl As Button = DirectCast(DirectCast(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip).SourceControl, Button)
