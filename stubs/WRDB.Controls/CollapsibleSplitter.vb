@@ -47,10 +47,11 @@ Namespace Global.WRDB.Controls
 
 #Region "Methods"
         ''' <summary>
-        ''' Collapses the panel if expanded, else expands it.
+        ''' Collapses the panel if expanded, else expands it; the splitter counts as moved.
         ''' </summary>
         Public Sub ToggleState()
             IsCollapsed = Not IsCollapsed
+            OnSplitterMoved(New SplitterEventArgs(0, 0, SplitterDistance, 0))
         End Sub
 
         ''' <summary>

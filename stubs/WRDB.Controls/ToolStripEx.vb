@@ -16,6 +16,27 @@ Namespace Global.WRDB.Controls
             MyBase.New()
         End Sub
 
+        Private ClickedItem As ToolStripItem
+
+        ''' <summary>
+        ''' A button's PerformClick raises ItemClicked as a mouse click does (under Mono it raises
+        ''' only Click; a mouse click raises ItemClicked first).
+        ''' </summary>
+        Protected Overrides Sub OnItemAdded(ByVal e As ToolStripItemEventArgs)
+            MyBase.OnItemAdded(e)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler e.Item.Click, AddressOf Item_Click
+        End Sub
+
+        Protected Overrides Sub OnItemClicked(ByVal e As ToolStripItemClickedEventArgs)
+            ClickedItem = e.ClickedItem
+            MyBase.OnItemClicked(e)
+        End Sub
+
+        Private Sub Item_Click(ByVal sender As Object, ByVal e As EventArgs)
+            If sender IsNot ClickedItem Then OnItemClicked(New ToolStripItemClickedEventArgs(sender))
+            ClickedItem = Nothing
+        End Sub
+
         Protected Overrides Sub WndProc(ByRef m As Message)
             MyBase.WndProc(m)
             If ClickThrough AndAlso m.Msg = WM_MOUSEACTIVATE AndAlso m.Result = New IntPtr(MA_ACTIVATEANDEAT) Then m.Result = New IntPtr(MA_ACTIVATE)
