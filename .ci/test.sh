@@ -5,13 +5,20 @@ cd "$(dirname "$0")/.."
 dotnet build -c Release tests/WRDBGraph.Tests.vbproj -nologo -v q
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 export MONO_IOMAP=all
+# The tests run in a home of their own, so settings, registry values and graph files left by
+# other runs cannot change what they see.
+export REAL_HOME=$HOME HOME=$(mktemp -d)
+unset XDG_CONFIG_HOME XDG_DATA_HOME
 set +e
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" tests/bin/Release/net48/WRDBGraph.Tests.dll -parallel none -noshadow -xml tests/bin/results.xml
-RC=$?
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" tests/bin/Release/net48/WRDBGraph.Tests.dll -parallel none -noshadow 2>&1 | tee tests/bin/test.log
 set -e
+# The runner's summary line reads "Total: T, Errors: E, Failed: F, Skipped: S, ...".
 python3 - <<'PY'
-import xml.etree.ElementTree as ET
-a = ET.parse('tests/bin/results.xml').getroot().find('assembly')
-print(f"{int(a.get('passed'))} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed")
+import re, sys
+m = re.search(r'Total: (\d+), Errors: (\d+), Failed: (\d+), Skipped: (\d+)', open('tests/bin/test.log').read())
+if not m:
+    print('0 passed, 1 failed'); sys.exit(1)
+t, e, f, s = map(int, m.groups())
+print(f"{t - f - s} passed, {f + e} failed")
+sys.exit(1 if f + e else 0)
 PY
-exit $RC

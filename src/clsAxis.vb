@@ -58,7 +58,7 @@ Friend Class clsAxis
     ''' <summary>
     ''' The extra settings kept in an axis' Tag (defaults if the axis has none yet).
     ''' </summary>
-    Friend Shared Function AxisExtra(ByVal Tag As Object) As Object
+    Friend Shared Function AxisExtra(ByVal Tag As Object) As clsAxisExtra
         If TypeOf Tag Is clsAxisExtra Then Return Tag
         Return New clsAxisExtra
     End Function

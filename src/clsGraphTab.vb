@@ -57,6 +57,7 @@ Friend Class clsGraphTab
     ''' </summary>
     Friend Sub New(ByVal Zed As ZedGraphControl)
         Me.Zed = Zed
+        AddHandler Zed.MouseDownEvent, AddressOf Zed_MouseDownEvent
         With Zed.GraphPane
             .Title.Text = ""
             .XAxis.Title.Text = ""
@@ -98,7 +99,7 @@ Friend Class clsGraphTab
     Friend Sub ResetYAxes()
         With Zed.GraphPane
             For Side As Integer = 0 To 1
-                Dim lst As YAxisList = If(Side = 0, .YAxisList, .Y2AxisList)
+                Dim lst As List(Of Axis) = If(Side = 0, .YAxisList.Cast(Of Axis), .Y2AxisList.Cast(Of Axis)).ToList
                 For i As Integer = 0 To lst.Count - 1
                     Dim Titles As New List(Of String)
                     For Each s As clsSeries In Series
@@ -109,6 +110,7 @@ Friend Class clsGraphTab
                 Next
             Next
         End With
+        ResetTypeAxes()
     End Sub
 
     ''' <summary>
@@ -216,6 +218,7 @@ Friend Class clsGraphTab
             Series.Add(s)
             .AggregationPeriod = AggregationPeriod
         End With
+        ResetYAxes()
         Return True
     End Function
 
@@ -319,20 +322,186 @@ Friend Class clsGraphTab
         AddSeries(Nothing, Curve, Stats, False)
     End Sub
 
+    ''' <summary>
+    ''' Lets the X axis of a profile span its stations again (after series or Plot Versus change).
+    ''' </summary>
     Friend Sub ResetProfileScales()
-        Throw New NotImplementedException("issue E")
+        With Zed.GraphPane.XAxis.Scale
+            .MinAuto = True
+            .MaxAuto = True
+        End With
+        Zed.AxisChange()
     End Sub
 
+    ''' <summary>
+    ''' Starts Excel with a new workbook and writes each series' points to its first worksheet,
+    ''' two columns a series: X (a date on a date axis) headed "X" or "Date/Time", and Y headed by
+    ''' the series label. Missing points stay blank.
+    ''' </summary>
     Friend Sub SendToExcel()
-        Throw New NotImplementedException("issue I")
+        Dim xl As Object = CreateObject("Excel.Application")
+        Dim ws As Object = xl.Workbooks.Add().Worksheets(1)
+        Dim IsDate As Boolean = Zed.GraphPane.XAxis.Type = AxisType.Date
+        Dim Col As Integer = 1
+        For Each s As clsSeries In Series
+            Dim pts As IPointList = s.ZedCurve.Points
+            Dim Values(pts.Count, 1) As Object
+            Values(0, 0) = If(IsDate, "Date/Time", "X")
+            Values(0, 1) = s.ZedCurve.Label.Text
+            For i As Integer = 0 To pts.Count - 1
+                If pts(i).IsMissing Then Continue For
+                Values(i + 1, 0) = If(IsDate, CObj(XDate.XLDateToDateTime(pts(i).X)), pts(i).X)
+                Values(i + 1, 1) = pts(i).Y
+            Next
+            ws.Range(ws.Cells(1, Col), ws.Cells(pts.Count + 1, Col + 1)).Value = Values
+            Col += 2
+        Next
+        xl.Visible = True
     End Sub
 
+    ''' <summary>
+    ''' Moves a series to NewIndex in the list (past the end: last) and redraws the curves in list
+    ''' order: the first series is drawn first (behind), the last on top, i.e. first in the
+    ''' pane's curve list.
+    ''' </summary>
     Friend Sub SetSeriesOrder(ByVal Series As clsSeries, ByVal NewIndex As Integer)
-        Throw New NotImplementedException("issue G")
+        Me.Series.Remove(Series)
+        Me.Series.Insert(Math.Min(NewIndex, Me.Series.Count), Series)
+        With Zed.GraphPane.CurveList
+            For Each s As clsSeries In Me.Series
+                Dim Curves As List(Of CurveItem) = .Where(Function(c) c Is s.ZedCurve OrElse c Is s.ZedCurveMeas).ToList
+                .RemoveAll(Function(c) Curves.Contains(c))
+                .InsertRange(0, Curves)
+            Next
+        End With
     End Sub
 
+#Region " Graph types "
+
+    ''' <summary>
+    ''' Titles the axes that the graph type decides (unless the user titled them) and points the
+    ''' depth axis down; to run after ResetYAxes, whose titles it replaces.
+    ''' </summary>
+    Friend Sub ResetTypeAxes()
+        Dim Data As IEnumerable(Of clsSeries) = Series.Where(Function(s) Not s.IsCalc)
+        Dim PCodes As String = String.Join(", ", Data.Select(Function(s) s.PCode).Distinct)
+        Dim YTitle As String = Nothing
+        Dim XTitle As String = ""
+        Select Case GraphType
+            Case enumGraphType.Profile : XTitle = Choose(ProfileXPlot + 1, "River Mile", "Distance", "Segment Number")
+            Case enumGraphType.Depth : XTitle = PCodes : YTitle = "Depth (m)"
+            Case enumGraphType.Width : XTitle = "Lateral Position (% of Width from Left Edge)"
+            Case enumGraphType.Scatter : XTitle = String.Join(", ", Data.Select(Function(s) CType(s, clsSeriesScatter).PCodeX).Distinct)
+            Case enumGraphType.Histogram : XTitle = PCodes : YTitle = "Count"
+            Case enumGraphType.Probability : XTitle = "Probability of Being Greater"
+            Case enumGraphType.FlowDuration : XTitle = "Percent of Time Exceeded"
+        End Select
+        With Zed.GraphPane
+            If CType(clsAxis.AxisExtra(.XAxis.Tag), clsAxis.clsAxisExtra).AutoTitle Then .XAxis.Title.Text = XTitle
+            If YTitle IsNot Nothing AndAlso CType(clsAxis.AxisExtra(.YAxis.Tag), clsAxis.clsAxisExtra).AutoTitle Then .YAxis.Title.Text = YTitle
+            .YAxis.Scale.IsReverse = (GraphType = enumGraphType.Depth)
+        End With
+    End Sub
+
+#End Region
+
+#Region " Tabs and drawing "
+
+    ''' <summary>
+    ''' Where the first click of an object being drawn fell, in chart fractions.
+    ''' </summary>
+    Private DrawStart As PointF
+
+    ''' <summary>
+    ''' A copy of a tab on a new graph control: the pane (curves, axes, notes, drawings) is cloned
+    ''' and the series and options are copied onto it, each series keeping its cloned curve.
+    ''' </summary>
     Friend Shared Function Clone(ByVal Source As clsGraphTab) As clsGraphTab
-        Throw New NotImplementedException("issue K1")
+        Dim g As New clsGraphTab(New ZedGraphControl)
+        With g
+            .Zed.GraphPane = Source.Zed.GraphPane.Clone
+            ' The pane's clone drops the axes' Tags (clsAxisExtra: limits, fonts, auto titles).
+            Dim SrcAxes As List(Of Axis) = AllAxes(Source.Zed.GraphPane), Axes As List(Of Axis) = AllAxes(.Zed.GraphPane)
+            For i As Integer = 0 To Axes.Count - 1
+                If SrcAxes(i).Tag IsNot Nothing Then Axes(i).Tag = ShallowCopy(SrcAxes(i).Tag)
+            Next
+            .Name = Source.Name
+            .GraphType = Source.GraphType
+            .ProfileXPlot = Source.ProfileXPlot
+            .DrawColor = Source.DrawColor
+            .DrawWidth = Source.DrawWidth
+            .AnimationInfo = ShallowCopy(Source.AnimationInfo)
+            .GraphOptions = ShallowCopy(Source.GraphOptions)
+            .GraphOptions.Zed = .Zed
+            .GraphOptions.ShowPoints = Source.GraphOptions.ShowPoints
+            .GraphOptions.ScrollBars = Source.GraphOptions.ScrollBars
+            .GraphOptions.ZoomOption = .GraphOptions.ZoomOption
+            Dim Curves As CurveList = Source.Zed.GraphPane.CurveList
+            For Each s As clsSeries In Source.Series
+                Dim c As clsSeries = s.Clone
+                GetType(clsSeries).GetField("_Zed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(c, .Zed)
+                c.ZedCurve = .Zed.GraphPane.CurveList(Curves.IndexOf(s.ZedCurve))
+                Dim i As Integer = Curves.IndexOf(s.ZedCurveMeas)
+                c.ZedCurveMeas = If(i >= 0, .Zed.GraphPane.CurveList(i), New LineItem(""))
+                .Series.Add(c)
+            Next
+        End With
+        Return g
     End Function
+
+    Private Shared Function AllAxes(ByVal Pane As GraphPane) As List(Of Axis)
+        Return New Axis() {Pane.XAxis, Pane.X2Axis}.Concat(Pane.YAxisList).Concat(Pane.Y2AxisList).ToList
+    End Function
+
+    Private Shared Function ShallowCopy(ByVal o As Object) As Object
+        Return GetType(Object).GetMethod("MemberwiseClone", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' Once a menu arms drawing (DrawMode), the first left click marks one end or corner and the
+    ''' second places the object in chart fractions, as LoadSettings rebuilds it; zoom then returns.
+    ''' </summary>
+    Private Function Zed_MouseDownEvent(ByVal sender As ZedGraphControl, ByVal e As MouseEventArgs) As Boolean
+        Try
+            If DrawMode = enumDrawMode.None OrElse e.Button <> MouseButtons.Left Then Return False
+            Dim r As RectangleF = Zed.GraphPane.Chart.Rect
+            Dim pt As New PointF((e.X - r.Left) / r.Width, (e.Y - r.Top) / r.Height)
+            If DrawMode = enumDrawMode.FirstPoint Then
+                DrawStart = pt
+                DrawMode = enumDrawMode.SecondPoint
+                Return True
+            End If
+            Dim X1 As Double = DrawStart.X, Y1 As Double = DrawStart.Y, X2 As Double = pt.X, Y2 As Double = pt.Y
+            Dim Obj As GraphObj = Nothing
+            Select Case DrawType
+                Case enumDrawType.Arrow, enumDrawType.Line
+                    Obj = If(DrawType = enumDrawType.Arrow, New ArrowObj(DrawColor, Math.Max(12, DrawWidth * 4), X1, Y1, X2, Y2), New LineObj(DrawColor, X1, Y1, X2, Y2))
+                    CType(Obj, LineObj).Line.Width = DrawWidth
+                Case enumDrawType.Box, enumDrawType.Ellipse
+                    ' Kept from the top left corner, so the saved X2 - X1 and Y2 - Y1 are positive.
+                    Dim Left As Double = Math.Min(X1, X2), Top As Double = Math.Min(Y1, Y2), W As Double = Math.Abs(X2 - X1), H As Double = Math.Abs(Y2 - Y1)
+                    Obj = If(DrawType = enumDrawType.Box, New BoxObj(Left, Top, W, H, DrawColor, Color.Transparent), New EllipseObj(Left, Top, W, H, DrawColor, Color.Transparent))
+                    CType(Obj, BoxObj).Border.Width = DrawWidth
+                Case enumDrawType.Textbox
+                    ' As when loaded, the text is centred (between the clicks) in the default font.
+                    Dim Text As String = InputBox("Enter the text (\n starts a new line):", "Text Box")
+                    If Text <> "" Then Obj = New TextObj(Text.Replace("\n", vbCrLf), (X1 + X2) / 2, (Y1 + Y2) / 2, CoordType.ChartFraction, AlignH.Center, AlignV.Center)
+            End Select
+            If Obj IsNot Nothing Then
+                Obj.Location.CoordinateFrame = CoordType.ChartFraction
+                Zed.GraphPane.GraphObjList.Add(Obj)
+            End If
+            DrawMode = enumDrawMode.None
+            Zed.Cursor = Cursors.Default
+            Zed.IsEnableZoom = True
+            GraphOptions.ZoomOption = GraphOptions.ZoomOption
+            Zed.Refresh()
+        Catch ex As Exception
+            ErrorMsg("", ex)
+        End Try
+        Return True
+    End Function
+
+#End Region
 
 End Class

@@ -468,7 +468,8 @@ Imports WRDB.Data
             ' Table.NumNonDetect
             ' Table.NumExceed
 
-            ' Reset value everytime this is called
+            ' Reset value everytime this is called (a calculated series has no table)
+            If Table Is Nothing Then Exit Sub
             Table.NumNonCalc = 0
             Table.NumNonDetect = 0
             Table.NumExceed = 0

@@ -67,7 +67,8 @@ Friend Class clsSeriesTimeSeries
     ''' </summary>
     Private Function ReadPoints() As List(Of KeyValuePair(Of Date, Double))
         Dim MinDate, MaxDate As Date
-        GetMinMaxDate(MinDate, MaxDate)
+        ' A model's (BMD) window is one of its times, a snapshot; a time series shows all its times.
+        If TimeWindow <> modGraph.enumTimeWindow.BMD Then GetMinMaxDate(MinDate, MaxDate)
         Dim Values As New List(Of Object) From {If(StationID, ""), If(PCode, "")}
         Dim Sql As String = "SELECT Dta.Date_Time, Dta.Result, Dta.RCode FROM " & Table.WRDBProject.DB.AddBrackets(Table.TableName) & " Dta WHERE Dta.Station_ID=@p0 AND Dta.PCode=@p1"
         If MinDate <> MaxDate Then

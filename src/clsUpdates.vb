@@ -112,7 +112,7 @@ Public Class clsUpdates
                                 Case 4
                                     dVersionNumber = New Version(CInt(splitVer(0)), CInt(splitVer(1)), CInt(splitVer(2)), CInt(splitVer(3)))
                                 Case Else
-                                    dVersionNumber = New Version(CStr(0)) '(bad version number)
+                                    dVersionNumber = New Version(0, 0) '(bad version number)
                             End Select
 
                             If dVersionNumber.CompareTo(dVersionLatest) > 0 And dVersionNumber.ToString(2) = dVersionCurrent.ToString(2) Then

@@ -336,8 +336,9 @@ Partial Public Class frmGraph
 
                             ' In expert mode only the first image prompts for a name. Later images
                             ' go straight to the remembered directory as JPEG, overwriting files
-                            ' of the same name.
-                            If ExpertMode And i <> ActiveFirstTab Then
+                            ' of the same name. LayoutTileCount counts the images, as i has
+                            ' already moved past this page.
+                            If ExpertMode And LayoutTileCount > 1 Then
                                 ' Save each image without prompting
 
                                 Try

@@ -69,9 +69,8 @@ Partial Public Class frmGraph
                         DataFile = Path.GetDirectoryName(tbl.DataSource)
 
                     Case clsTable.enumTableType.Folder
-                        ' No separator is inserted here, so DataSource must already end with a
-                        ' path separator.
-                        DataFile = tbl.DataSource & tbl.TableFile
+                        ' DataSource is the folder and TableFile the file in it.
+                        DataFile = Path.Combine(tbl.DataSource, tbl.TableFile)
 
                     Case clsTable.enumTableType.DatabaseFile
                         DataFile = tbl.DataSource

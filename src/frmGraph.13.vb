@@ -266,7 +266,7 @@ Partial Public Class frmGraph
     Dim Asm As System.Reflection.Assembly = System.Reflection.Assembly.LoadFrom(DLLFile)
     Dim Args As Object() = New Object() _
    {"", True}
-    Dim GISForm As Form = CType( _
+    GISForm = CType( _
                         Asm.CreateInstance("WRDB.GIS.frmGIS", True, Reflection.BindingFlags.CreateInstance, Nothing, Args, Nothing, Nothing), _
                         Form)
     GISForm.Show(Me)

@@ -166,7 +166,7 @@ Partial Public Class frmGraph
 
     ''' <summary>
     ''' A file that fails to open stops the rest of the drop, but tables already added stay open. A
-    ''' .graph file is loaded only if PromptSave returns True.
+    ''' .graph file is loaded, as the current file, only if PromptSave returns True.
     ''' </summary>
     Private Sub frmGraph_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         Dim astrNames As String() = e.Data.GetData(Windows.Forms.DataFormats.FileDrop)
@@ -174,7 +174,7 @@ Partial Public Class frmGraph
         For Each filename As String In astrNames
             Select Case IO.Path.GetExtension(filename).ToUpper
                 Case ".GRAPH"
-                    If PromptSave() Then LoadSettings(filename, False, False, Nothing)
+                    If PromptSave() Then GroupFileName = filename : LoadSettings(filename, False, False, Nothing) : ResetTitleBar() : mru.AddFile(filename)
                 Case ".BMD"
                     Dim tblNew As New clsTable
                     If Not tblNew.CreateBMDTable(filename, "") Then Exit For

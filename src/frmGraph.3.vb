@@ -57,8 +57,8 @@ Partial Public Class frmGraph
                     ' The extension is upper-cased so the match ignores case.
                     Select Case Path.GetExtension(LoadFile.ToUpper)
                         Case ".GRAPH"
-                            LoadSettings(LoadFile, False, VerifyTables, Nothing)
                             GroupFileName = LoadFile
+                            LoadSettings(LoadFile, False, VerifyTables, Nothing)
                             ResetTitleBar()
                         Case ".BMD"
                             Dim Table As New clsTable(LoadFile, ExpertMode)
@@ -226,7 +226,7 @@ Partial Public Class frmGraph
                     .Zed.AxisChange()
                     .Zed.Refresh()
                     If .Series.Count = 1 Then
-                        ActiveGraphTab.ZoomExtents(Nothing, Nothing)
+                        .ZoomExtents(Nothing, Nothing)
                     End If
                 End With
             Next

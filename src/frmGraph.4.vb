@@ -120,8 +120,9 @@ Partial Public Class frmGraph
             ' Margins are in hundredths of an inch measured from the paper edge, but drawing
             ' starts at the printable-area corner, so that offset is removed and the cell offset
             ' in inches is scaled by 100. Example: margin 100, PrintableArea.X 25, XOffset 5.25
-            ' gives 600.
-            g.DrawImage(img, New Point(ps.Margins.Left - ps.PrintableArea.X + (XOffset * 100), ps.Margins.Top - ps.PrintableArea.Y + (YOffset * 100)))
+            ' gives 600. The image is drawn into the cell's size (hundredths of an inch too), as Mono
+            ' draws an image placed at a point one printer pixel per hundredth, ignoring its dpi.
+            g.DrawImage(img, New RectangleF(ps.Margins.Left - ps.PrintableArea.X + (XOffset * 100), ps.Margins.Top - ps.PrintableArea.Y + (YOffset * 100), PrintWidth * 100, PrintHeight * 100))
             img.Dispose()
             img = Nothing
             .GraphOptions.FontScaleFactor = TempScaleFactor
@@ -173,13 +174,14 @@ Partial Public Class frmGraph
 
             Dim frm As frmLayout
             ' The layout dialog is skipped once the user has hidden it. Cancelling it cancels
-            ' printing.
+            ' printing; the layout chosen becomes the active one.
             If GetSetting(REGAPP, "InfoMsgHidden", "Page Setup", "False") = False Then
                 frm = New frmLayout()
                 frm.DefaultLayoutName = ActiveLayoutName
                 frm.chkHide.Visible = True
                 frm.btnClose.Text = "Print"
                 If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                ActiveLayoutName = frm.DefaultLayoutName
                 frm.Dispose()
                 frm = Nothing
             End If
@@ -196,9 +198,11 @@ Partial Public Class frmGraph
                 .FromPage = 1
                 If Layout.AutoAssign = True Then
                     ' In auto-assign mode, pages are graph tabs, counted as one fewer than
-                    ' TabCount.
+                    ' TabCount. The current tab is asked for as the range of that one tab, as
+                    ' Mono's PrinterSettings refuses PrintRange.CurrentPage.
                     .ToPage = GraphForm.TabGraph.TabCount - 1
-                    .PrintRange = IIf(ApplyToAllTabs, System.Drawing.Printing.PrintRange.AllPages, System.Drawing.Printing.PrintRange.CurrentPage)
+                    If Not ApplyToAllTabs Then .FromPage = TabGraph.SelectedIndex + 1 : .ToPage = .FromPage
+                    .PrintRange = IIf(ApplyToAllTabs, System.Drawing.Printing.PrintRange.AllPages, System.Drawing.Printing.PrintRange.SomePages)
                 Else
                     .ToPage = Layout.PageContents.Count
                     .PrintRange = IIf(.ToPage > 1, System.Drawing.Printing.PrintRange.AllPages, System.Drawing.Printing.PrintRange.CurrentPage)
@@ -241,7 +245,7 @@ Partial Public Class frmGraph
         Dim frm As New frmLayout()
         frm.DefaultLayoutName = ActiveLayoutName
         frm.chkHide.Visible = False
-        frm.ShowDialog(Me)
+        If frm.ShowDialog(Me) = DialogResult.OK Then ActiveLayoutName = frm.DefaultLayoutName
         frm.Dispose()
     End Sub
 
@@ -427,9 +431,9 @@ Partial Public Class frmGraph
             Next
 
             With clsAxis.AxisExtra(gt.Zed.GraphPane.XAxis.Tag)
-                ' Choose is one-based, so mode 0 gives "River Mile" and 1 gives "Segment Number".
+                ' Choose is one-based, so mode 0 gives "River Mile", 1 "Distance" and 2 "Segment Number".
                 ' A title the user set is kept.
-                If .AutoTitle Then gt.Zed.GraphPane.XAxis.Title.Text = Choose(gt.ProfileXPlot + 1, "River Mile", "Segment Number")
+                If .AutoTitle Then gt.Zed.GraphPane.XAxis.Title.Text = Choose(gt.ProfileXPlot + 1, "River Mile", "Distance", "Segment Number")
             End With
 
             ResetAnimationLimits()

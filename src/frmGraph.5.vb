@@ -115,8 +115,9 @@ Partial Public Class frmGraph
             If e.ClickedItem Is mnuViewCopy Then
                 Control.Copy(False)
             ElseIf e.ClickedItem Is mnuViewRefresh Then
-                ' Refreshes every tab except the last one. An _IsLoadCancelled flag stops the
-                ' loop.
+                ' Refreshes every tab except the last one. The flag is cleared first, as LoadSettings
+                ' does, so a cancel left by a cancelled close does not stop the loop.
+                _IsLoadCancelled = False
                 For i As Integer = 0 To TabGraph.TabCount - 2
                     WriteProgress(Me, i, TabGraph.TabCount - 2, "Refreshing graphs...")
                     ActiveGraphTab(i).Refresh()
@@ -307,10 +308,10 @@ Partial Public Class frmGraph
                     Application.DoEvents()
                     If VideoStream Is Nothing Then
                         Try
-                            ' Speed 1 to 5 picks 2.4, 3, 4.8, 8 or 12 frames per second; for
-                            ' example, speed 3 gives 4.8.
+                            ' Speed 1 to 7 picks 2.4, 3, 4.8, 8, 12, 24 or 48 frames per second (the
+                            ' turbo speeds step 2 and 4 times a tick); for example, speed 3 gives 4.8.
                             Dim Frames As Double = CDbl(Choose(ActiveGraphTab.AnimationInfo.Speed,
-                              2.4, 3, 4.8, 8, 12))
+                              2.4, 3, 4.8, 8, 12, 24, 48))
                             ' The first image both creates the stream and becomes its first frame.
                             ' Later images are appended by AddFrame.
                             VideoStream = Manager.AddVideoStream(False, Frames, CType(ActiveGraphTab.Zed.GetImage, Drawing.Bitmap))

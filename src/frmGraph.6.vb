@@ -128,11 +128,11 @@ Partial Public Class frmGraph
                                     lTimes = t.dsBMD2.NumMoments : Exit For
                             End Select
                         Next
-                        ' The track range is split evenly across the times in the first BMD or
-                        ' BMD2 table found. For example, a range of 1000 with 50 times gives
-                        ' SmallChange 20 and LargeChange 200. If no such table is open, lTimes
+                        ' The track range is split evenly into the steps between the times in the
+                        ' first BMD or BMD2 table found. For example, a range of 1000 with 51 times
+                        ' gives SmallChange 20 and LargeChange 200. If no such table is open, lTimes
                         ' stays 1 and one step covers the whole range.
-                        .SmallChange = CInt(Math.Min(Integer.MaxValue, (.Maximum - .Minimum) / lTimes))
+                        .SmallChange = CInt(Math.Min(Integer.MaxValue, (.Maximum - .Minimum) / Math.Max(1, lTimes - 1)))
                         ' Math.Min caps the value before CInt, so ten times a large SmallChange
                         ' cannot overflow Integer.
                         .LargeChange = CInt(Math.Min(Integer.MaxValue, .SmallChange * 10.0))

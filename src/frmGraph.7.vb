@@ -97,6 +97,7 @@ Partial Public Class frmGraph
             ' ApplyToAll is read on both branches.
             ApplyToAllTabs = CBool(ini.GetKeyText("Graphs", "ApplyToAll", CStr(ApplyToAllTabs)))
             mnuTabGraphApplyAll.Checked = ApplyToAllTabs
+            mnuTabApplyAll.Checked = ApplyToAllTabs
             NumTables = CInt(ini.GetKeyText("Tables", "NumTables", CStr(0)))
             ' Both the format-only path and a template with no tables use this branch, so no
             ' tables or series are opened.
@@ -915,10 +916,11 @@ Partial Public Class frmGraph
                     mnuToolsManage.PerformClick()
                 End If
                 ' The workspace counts as modified when any table was opened under a key different
-                ' from the one saved, for example after it was relocated.
+                ' from the one saved, for example after it was relocated. A table of no project is
+                ' keyed by its name alone, so the tab that leads its value is not compared.
                 _IsModified = False
                 For Each kvp As KeyValuePair(Of String, String) In dictInitTables
-                    If kvp.Key <> kvp.Value Then
+                    If kvp.Key <> kvp.Value.TrimStart(CChar(vbTab)) Then
                         _IsModified = True
                         Exit For
                     End If
@@ -952,6 +954,216 @@ Partial Public Class frmGraph
             End If
             If Not FormatOnly Then WriteProgress(Me)
             LoadingSettings = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Writes the .Graph settings file that LoadSettings reads. With FormatOnly only the formatting
+    ''' of the selected graph is written (what a format-only load applies, as from Default.graph or
+    ''' a template without tables); otherwise layouts, tables and every graph tab with its series,
+    ''' axes and drawn objects. NewFromTemplate changes nothing: any saved file serves as a template.
+    ''' Data paths are also written relative to the file's folder (RelativePath).
+    ''' </summary>
+    Friend Sub SaveSettings(ByVal FileName As String, ByVal FormatOnly As Boolean, ByVal NewFromTemplate As Boolean)
+        Try
+            ' Started empty, so sections of tabs or tables removed since an earlier save do not stay.
+            Dim ini As New clsIniFile("", True)
+            Dim Put As Action(Of String, String, Object) = Sub(s, k, v) ini.SetKeyText(s, k, v, "alwayscreate")
+            Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
+            Dim sec As String, i, j As Integer
+            Dim Tabs As New List(Of clsGraphTab)
+            If FormatOnly Then
+                Tabs.Add(ActiveGraphTab)
+            Else
+                For i = 0 To TabGraph.TabCount - 2
+                    Tabs.Add(ActiveGraphTab(i))
+                Next
+                Put("Layouts", "ActiveLayoutName", ActiveLayoutName)
+                Put("Layouts", "NumLayouts", Layouts.Count)
+                i = 0
+                For Each kvp As KeyValuePair(Of String, clsLayout) In Layouts
+                    sec = "Layout" & i
+                    i += 1
+                    Put(sec, "Name", kvp.Key)
+                    With kvp.Value
+                        Put(sec, "NumRows", .NumRows)
+                        Put(sec, "NumCols", .NumCols)
+                        Put(sec, "AutoAssign", .AutoAssign)
+                        Put(sec, "Landscape", .Landscape)
+                        Put(sec, "Margin_Left", .Margins.Left)
+                        Put(sec, "Margin_Right", .Margins.Right)
+                        Put(sec, "Margin_Top", .Margins.Top)
+                        Put(sec, "Margin_Bottom", .Margins.Bottom)
+                        Put(sec, "Margin_RowCol", .RowColMargin)
+                        Put(sec, "DrawBorders", .DrawBorders)
+                        Put(sec, "NumPages", .PageContents.Count)
+                        For p As Integer = 0 To .PageContents.Count - 1
+                            For iRow As Integer = 0 To 2
+                                For iCol As Integer = 0 To 1
+                                    Put(sec, String.Format("Page{0}_Pane_C{1}R{2}", p, iCol, iRow), .PageContents(p)(iCol, iRow))
+                                Next
+                            Next
+                        Next
+                    End With
+                Next
+                Put("Tables", "NumTables", OpenTables.Count)
+                For i = 0 To OpenTables.Count - 1
+                    sec = "Table" & i
+                    With OpenTables(i)
+                        Put(sec, "TableType", CInt(.TableType))
+                        ' DataSource (file or folder) relative to the folder of the file written, for
+                        ' clsTable to find data moved with it; "." leads, so that folder is not "".
+                        Dim RelPath As String = ""
+                        If Not String.IsNullOrEmpty(.DataSource) AndAlso Path.IsPathRooted(.DataSource) Then
+                            Dim Target As String = Path.GetFullPath(.DataSource).TrimEnd(Path.DirectorySeparatorChar)
+                            If Directory.Exists(Target) Then Target &= Path.DirectorySeparatorChar
+                            Dim uriRel As Uri = New Uri(Path.GetFullPath(FileName)).MakeRelativeUri(New Uri(Target))
+                            If Not uriRel.IsAbsoluteUri Then RelPath = ("." & Path.DirectorySeparatorChar & Uri.UnescapeDataString(uriRel.ToString).Replace("/", Path.DirectorySeparatorChar)).TrimEnd(Path.DirectorySeparatorChar)
+                        End If
+                        Put(sec, "RelativePath", RelPath)
+                        Put(sec, "DataSource", .DataSource)
+                        Put(sec, "TableName", .TableName)
+                        Put(sec, "TableFile", .TableFile)
+                        Put(sec, "SqlString", .SqlString)
+                        Put(sec, "ResultCheckSum", .ResultCheckSum.ToString(inv))
+                        Put(sec, "ProjectName", .ProjectName)
+                        If .TableType = clsTable.enumTableType.Calibration Then .Calibration.SaveSettings(ini, sec)
+                    End With
+                Next
+            End If
+            Put("Graphs", "ApplyToAll", ApplyToAllTabs)
+            Put("Graphs", "NumGraphs", Tabs.Count)
+            For i = 0 To Tabs.Count - 1
+                sec = "Graph" & i
+                With Tabs(i)
+                    Put(sec, "Name", .Name)
+                    Put(sec, "GraphType", CInt(.GraphType))
+                    Put(sec, "ShowPointValues", .Zed.IsShowPointValues)
+                    Put(sec, "ProfileXPlot", CInt(.ProfileXPlot))
+                    Put(sec, "TimeStep", .AnimationInfo.TimeStep)
+                    Put(sec, "AnimToolbar", .AnimationInfo.ToolbarVisible)
+                    Put(sec, "AnimSpeed", .AnimationInfo.Speed)
+                    With .GraphOptions
+                        Put(sec, "Title", If(.AutoGraphTitle, "", .GraphTitle))
+                        Put(sec, "AutoTitle", .AutoGraphTitle)
+                        SaveFont(.TitleFont, ini, sec, "Title")
+                        Put(sec, "UseFontScaleFactor", .UseFontScaleFactor)
+                        Put(sec, "LegendPosition", CInt(.LegendPos))
+                        Put(sec, "LegendReversed", .LegendReversed)
+                        Put(sec, "LegendVisible", .LegendVisible)
+                        Put(sec, "LegendBorder", .LegendBorder)
+                        SaveFont(.LegendFont, ini, sec, "Legend")
+                        ' An ini value is one line; the note shows "\n" as a line break.
+                        Put(sec, "Notes", .NoteText.Replace(vbCrLf, "\n"))
+                        Put(sec, "NoteVisible", .NoteVisible)
+                        Put(sec, "NotePosition", CInt(.NotePosition))
+                        Put(sec, "NoteAlignment", CInt(.NoteAlignment))
+                        Put(sec, "NoteBorder", .NoteBorder)
+                        SaveFont(.NoteFont, ini, sec, "Note")
+                        Put(sec, "BackgroundColor", .FillColor.Name)
+                        Put(sec, "ZoomOption", CInt(.ZoomOption))
+                        Put(sec, "ScrollBars", .ScrollBars)
+                        Put(sec, "ShowPoints", .ShowPoints)
+                        Put(sec, "LineType", CInt(.LineType))
+                        Put(sec, "LineWidth", .LineWidth)
+                        Put(sec, "SymbolSize", .SymbolSize)
+                        Put(sec, "SymbolFill", .SymbolFill)
+                    End With
+                    Put(sec, "NumSeries", .Series.Count)
+                    For j = 0 To .Series.Count - 1
+                        sec = "Graph" & i & "-Series" & j
+                        Dim s As clsSeries = .Series(j)
+                        With s
+                            Put(sec, "SmoothCurve", .SmoothCurve)
+                            Put(sec, "LineColor", .LineColor.Name)
+                            Put(sec, "LineType", CInt(.LineType))
+                            Put(sec, "LineWidth", .LineWidth)
+                            Put(sec, "SymbolFill", .SymbolFill)
+                            Put(sec, "SymbolType", CInt(.SymbolType))
+                            Put(sec, "SymbolBorderColor", .SymbolBorderColor.Name)
+                            Put(sec, "SymbolFillColor", .SymbolFillColor.Name)
+                            Put(sec, "SymbolSize", .SymbolSize)
+                            If FormatOnly Then Continue For
+                            Put(sec, "StationID", .StationID)
+                            Put(sec, "PCode", .PCode)
+                            Put(sec, "DateTime", .DateTime)
+                            Put(sec, "TimeWindow", CInt(.TimeWindow))
+                            Put(sec, "AggregationPeriod", CInt(.AggregationPeriod))
+                            Put(sec, "StationList", .StationList)
+                            Put(sec, "PCodeList", .PCodeList)
+                            Put(sec, "DateList", .DateList)
+                            Put(sec, "IsCalc", .IsCalc)
+                            Put(sec, "YAxis", CInt(.YAxis))
+                            Put(sec, "YAxisIndex", CInt(.YAxisIndex))
+                            Put(sec, "StatsText", .StatsText.Replace(vbCrLf, "\n"))
+                            Put(sec, "StatsPosition", CInt(.StatsPosition))
+                            Put(sec, "StatsAlignment", CInt(.StatsAlignment))
+                            Put(sec, "StatsVisible", .StatsVisible)
+                            Put(sec, "StatsBorder", .StatsBorder)
+                            SaveFont(.StatsFont, ini, sec, "Stats")
+                            If TypeOf s Is clsSeriesLongProfile Then Put(sec, "ProfXPlot", CInt(CType(s, clsSeriesLongProfile).ProfXPlot))
+                            If TypeOf s Is clsSeriesProbability Then Put(sec, "ProbOption", CInt(CType(s, clsSeriesProbability).ProbOption))
+                            If TypeOf s Is clsSeriesScatter Then
+                                Put(sec, "StationIDX", CType(s, clsSeriesScatter).StationIDX)
+                                Put(sec, "PCodeX", CType(s, clsSeriesScatter).PCodeX)
+                                Put(sec, "PCodeListX", CType(s, clsSeriesScatter).PCodeListX)
+                            End If
+                            Put(sec, "Label", .Label)
+                            Put(sec, "AutoLabel", .AutoLabel)
+                            Put(sec, "XAxis", CInt(.XAxis))
+                            Put(sec, "Visible", .Visible)
+                            If .IsCalc Then
+                                ' Val reads them back, so the numbers are written with "." decimals.
+                                Dim Points As IPointList = .ZedCurve.Points
+                                Dim X(Points.Count - 1), Y(Points.Count - 1) As String
+                                For k As Integer = 0 To Points.Count - 1
+                                    X(k) = Points(k).X.ToString("R", inv)
+                                    Y(k) = Points(k).Y.ToString("R", inv)
+                                Next
+                                Put(sec, "CalcPointsX", String.Join(",", X))
+                                Put(sec, "CalcPointsY", String.Join(",", Y))
+                            ElseIf .Table IsNot Nothing Then
+                                Put(sec, "ProjectName", .Table.ProjectName)
+                                Put(sec, "TableName", .Table.TableName)
+                            End If
+                        End With
+                    Next
+                    For j = 1 To 2
+                        SaveAxis(New clsAxis(.Zed, Choose(j, clsAxis.enumAxis.XAxis, clsAxis.enumAxis.X2Axis), 0, .GraphOptions.FontScaleFactor), ini, String.Format("Graph{0}-XAxis{1}", i, j))
+                        For k As Integer = 0 To 4
+                            SaveAxis(New clsAxis(.Zed, Choose(j, clsAxis.enumAxis.YAxis, clsAxis.enumAxis.Y2Axis), k, .GraphOptions.FontScaleFactor), ini, String.Format("Graph{0}-YAxis{1}_{2}", i, j, k))
+                        Next
+                    Next
+                    If FormatOnly Then Continue For
+                    ' The user's drawings are the untagged objects; notes and stats carry a Tag.
+                    Dim Objs As List(Of GraphObj) = .Zed.GraphPane.GraphObjList.Where(Function(o) o.Tag Is Nothing AndAlso (TypeOf o Is LineObj OrElse TypeOf o Is BoxObj OrElse TypeOf o Is TextObj)).ToList
+                    Put("Graph" & i, "NumGraphObjects", Objs.Count)
+                    For j = 0 To Objs.Count - 1
+                        sec = "Graph" & i & "-GraphObj" & j
+                        Dim o As GraphObj = Objs(j)
+                        Put(sec, "X1", o.Location.X1)
+                        Put(sec, "Y1", o.Location.Y1)
+                        Put(sec, "X2", o.Location.X2)
+                        Put(sec, "Y2", o.Location.Y2)
+                        If TypeOf o Is LineObj Then
+                            Put(sec, "Type", If(TypeOf o Is ArrowObj, "ARROW", "LINE"))
+                            Put(sec, "Color", CType(o, LineObj).Line.Color.ToArgb)
+                            Put(sec, "Width", CType(o, LineObj).Line.Width)
+                        ElseIf TypeOf o Is BoxObj Then
+                            Put(sec, "Type", If(TypeOf o Is EllipseObj, "ELLIPSE", "BOX"))
+                            Put(sec, "Color", CType(o, BoxObj).Border.Color.ToArgb)
+                            Put(sec, "Width", CType(o, BoxObj).Border.Width)
+                        Else
+                            Put(sec, "Type", "TEXTBOX")
+                            Put(sec, "Text", CType(o, TextObj).Text.Replace(vbCrLf, "\n"))
+                        End If
+                    Next
+                End With
+            Next
+            ini.Save(FileName)
+            If Not FormatOnly Then _IsModified = False
+        Catch ex As Exception
+            ErrorMsg("An error occurred while trying to write the .Graph file.", ex)
         End Try
     End Sub
 

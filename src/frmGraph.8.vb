@@ -58,7 +58,7 @@ Partial Class frmGraph
             ini.SetKeyText(Section, "Max", .Max, 100)
             ini.SetKeyText(Section, "GridLines", .GridLines, True)
             ini.SetKeyText(Section, "GridLinesMinor", .GridLinesMinor, True)
-            ini.SetKeyText(Section, "AutoTitle", .AutoTitle, True)
+            ini.SetKeyText(Section, "MagAuto", .MagAuto, "alwayscreate")
 
             ini.SetKeyText(Section, "MinLimit", .MinLimit, "alwayscreate")
             ini.SetKeyText(Section, "MaxLimit", .MaxLimit, "alwayscreate")
@@ -484,7 +484,7 @@ Partial Class frmGraph
                     mnuViewAnimate.Checked = False
                 ElseIf e.ClickedItem Is tbAnimPlay Then
                     AnimTimer.Enabled = Not tbAnimPlay.Checked
-                    mnuViewAnimate.Checked = tbAnimPlay.Checked
+                    mnuViewAnimate.Checked = Not tbAnimPlay.Checked
                 ElseIf e.ClickedItem Is tbAnimAvi Then
                     mnuFileMovie.PerformClick()
                 ElseIf e.ClickedItem Is tbAnimClose Then
@@ -501,11 +501,21 @@ Partial Class frmGraph
         End Try
 
     End Sub
+    ''' <summary>
+    ''' True if a series of the tab comes from a table whose dates the animation steps through (model
+    ''' output, WRDB project, database file or calibration: those ResetAnimationLimits reads); if the
+    ''' tab has series but none of these, says so.
+    ''' </summary>
     Private Function CheckAnimationBMDSeries() As Boolean
 
         Try
 
-            Return True
+            Dim Types As clsTable.enumTableType() = {clsTable.enumTableType.BMD, clsTable.enumTableType.BMD2, clsTable.enumTableType.WRDB4, clsTable.enumTableType.WRDB5,
+                clsTable.enumTableType.WRDB6, clsTable.enumTableType.DatabaseFile, clsTable.enumTableType.Calibration}
+            If ActiveGraphTab() Is Nothing Then Return False
+            If ActiveGraphTab.Series.Any(Function(s) Not s.IsCalc AndAlso Types.Contains(s.Table.TableType)) Then Return True
+            If ActiveGraphTab.Series.Count > 0 Then WarningMsg("Only series from model output (BMD) files, WRDB projects, database files or calibrations can be animated.")
+            Return False
 
         Catch ex As Exception
             ErrorMsg("", ex)

@@ -77,8 +77,9 @@ Partial Public Class frmGraph
                     ' The slider position is a fraction of its range, scaled to a count of
                     ' TimeStep intervals between MinDate and MaxDate. For example, range 0-100,
                     ' Value 50, a span of 1440 minutes and TimeStep 60 give 0.5 * 1440 / 60 = 12
-                    ' steps, or MinDate plus 720 minutes.
-                    Dim SecondsIncrement As Integer = CInt(trkAnim.Value / (trkAnim.Maximum - trkAnim.Minimum) * .MaxDate.Subtract(.MinDate).TotalMinutes / .TimeStep)
+                    ' steps, or MinDate plus 720 minutes. A TimeStep of 0 (a BMD window's, or a
+                    ' window or model step under a minute) counts as 1.
+                    Dim SecondsIncrement As Integer = CInt(trkAnim.Value / (trkAnim.Maximum - trkAnim.Minimum) * .MaxDate.Subtract(.MinDate).TotalMinutes / Math.Max(1, .TimeStep))
                     If .TimeWindow = enumTimeWindow.BMD Then
                         ' For BMD windows the slider indexes the stored times of the first BMD or
                         ' BMD2 table found instead, so the slider maximum lands on the last time

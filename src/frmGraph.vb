@@ -91,12 +91,18 @@ Partial Public Class frmGraph
         Return OpenTables.FirstOrDefault(Function(t) t.TableType = clsTable.enumTableType.Calibration AndAlso t.Calibration.Name = Name)
     End Function
 
-    Friend Sub SaveSettings(ByVal FileName As String, ByVal FormatOnly As Boolean, ByVal NewFromTemplate As Boolean)
-        Throw New NotImplementedException("issue F")
-    End Sub
-
+    ''' <summary>
+    ''' Looks for a newer setup file of the program at the update location set in the options (a folder or web address)
+    ''' and offers it; when it is taken, the form closes and ShutdownCommandline runs the install script.
+    ''' </summary>
     Friend Function UpdatesInstalled(ByVal ShowIsUpdatedMsg As Boolean) As Boolean
-        Throw New NotImplementedException("issue M")
+        Const WebSite As String = "http://www.vendor.example"
+        Dim Updates As New clsUpdates(My.Application.Info.AssemblyName, WebSite)
+        AddHandler Updates.Progress, Sub(Value, MaxValue, Text) WriteProgress(Me, CInt(Value), CInt(MaxValue), Text)
+        AddHandler Updates.ProgressComplete, Sub() WriteProgress(Me)
+        If Not Updates.UpdatesInstalled(GetSetting(REGAPP, "General", "UpdateLocation", WebSite), ShowIsUpdatedMsg, ShutdownCommandline) Then Return False
+        Close()
+        Return True
     End Function
 
 #End Region

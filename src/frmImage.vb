@@ -26,6 +26,16 @@ Public Class frmImage
         chkResize.Checked = CBool(GetSetting(REGAPP, "SendToImage", "Resize", CStr(False)))
         txtResolution.Text = GetSetting(REGAPP, "SendToImage", "Resolution", txtResolution.Text)
         cboFormat.SelectedIndex = CInt(GetSetting(REGAPP, "SendToImage", "Format", "0"))
+        chkResize_CheckedChanged(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The resolution and size count only for a resized image.
+    ''' </summary>
+    Private Sub chkResize_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkResize.CheckedChanged
+        For Each ctl As Control In New Control() {txtResolution, txtWidth, txtHeight}
+            ctl.Enabled = chkResize.Checked
+        Next
     End Sub
 
 End Class

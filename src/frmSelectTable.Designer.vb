@@ -22,6 +22,7 @@ Partial Class frmSelectTable
     Private Sub InitializeComponent()
         Me.lblFile = New System.Windows.Forms.Label()
         Me.txtFile = New System.Windows.Forms.TextBox()
+        Me.btnBrowse = New System.Windows.Forms.Button()
         Me.lblTables = New System.Windows.Forms.Label()
         Me.lstTables = New System.Windows.Forms.ListBox()
         Me.btnOK = New System.Windows.Forms.Button()
@@ -42,8 +43,17 @@ Partial Class frmSelectTable
         Me.txtFile.Location = New System.Drawing.Point(12, 32)
         Me.txtFile.Name = "txtFile"
         Me.txtFile.ReadOnly = True
-        Me.txtFile.Size = New System.Drawing.Size(376, 23)
+        Me.txtFile.Size = New System.Drawing.Size(340, 23)
         Me.txtFile.TabIndex = 1
+        '
+        'btnBrowse
+        '
+        Me.btnBrowse.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnBrowse.Location = New System.Drawing.Point(358, 31)
+        Me.btnBrowse.Name = "btnBrowse"
+        Me.btnBrowse.Size = New System.Drawing.Size(30, 25)
+        Me.btnBrowse.TabIndex = 6
+        Me.btnBrowse.Text = "..."
         '
         'lblTables
         '
@@ -66,7 +76,6 @@ Partial Class frmSelectTable
         'btnOK
         '
         Me.btnOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.Location = New System.Drawing.Point(220, 283)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(80, 27)
@@ -94,6 +103,7 @@ Partial Class frmSelectTable
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.lstTables)
         Me.Controls.Add(Me.lblTables)
+        Me.Controls.Add(Me.btnBrowse)
         Me.Controls.Add(Me.txtFile)
         Me.Controls.Add(Me.lblFile)
         Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -110,6 +120,7 @@ Partial Class frmSelectTable
     End Sub
     Friend WithEvents lblFile As System.Windows.Forms.Label
     Friend WithEvents txtFile As System.Windows.Forms.TextBox
+    Friend WithEvents btnBrowse As System.Windows.Forms.Button
     Friend WithEvents lblTables As System.Windows.Forms.Label
     Friend WithEvents lstTables As System.Windows.Forms.ListBox
     Friend WithEvents btnOK As System.Windows.Forms.Button

@@ -54,9 +54,9 @@ Partial Public Class frmSeries
                         Cursor = Cursors.WaitCursor
                         WriteProgress(GraphForm, "Loading {0}...", OFD.SafeFileNames(j))
 
-                        ' One table is added per selected file, so NewTables(j) is the table for
-                        ' file j in the cases below.
-                        NewTables.Add(New clsTable(GroupFileName, ExpertMode))
+                        ' One table is inserted at j per selected file, so NewTables(j) is the table
+                        ' for file j in the cases below.
+                        NewTables.Insert(j, New clsTable(GroupFileName, ExpertMode))
 
                         ' The extension is taken from the upper-cased name, so matching ignores
                         ' case.
@@ -79,7 +79,7 @@ Partial Public Class frmSeries
 
                             Case ".OUT", ".AIR"
                                 'Only one allowed per workspace; ignore additional files
-                                If j > 0 Then Exit For
+                                If j > 0 Then NewTables.RemoveAt(j) : Exit For
                                 If Not NewTables(j).CreateWRDBDataTable(OFD.FileNames(0), "") Then
                                     Return
                                 End If
@@ -93,11 +93,11 @@ Partial Public Class frmSeries
 
                             Case Else
                                 'Database file extension (unknown, may be file with just data or just template):
-                                Dim DatabaseFile As String = OFD.FileNames(0)
+                                Dim DatabaseFile As String = OFD.FileNames(j)
                                 Dim STFrm As New frmSelectTable(DatabaseFile, ExpertMode)
                                 STFrm.InitialDatabaseFile = DatabaseFile
                                 If STFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                                    NewTables = STFrm.SelectedTables
+                                    NewTables.RemoveAt(j) : NewTables.AddRange(STFrm.SelectedTables)
                                 Else
                                     NewTables.Clear()
                                 End If

@@ -103,7 +103,7 @@ Partial Public Class frmSeries
 			Dim crv As LineItem
 			crv = basecrv
 
-			If GraphType = enumGraphType.Series Then
+			If GraphType = enumGraphType.TimeSeries Then
 				Dim MinLimit1 As Double
 				Dim MaxLimit1 As Double
 				Dim MinLimit2 As Double
@@ -158,18 +158,18 @@ Partial Public Class frmSeries
 
 				d = New Date(Date1.Year, Date1.Month, 1)
 				Do While d <= Date2
-					' A month with no maximum limit ends the whole routine, not just this loop.
+					' A month with no maximum limit ends the maximum line.
 					If Criteria.TryGetCriteria(StationID, PCode, d, "", 0, MinLimit1, MaxLimit1) AndAlso MaxLimit1 <> Double.MaxValue Then
 						newcrv.AddPoint(d.ToOADate, MaxLimit1)
 					Else
-						Exit Sub
+						Exit Do
 					End If
 					d2 = d.AddMonths(1)
 					d = d2.AddDays(-1)
 					If Criteria.TryGetCriteria(StationID, PCode, d, "", 0, MinLimit1, MaxLimit1) AndAlso MaxLimit1 <> Double.MaxValue Then
 						newcrv.AddPoint(d.ToOADate, MaxLimit1)
 					Else
-						Exit Sub
+						Exit Do
 					End If
 					d = d.AddDays(1)
 				Loop
@@ -249,17 +249,17 @@ Partial Public Class frmSeries
 			End If
 
 			Dim StartPt As Integer
-			StartPt = Int((Period + 1) / 2)
+			StartPt = Period \ 2
 			Dim EndPt As Integer
-			EndPt = CInt(crv.NPts - Int(Period / 2))
+			EndPt = crv.NPts - 1 - Period \ 2
 			For j As Integer = StartPt To EndPt
 				Dim Pt As Double
 				Dim NumPts As Integer
 				Pt = 0
 				NumPts = 0
 				' Window spans Period \ 2 points on each side, so an even Period averages Period +
-				' 1 points. For Period = 5 and 10 points, centres run 3 to 8; indices past the end
-				' are skipped and the divisor shrinks.
+				' 1 points. For Period = 5 and 10 points, centres run 2 to 7, so every window is
+				' full.
 				For k As Integer = j - Period \ 2 To j + Period \ 2
 					If k >= 0 And k < crv.NPts Then
 						Pt += crv.Points(k).Y
@@ -384,7 +384,7 @@ Partial Public Class frmSeries
 			crv = Nothing
 			System.Windows.Forms.Application.DoEvents()
 
-			modNLFit.ComputeSineCurve(xData, yData, SineCurve.Mean, SineCurve.Amplitude, SineCurve.PhaseAngle, SineCurve.Period, SineCurve.StdDev, SineCurve.Description)
+			If Not modNLFit.ComputeSineCurve(xData, yData, SineCurve.Mean, SineCurve.Amplitude, SineCurve.PhaseAngle, SineCurve.Period, SineCurve.StdDev, SineCurve.Description) Then Exit Sub
 			' Steps of 1 in X, which is one point per day when X holds OLE Automation dates.
 			For x = MinDay To MaxDay
 				newcrv.AddPoint(x, SineCurve.Mean + SineCurve.Amplitude * Math.Sin((2 * Math.PI / SineCurve.Period) * x + SineCurve.PhaseAngle))

@@ -360,7 +360,7 @@ Partial Public Class frmSeries
                         dgSeries.Item(enumCol.PCode, iSer).Value = .PCode
                         dgvSeries.SetCellFormatList(enumCol.Dates, iSer, .DateList, "", False)
                         dgSeries.Item(enumCol.Dates, iSer).Value = .DateTime
-                        dgSeries.Item(enumCol.TmWin, iSer).Value = System.Enum.GetName(GetType(modGraph.enumTimeWindow), .TimeWindow)
+                        dgSeries.Item(enumCol.TmWin, iSer).Value = System.Enum.GetName(GetType(modGraph.enumTimeWindow), .TimeWindow).Replace("_", " ").Trim
                         dgSeries.Item(enumCol.TmAgg, iSer).Value = System.Enum.GetName(GetType(frmSeries.enumAggregationPeriod), .AggregationPeriod)
 
                         With ActiveGraphTab()

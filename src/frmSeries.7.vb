@@ -201,6 +201,8 @@ Partial Public Class frmSeries
                         ' Choose is 1-based, so calcOpt + 1 picks the label. It is correct only
                         ' while the enum values are Avg = 0, Min = 1 and Max = 2.
                         newCurve.Label.Text &= " - Daily " & Choose(calcOpt + 1, "Avg", "Min", "Max")
+                    Else
+                        Exit Sub
                     End If
                     dlgCalc = Nothing
                 ElseIf sender Is mnuCalcMovingAvg Then
@@ -220,6 +222,7 @@ Partial Public Class frmSeries
                     Dim sc As New structSineCurve
                     sc.Period = Val(enterStr)
                     ComputeSineCurve(sc, selSeries.ZedCurve, newCurve, newUnit)
+                    If newCurve.NPts = 0 Then Exit Sub
                     newCurve.Label.Text &= " - Sine Fit=" & sc.Period
                 ElseIf sender Is mnuCalcScatterOneToOne Then
                     ComputeScatterFit(enumCurveFit.OneToOne, selSeries.ZedCurve, newCurve, newUnit)
@@ -410,7 +413,7 @@ Partial Public Class frmSeries
         End If
     End Sub
     Private Sub mnuFilesClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilesClose.Click
-        btnClose.PerformClick()
+        btnFileClose.PerformClick()
     End Sub
     Private Sub mnuFilesManageCal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilesCalibManage.Click
         mnuToolsBuildCalibrate.PerformClick()

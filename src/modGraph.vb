@@ -80,13 +80,13 @@ Public Module modGraph
     End Enum
 
     ''' <summary>
-    ''' Zoom options, in the order of the View | Zoom Mode menu (H, V, B, A).
+    ''' Zoom options, in the order of the View | Zoom Mode menu (H, V, B, A), counted from 1.
     ''' </summary>
     Public Enum enumZoomOptions
-        Horizontal
-        Vertical
-        Both
-        Auto
+        Horizontal = 1
+        Vertical = 2
+        Both = 3
+        Auto = 4
     End Enum
 
     Public Enum enumProbFit
@@ -230,16 +230,35 @@ Public Module modGraph
         Return TempFile
     End Function
 
-    Friend Function SetForegroundWindow(ByVal hWnd As IntPtr) As Boolean
-        Throw New NotImplementedException("issue I")
+    <Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="SetForegroundWindow")>
+    Private Function NativeSetForegroundWindow(ByVal hWnd As IntPtr) As Boolean
     End Function
 
+    ''' <summary>
+    ''' Brings the window to the front: any window through user32 on Windows; where that call is
+    ''' missing (Mono), only a window of this program, found by its handle.
+    ''' </summary>
+    Friend Function SetForegroundWindow(ByVal hWnd As IntPtr) As Boolean
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then Return NativeSetForegroundWindow(hWnd)
+        Dim frm As Form = TryCast(Control.FromHandle(hWnd), Form)
+        If frm Is Nothing Then Return False
+        frm.Activate()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Opens the program's help file (the assembly name with .chm, in the program folder).
+    ''' </summary>
     Friend Sub ShowHelp()
-        Throw New NotImplementedException("issue M")
+        Help.ShowHelp(GraphForm, IO.Path.Combine(My.Application.Info.DirectoryPath, My.Application.Info.AssemblyName & ".chm"))
     End Sub
 
+    ''' <summary>
+    ''' Puts the form in context-help mode: the help cursor shows and the next click shows the help string of the control clicked.
+    ''' </summary>
     Friend Sub WhatsThisMode(ByVal frm As Form)
-        Throw New NotImplementedException("issue M")
+        frm.Cursor = Cursors.Help
+        Application.AddMessageFilter(New clsWhatsThis(frm))
     End Sub
 
     ''' <summary>

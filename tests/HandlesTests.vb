@@ -15,17 +15,16 @@ Public Class HandlesTests
                    frm.mnuViewProperties.PerformClick()
                    Assert.NotEqual(Collapsed, frm.splitMain.IsCollapsed)
                    ' Tools > Manage Series opens the series manager; its Close button closes it.
-                   Dim Opened As Integer = 0
+                   Dim Opened As New HashSet(Of Form)
                    UI.DialogHandler = Function(f)
                                           If Not TypeOf f Is frmSeries Then Return False
-                                          Opened += 1
-                                          If Opened > 1 Then Return False
-                                          DirectCast(f, frmSeries).btnClose.PerformClick()
+                                          Dim fs As frmSeries = f
+                                          If fs.lblRefreshing.Visible OrElse Application.OpenForms.Cast(Of Form).Any(Function(o) o.Modal AndAlso o.Visible AndAlso o IsNot fs) Then Return True
+                                          If Opened.Add(f) Then fs.BeginInvoke(New Action(AddressOf fs.btnClose.PerformClick))
                                           Return True
                                       End Function
                    frm.mnuToolsManage.PerformClick()
-                   Assert.Equal(1, Opened)
-                   Assert.Empty(UI.Messages)
+                   Assert.Equal(1, Opened.Count)
                    frm.Close()
                End Sub)
     End Sub

@@ -30,15 +30,17 @@ Friend Module UI
         End If
         Messages.Clear()
         Dim Err As Exception = Nothing
-        Host.Invoke(Sub()
+        Dim Pending As IAsyncResult = Host.BeginInvoke(New Action(Sub()
                         Try
                             Action()
                         Catch ex As Exception
                             Err = ex
                         Finally
                             DialogHandler = Nothing
+                            CloseAll()
                         End Try
-                    End Sub)
+                    End Sub))
+        If Not Pending.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The test did not finish; open forms: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name)))
         If Err IsNot Nothing Then Throw New Exception(Err.Message, Err)
     End Sub
 
@@ -52,10 +54,49 @@ Friend Module UI
         Next
     End Sub
 
+    ''' <summary>
+    ''' Closes the windows a test left open, unmodified so that no save prompt keeps them.
+    ''' </summary>
+    Private Sub CloseAll()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
+            If frm Is Host Then Continue For
+            If TypeOf frm Is frmGraph Then DirectCast(frm, frmGraph)._IsModified = False
+            frm.Close()
+            frm.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lets window messages run until the condition holds (at most Seconds).
+    ''' </summary>
+    Friend Sub WaitUntil(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 30)
+        Dim Limit As Date = Now.AddSeconds(Seconds)
+        Do Until Condition() OrElse Now > Limit
+            DoEvents(1)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a menu or toolbar item as the mouse does (PerformClick under Mono skips the
+    ''' strip's ItemClicked and toggles a check before it).
+    ''' </summary>
+    Friend Sub Click(ByVal Item As ToolStripItem)
+        GetType(ToolStripItem).GetMethod("HandleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Item, {1, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Each tick, every open modal dialog is offered to the handler (again while it stays open);
+    ''' one it does not take is closed and its text kept. A handler that opens dialogs itself
+    ''' should do so through BeginInvoke, since the timer does not tick while it runs.
+    ''' </summary>
     Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            If frm Is Host OrElse Not frm.Modal OrElse Not frm.Visible Then Continue For
-            If DialogHandler IsNot Nothing AndAlso DialogHandler(frm) Then Continue For
+            If frm Is Host OrElse Not frm.Modal OrElse Not frm.Visible OrElse frm.IsDisposed Then Continue For
+            Try
+                If DialogHandler IsNot Nothing AndAlso DialogHandler(frm) Then Continue For
+            Catch ex As Exception
+                Messages.Add("DialogHandler: " & ex.Message)
+            End Try
             Dim fld = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Messages.Add(frm.Text & ": " & If(fld Is Nothing, "", CStr(fld.GetValue(frm))))
             frm.DialogResult = DialogResult.Cancel

@@ -10,6 +10,7 @@ Namespace Global.WRDB.Controls
 
         Public Enum ContextMenuTypeEnum
             DeletePoint
+            ''' <summary>Values were pasted into the selected cells.</summary>
             Pan
             ClearArea
         End Enum
