@@ -10,7 +10,8 @@ export MONO_IOMAP=all
 export REAL_HOME=$HOME HOME=$(mktemp -d)
 unset XDG_CONFIG_HOME XDG_DATA_HOME
 set +e
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" tests/bin/Release/net48/WRDBGraph.Tests.dll -parallel none -noshadow 2>&1 | tee tests/bin/test.log
+# A test that hangs may keep Mono from ending, so the run has a time limit of its own.
+timeout -k 30 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" tests/bin/Release/net48/WRDBGraph.Tests.dll -parallel none -noshadow 2>&1 | tee tests/bin/test.log
 set -e
 # The runner's summary line reads "Total: T, Errors: E, Failed: F, Skipped: S, ...".
 python3 - <<'PY'

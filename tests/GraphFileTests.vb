@@ -26,16 +26,7 @@ Public Class GraphFileTests
     ''' </summary>
     Private Shared Function Answer(ByVal FileName As String, Optional ByVal ButtonText As String = "") As Func(Of Form, Boolean)
         Return Function(f)
-                   Dim dlg As Object = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)
-                   If TypeOf dlg Is FileDialog Then
-                       ' Mono fills the file list on its own thread; closing before it is done hangs.
-                       f.Tag = CInt(If(f.Tag, 0)) + 1
-                       If CInt(f.Tag) < 4 Then Return True
-                       Dim Fld = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
-                       CType(Fld("fileNameComboBox"), ComboBox).Text = FileName
-                       f.BeginInvoke(New Action(AddressOf CType(Fld("openSaveButton"), Button).PerformClick))
-                       Return True
-                   End If
+                   If UI.AnswerFile(f, FileName) Then Return True
                    Dim btn As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = ButtonText)
                    If btn Is Nothing Then Return False
                    btn.PerformClick()

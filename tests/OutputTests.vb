@@ -44,20 +44,9 @@ Public Class OutputTests
         Return False
     End Function
 
-    ''' <summary>
-    ''' Answers a file dialog with the file name (and the file type of its extension) and saves, once
-    ''' it has been open half a second (Mono's dialog may fail if closed while it draws thumbnails).
-    ''' </summary>
+    ''' <summary>Answers a file dialog with the file name (and the file type of its extension).</summary>
     Private Function SaveAs(ByVal dlg As Form, ByVal FileName As String) As Boolean
-        If dlg.Tag Is Nothing Then dlg.Tag = Now
-        If Now < CDate(dlg.Tag).AddSeconds(0.5) Then Return True
-        For Each cbo As ComboBox In dlg.Controls.OfType(Of ComboBox).Where(Function(c) c.GetType Is GetType(ComboBox))
-            If cbo.DropDownStyle = ComboBoxStyle.DropDown Then cbo.Text = Path.Combine(TempDir, FileName)
-            For i As Integer = 0 To cbo.Items.Count - 1
-                If cbo.Items(i).ToString.ToLower.Contains("*" & Path.GetExtension(FileName)) Then cbo.SelectedIndex = i
-            Next
-        Next
-        Return Click(dlg, "Save")
+        Return UI.AnswerFile(dlg, Path.Combine(TempDir, FileName), Path.GetExtension(FileName).ToLower)
     End Function
 
     ''' <summary>

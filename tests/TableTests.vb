@@ -54,17 +54,14 @@ Public Class TableTests
         Dim n As Integer = 0
         Dim Handled As New HashSet(Of Form)
         Return Function(frm)
-                   Dim dlg As Object = frm.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(frm)
+                   Dim Answered As Boolean = Equals(frm.Tag, "Answered")
+                   If UI.AnswerFile(frm, If(n < Files.Length, String.Join(" ", Files(n).Split("*"c).Select(Function(x) """" & F(x) & """")), "")) Then
+                       If Not Answered AndAlso Equals(frm.Tag, "Answered") Then n += 1
+                       Return True
+                   End If
                    Dim Ready As Func(Of Boolean) = Function() Application.OpenForms.Cast(Of Form).Last Is frm
                    Dim Act As Action
-                   If TypeOf dlg Is FileDialog Then
-                       Dim Fld = Function(Name As String) GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
-                       Act = Sub()
-                                 CType(Fld("fileNameComboBox"), ComboBox).Text = String.Join(" ", Files(n).Split("*"c).Select(Function(x) """" & F(x) & """"))
-                                 n += 1
-                                 CType(Fld("openSaveButton"), Button).PerformClick()
-                             End Sub
-                   ElseIf TypeOf frm Is frmSelectTable Then
+                   If TypeOf frm Is frmSelectTable Then
                        Dim st As frmSelectTable = frm
                        Ready = Function() st.lstTables.Items.Count > 0
                        Act = AddressOf st.btnOK.PerformClick
@@ -120,6 +117,14 @@ Public Class TableTests
         Return frm
     End Function
 
+    ''' <summary>
+    ''' Closes the main window without the prompt to save, so that it closes its tables.
+    ''' </summary>
+    Private Shared Sub Quit(ByVal frm As frmGraph)
+        frm._IsModified = False
+        frm.Close()
+    End Sub
+
     <Fact>
     Public Sub StartUpFileAndDropOpenTables()
         UI.Run(Sub()
@@ -133,7 +138,7 @@ Public Class TableTests
                        {New DragEventArgs(New DataObject(DataFormats.FileDrop, {F("project.db")}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
                    Assert.Equal({F("samples.csv"), F("project.db") & ": Results"}, OpenTables.Select(Function(t) t.ToString))
                    Assert.Empty(UI.Messages)
-                   frm.Close()
+                   Quit(frm)
                End Sub)
     End Sub
 
@@ -142,15 +147,15 @@ Public Class TableTests
         UI.Run(Sub()
                    Dim frm As frmGraph = Graph()
                    Dim Seen As New List(Of String)
-                   UI.DialogHandler = Handle(Seen, AddressOf Lists, "samples.txt", "project.db")
-                   frm.mnuFileOpen.PerformClick()
+                   UI.DialogHandler = Handle(Seen, AddressOf Lists, "project.db", "samples.txt")
                    frm.mnuFileOpenTable.PerformClick()
+                   frm.mnuFileOpen.PerformClick()
                    Assert.Empty(UI.Messages)
-                   Assert.Equal({F("samples.txt") & "|All Branches|S1;S2|P1;P2",
-                                 F("samples.txt") & ";" & F("project.db") & ": Results|All Branches;B1;B2|S1 - Upper;S2 - Lower|P1;P2"}, Seen)
-                   Assert.Equal(clsTable.enumTableType.WRDB6, OpenTables(1).TableType)
-                   Assert.Equal("cfs", OpenTables(1).PCodeSupport("P1").Units)
-                   frm.Close()
+                   Assert.Equal({F("project.db") & ": Results|All Branches;B1;B2|S1 - Upper;S2 - Lower|P1;P2",
+                                 F("project.db") & ": Results;" & F("samples.txt") & "|All Branches|S1;S2|P1;P2"}, Seen)
+                   Assert.Equal(clsTable.enumTableType.WRDB6, OpenTables(0).TableType)
+                   Assert.Equal("cfs", OpenTables(0).PCodeSupport("P1").Units)
+                   Quit(frm)
                End Sub)
     End Sub
 
@@ -170,7 +175,7 @@ Public Class TableTests
                    Dim Tables As String = F("project.db") & ": Results|All Branches;B1;B2|"
                    Assert.Equal({Tables & "S2 - Lower|P2/" & Tables & "S1 - Upper;S2 - Lower|P2"}, Seen)
                    Assert.Empty(UI.Messages)
-                   frm.Close()
+                   Quit(frm)
                End Sub)
     End Sub
 
@@ -189,7 +194,7 @@ Public Class TableTests
                    Assert.Equal({"|||"}, Seen)
                    Assert.Empty(OpenTables)
                    Assert.Empty(UI.Messages)
-                   frm.Close()
+                   Quit(frm)
                End Sub)
     End Sub
 
@@ -217,7 +222,7 @@ Public Class TableTests
                        ' The tab whose only series changed table is zoomed to its extents.
                        Assert.True(.Zed.GraphPane.XAxis.Scale.MaxAuto)
                    End With
-                   frm.Close()
+                   Quit(frm)
                End Sub)
     End Sub
 
@@ -233,7 +238,7 @@ Public Class TableTests
                    frm.mnuFileOpen.PerformClick()
                    Assert.Empty(UI.Messages)
                    Assert.Equal({F("samples.csv"), F("project.sdb") & ": Results"}, OpenTables.Select(Function(t) t.ToString))
-                   frm.Close()
+                   Quit(frm)
                End Sub)
     End Sub
 
@@ -247,7 +252,7 @@ Public Class TableTests
                        Assert.Contains(If(File = "empty.csv", "is empty", "has no Station_ID column"), UI.Messages.Single)
                        Assert.Empty(OpenTables)
                        Assert.Equal(2, frm.TabGraph.TabCount)
-                       frm.Close()
+                       Quit(frm)
                    End Sub)
         Next
     End Sub

@@ -11,6 +11,7 @@ Friend Module UI
     Private ReadOnly Ready As New ManualResetEvent(False)
     Friend ReadOnly Messages As New List(Of String)
     Friend DialogHandler As Func(Of Form, Boolean)
+    Private Stuck As String
 
     Friend Sub Run(ByVal Action As Action)
         If Host Is Nothing Then
@@ -28,6 +29,7 @@ Friend Module UI
             t.Start()
             Ready.WaitOne()
         End If
+        If Stuck IsNot Nothing Then Throw New TimeoutException("An earlier test did not finish; " & Stuck)
         Messages.Clear()
         Dim Err As Exception = Nothing
         Dim Pending As IAsyncResult = Host.BeginInvoke(New Action(Sub()
@@ -40,7 +42,11 @@ Friend Module UI
                             CloseAll()
                         End Try
                     End Sub))
-        If Not Pending.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The test did not finish; open forms: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name)))
+        If Not Pending.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3)) Then
+            ' the UI thread stays busy, so the tests after this one cannot run
+            Stuck = "open forms: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name))
+            Throw New TimeoutException("The test did not finish; " & Stuck)
+        End If
         If Err IsNot Nothing Then Throw New Exception(Err.Message, Err)
     End Sub
 
@@ -84,6 +90,56 @@ Friend Module UI
         GetType(ToolStripItem).GetMethod("HandleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Item, {1, EventArgs.Empty})
     End Sub
 
+    Private Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
+    ''' <summary>A private field of the object's class or of a class it derives from.</summary>
+    Private Function Field(ByVal Obj As Object, ByVal Name As String) As Object
+        Dim t As Type = Obj.GetType
+        Do While t.GetField(Name, Hidden) Is Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetField(Name, Hidden).GetValue(Obj)
+    End Function
+
+    ''' <summary>The file dialog that the form shows, or Nothing.</summary>
+    Private Function FileDialogOf(ByVal frm As Form) As FileDialog
+        Return TryCast(frm.GetType.GetField("owner", Hidden)?.GetValue(frm), FileDialog)
+    End Function
+
+    ''' <summary>
+    ''' Whether Mono is still filling the file list of the form's file dialog, on a thread of its own:
+    ''' a dialog closed meanwhile can hang that thread and this one.
+    ''' </summary>
+    Private Function Filling(ByVal frm As Form) As Boolean
+        Dim dlg As FileDialog = FileDialogOf(frm)
+        If dlg Is Nothing Then Return False
+        Dim Worker As Thread = Field(Field(dlg, "vfs"), "worker")
+        Return Worker IsNot Nothing AndAlso Worker.IsAlive
+    End Function
+
+    ''' <summary>
+    ''' Answers a file dialog with FileName (several each in quotes) and opens or saves, once for each
+    ''' time it is shown; with FileType (an extension) it first picks the file type that lists it.
+    ''' False for a form that is no file dialog.
+    ''' </summary>
+    Friend Function AnswerFile(ByVal frm As Form, ByVal FileName As String, Optional ByVal FileType As String = "") As Boolean
+        Dim dlg As FileDialog = FileDialogOf(frm)
+        If dlg Is Nothing Then Return False
+        If Equals(frm.Tag, "Answered") Then Return True
+        Dim Types As ComboBox = Field(dlg, "fileTypeComboBox")
+        Dim i As Integer = Types.Items.Cast(Of Object).ToList.FindIndex(Function(t) FileType <> "" AndAlso t.ToString.ToLower.Contains("*" & FileType))
+        If i >= 0 AndAlso Types.SelectedIndex <> i Then
+            Types.SelectedIndex = i ' the list is filled again before the answer
+            Return True
+        End If
+        CType(Field(dlg, "fileNameComboBox"), ComboBox).Text = FileName
+        frm.Tag = "Answered"
+        AddHandler frm.VisibleChanged, Sub() frm.Tag = Nothing
+        ' from the dialog's own loop, where the dialogs that saving opens are answered
+        frm.BeginInvoke(New Action(AddressOf CType(Field(dlg, "openSaveButton"), Button).PerformClick))
+        Return True
+    End Function
+
     ''' <summary>
     ''' Each tick, every open modal dialog is offered to the handler (again while it stays open);
     ''' one it does not take is closed and its text kept. A handler that opens dialogs itself
@@ -91,7 +147,7 @@ Friend Module UI
     ''' </summary>
     Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            If frm Is Host OrElse Not frm.Modal OrElse Not frm.Visible OrElse frm.IsDisposed Then Continue For
+            If frm Is Host OrElse Not frm.Modal OrElse Not frm.Visible OrElse frm.IsDisposed OrElse Filling(frm) Then Continue For
             Try
                 If DialogHandler IsNot Nothing AndAlso DialogHandler(frm) Then Continue For
             Catch ex As Exception

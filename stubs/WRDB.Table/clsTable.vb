@@ -136,8 +136,8 @@ Namespace Global.WRDB.Table
                 IsConvertedDB = True
                 OriginalDBName = FileName
                 With WRDBProject.DB
-                    .ExecuteParamNonQuery(String.Format("CREATE TABLE {0} ({1}); CREATE TABLE Stations (Station_ID TEXT, Station_Name TEXT, Branch_ID TEXT, River_Mile REAL);" &
-                        "CREATE TABLE PCodes (PCode TEXT, Anal_Name TEXT); BEGIN", "Model", String.Join(",", Standard.Select(Function(kv) kv.Key & " " & kv.Value))))
+                    .ExecuteParamNonQuery(String.Format("CREATE TABLE Model ({0}); CREATE TABLE Stations (Station_ID TEXT, Station_Name TEXT, Branch_ID TEXT, River_Mile REAL);" &
+                        "CREATE TABLE PCodes (PCode TEXT, Anal_Name TEXT); BEGIN", String.Join(",", Standard.Select(Function(kv) kv.Key & " " & kv.Value))))
                     For i As Integer = 0 To Model.Segments.Count - 1
                         Dim m As Dictionary(Of String, String) = Model.MetaData(i)
                         .ExecuteParamNonQuery("INSERT INTO Stations (Station_ID, Branch_ID, River_Mile) VALUES (@p0, @p1, @p2)", Model.Segments(i),
