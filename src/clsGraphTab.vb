@@ -215,6 +215,14 @@ Friend Class clsGraphTab
                 .YAxisIndex = YAxisIndex
             End If
             ApplyDefaultFormat(s, Series.Count)
+            If Table IsNot Nothing AndAlso Table.TableType = clsTable.enumTableType.Calibration Then
+                ' the measured curve joins the simulated one; the calibration's formats take turns
+                .RemoveZedCurve()
+                .AddZedCurve()
+                With Table.Calibration.SeriesFormats
+                    .Item(Series.Where(Function(o) o.Table Is Table).Count Mod .Count).Apply(s)
+                End With
+            End If
             Series.Add(s)
             .AggregationPeriod = AggregationPeriod
         End With

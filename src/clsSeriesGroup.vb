@@ -1,10 +1,11 @@
 ''' <summary>
-''' A named group of calibration series, chosen by Like patterns on station and parameter.
+''' A named group of calibration series, chosen by Like patterns on station and parameter (Public
+''' properties, for frmCalibration's property grid).
 ''' </summary>
 Friend Class clsSeriesGroup
-    Friend Property GroupName As String
-    Friend Property StationFilter As String
-    Friend Property ParameterFilter As String
+    Public Property GroupName As String
+    Public Property StationFilter As String
+    Public Property ParameterFilter As String
 
     Friend Sub New(ByVal Name As String, ByVal StationFilter As String, ByVal ParameterFilter As String)
         GroupName = Name

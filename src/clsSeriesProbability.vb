@@ -22,6 +22,7 @@ Friend Class clsSeriesProbability
                 AddValue(Me, k / (Results.Count + 1), Results(k - 1))
             Next
             If AutoLabel Then GetDefaultLabel()
+            GetMeasuredData(Me)
             _NeedsReload = False
         Catch ex As Exception
             modCommon.ErrorMsg("", ex)

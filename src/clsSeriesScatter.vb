@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Series plotted against another station and parameter (scatter plot): each result of the
 ''' series' station and PCode (Y) against the X station and PCode's result nearest in time, if
-''' that lies within half the time window.
+''' that lies within half the time window. For a calibration table X is the measured value.
 ''' </summary>
 Friend Class clsSeriesScatter
     Inherits clsSeries
@@ -24,7 +24,7 @@ Friend Class clsSeriesScatter
             If String.IsNullOrEmpty(PCodeX) Then PCodeX = PCode
             If String.IsNullOrEmpty(PCodeListX) Then PCodeListX = PCodeList
             Dim Sql As String = "Dta.Station_ID=@p0 AND Dta.PCode=@p1"
-            Dim XRows As List(Of Object()) = ReadRows(Me, "Dta.Date_Time", Sql, New List(Of Object) From {If(StationIDX, ""), If(PCodeX, "")}, Nothing).OrderBy(Function(r) CDate(r(2))).ToList
+            Dim XRows As List(Of Object()) = ReadRows(If(MeasuredSeries(Me), Me), "Dta.Date_Time", Sql, New List(Of Object) From {If(StationIDX, ""), If(PCodeX, "")}, Nothing).OrderBy(Function(r) CDate(r(2))).ToList
             Dim XTicks() As Long = XRows.Select(Function(r) CDate(r(2)).Ticks).ToArray
             Dim HalfWindow As Long = TimeSpan.FromMinutes(TimeWindowMin(TimeWindow) / 2).Ticks
             For Each r In ReadRows(Me, "Dta.Date_Time", Sql, New List(Of Object) From {If(StationID, ""), If(PCode, "")}, PCode)

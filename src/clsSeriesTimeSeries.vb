@@ -42,6 +42,7 @@ Friend Class clsSeriesTimeSeries
                 Next
             End If
             If AutoLabel Then GetDefaultLabel()
+            GetMeasuredData(Me)
             _NeedsReload = False
         Catch ex As Exception
             modCommon.ErrorMsg("", ex)

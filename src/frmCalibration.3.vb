@@ -291,7 +291,7 @@ Partial Public Class frmCalibration
 
             '-- clear checklists
             For ctl As Integer = 1 To 4
-                Call ClearCheckboxes(Choose(ctl, chkStationsMeas, chkParmsMeas, chkStationsSim, chkParmsMeas))
+                Call ClearCheckboxes(Choose(ctl, chkStationsMeas, chkParmsMeas, chkStationsSim, chkParmsSim))
             Next
 
             ' With no station selected the parameter list and checklists stay empty.

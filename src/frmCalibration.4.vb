@@ -172,14 +172,13 @@ Partial Public Class frmCalibration
                                     End If
                                 Next
                             ElseIf IsBMD2 Then
-                                ' k is never assigned here, so only segments whose K metadata is 0
-                                ' match.
-                                Dim k As Integer
-                                'add the parameter to all of the stations that match
-                                If TryGetBMD2StationName(OpenTables(cboTableSim.SelectedIndex), i, j, k, name) Then
-                                    name = StringSplit(name, " - ", False, True)(0)
-                                    If Not parm.lstStationsSim.Contains(name) Then parm.lstStationsSim.Add(name)
-                                End If
+                                'add the parameter to all of the stations that match, a checked layer at a time
+                                For Each k As String In chkEFDCDepth.CheckedItems
+                                    If TryGetBMD2StationName(Calibration.tblSimulated, i, j, CInt(k.Replace("K=", "")), name) Then
+                                        name = StringSplit(name, " - ", False, True)(0)
+                                        If Not parm.lstStationsSim.Contains(name) Then parm.lstStationsSim.Add(name)
+                                    End If
+                                Next
                             End If
                         Next
                     Next

@@ -530,16 +530,16 @@ Partial Public Class frmCalibration
             If Me.cboTableMeas.SelectedIndex = -1 Then
                 For i As Integer = 0 To Me.cboTableMeas.Items.Count - 1
                     ' For measured data, the first table whose upper-cased name does not match
-                    ' ".BMD*" is chosen.
-                    If Me.cboTableMeas.Items(i).ToString.ToUpper Like ".BMD*" Then Continue For
+                    ' "*.BMD*" is chosen.
+                    If Me.cboTableMeas.Items(i).ToString.ToUpper Like "*.BMD*" Then Continue For
                     Me.cboTableMeas.SelectedIndex = i : Exit For
                 Next
             End If
             If Me.cboTableSim.SelectedIndex = -1 Then
                 For i As Integer = 0 To Me.cboTableSim.Items.Count - 1
-                    ' For simulated data, the first table whose upper-cased name matches ".BMD*"
+                    ' For simulated data, the first table whose upper-cased name matches "*.BMD*"
                     ' is chosen.
-                    If Not Me.cboTableSim.Items(i).ToString.ToUpper Like ".BMD*" Then Continue For
+                    If Not Me.cboTableSim.Items(i).ToString.ToUpper Like "*.BMD*" Then Continue For
                     Me.cboTableSim.SelectedIndex = i : Exit For
                 Next
             End If

@@ -23,6 +23,9 @@ Partial Class frmCalibrationMgr
         Me.lstDatasets = New System.Windows.Forms.ListBox()
         Me.btnStats = New System.Windows.Forms.Button()
         Me.btnClose = New System.Windows.Forms.Button()
+        Me.btnNew = New System.Windows.Forms.Button()
+        Me.btnEdit = New System.Windows.Forms.Button()
+        Me.btnRemove = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lstDatasets
@@ -34,13 +37,40 @@ Partial Class frmCalibrationMgr
         Me.lstDatasets.Size = New System.Drawing.Size(300, 276)
         Me.lstDatasets.TabIndex = 0
         '
+        'btnNew
+        '
+        Me.btnNew.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnNew.Location = New System.Drawing.Point(328, 12)
+        Me.btnNew.Name = "btnNew"
+        Me.btnNew.Size = New System.Drawing.Size(80, 27)
+        Me.btnNew.TabIndex = 1
+        Me.btnNew.Text = "&New..."
+        '
+        'btnEdit
+        '
+        Me.btnEdit.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnEdit.Location = New System.Drawing.Point(328, 45)
+        Me.btnEdit.Name = "btnEdit"
+        Me.btnEdit.Size = New System.Drawing.Size(80, 27)
+        Me.btnEdit.TabIndex = 2
+        Me.btnEdit.Text = "&Edit..."
+        '
+        'btnRemove
+        '
+        Me.btnRemove.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnRemove.Location = New System.Drawing.Point(328, 78)
+        Me.btnRemove.Name = "btnRemove"
+        Me.btnRemove.Size = New System.Drawing.Size(80, 27)
+        Me.btnRemove.TabIndex = 3
+        Me.btnRemove.Text = "&Remove"
+        '
         'btnStats
         '
         Me.btnStats.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnStats.Location = New System.Drawing.Point(328, 12)
+        Me.btnStats.Location = New System.Drawing.Point(328, 121)
         Me.btnStats.Name = "btnStats"
         Me.btnStats.Size = New System.Drawing.Size(80, 27)
-        Me.btnStats.TabIndex = 1
+        Me.btnStats.TabIndex = 4
         Me.btnStats.Text = "&Statistics..."
         '
         'btnClose
@@ -50,7 +80,7 @@ Partial Class frmCalibrationMgr
         Me.btnClose.Location = New System.Drawing.Point(328, 261)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(80, 27)
-        Me.btnClose.TabIndex = 2
+        Me.btnClose.TabIndex = 5
         Me.btnClose.Text = "Close"
         '
         'frmCalibrationMgr
@@ -61,6 +91,9 @@ Partial Class frmCalibrationMgr
         Me.ClientSize = New System.Drawing.Size(420, 300)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnStats)
+        Me.Controls.Add(Me.btnRemove)
+        Me.Controls.Add(Me.btnEdit)
+        Me.Controls.Add(Me.btnNew)
         Me.Controls.Add(Me.lstDatasets)
         Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.MinimizeBox = False
@@ -77,4 +110,7 @@ Partial Class frmCalibrationMgr
     Friend WithEvents lstDatasets As System.Windows.Forms.ListBox
     Friend WithEvents btnStats As System.Windows.Forms.Button
     Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnNew As System.Windows.Forms.Button
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents btnRemove As System.Windows.Forms.Button
 End Class

@@ -72,4 +72,26 @@ Friend Module modSeriesData
         End With
     End Sub
 
+    ''' <summary>
+    ''' For a series of a calibration table, a copy of it that reads the measured values
+    ''' (Calibration.MeasuredData) into its ZedCurveMeas; else Nothing.
+    ''' </summary>
+    Friend Function MeasuredSeries(ByVal s As clsSeries) As clsSeries
+        If s.Table Is Nothing OrElse s.Table.TableType <> clsTable.enumTableType.Calibration OrElse s.Table.Calibration.MeasuredData Is Nothing Then Return Nothing
+        Dim m As clsSeries = s.Clone
+        m.Table = s.Table.Calibration.MeasuredData
+        m.ZedCurve = s.ZedCurveMeas
+        Return m
+    End Function
+
+    ''' <summary>
+    ''' Fills the measured curve of a calibration table's series as its GetData fills its own.
+    ''' </summary>
+    Friend Sub GetMeasuredData(ByVal s As clsSeries)
+        Dim m As clsSeries = MeasuredSeries(s)
+        If m Is Nothing Then Return
+        m.GetData()
+        s.ZedCurveMeas.Label.Text = s.Label & " (measured)"
+    End Sub
+
 End Module

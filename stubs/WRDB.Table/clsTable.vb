@@ -233,8 +233,86 @@ Namespace Global.WRDB.Table
             Return OpenDatabase(ProjectName, "", TableType)
         End Function
 
+        ''' <summary>
+        ''' Makes this the calibration's table: a temporary SQLite database whose data table (named as
+        ''' the calibration) holds for each aggregate station and parameter the simulated results (mean
+        ''' of its simulated stations and PCodes at each time) and whose table Measured, served as
+        ''' Calibration.MeasuredData, holds its measured rows within the parameter's depths; both
+        ''' within the calibration's dates (today's date = not set). Tables the calibration names only
+        ''' (LoadSettings) are taken from OpenTables by name. Run again after an edit.
+        ''' </summary>
         Public Function CreateCalibrationTable(ByVal Calibration As Graph.clsCalibration) As Boolean
-            Throw New NotImplementedException("issue L")
+            Dim Open = Function(t As clsTable) If(t Is Nothing OrElse t.WRDBProject IsNot Nothing, t, Graph.OpenTables.FirstOrDefault(Function(o) o.TableType <> enumTableType.Calibration AndAlso o.TableName = t.TableName))
+            Dim Meas As clsTable = Open(Calibration.tblMeasured), Sim As clsTable = Open(Calibration.tblSimulated)
+            If Meas Is Nothing OrElse Sim Is Nothing Then Return False
+            Dispose()
+            Calibration.tblMeasured = Meas
+            Calibration.tblSimulated = Sim
+            Me.Calibration = Calibration
+            TableType = enumTableType.Calibration
+            TempFile = IO.Path.GetTempFileName
+            WRDBProject = New Project.clsProject With {.DB = New DBProviders.clsDB(TempFile)}
+            TableName = Calibration.Name
+            Dim Dates As String = ""
+            If Calibration.MinDate <> Now.Date OrElse Calibration.MaxDate <> Now.Date Then Dates = String.Format(" AND Date_Time >= '{0}' AND Date_Time < '{1}'", Calibration.MinDate.Date.ToString(Graph.SqlDateFormat), Calibration.MaxDate.Date.AddDays(1).ToString(Graph.SqlDateFormat))
+            With WRDBProject.DB
+                .ExecuteParamNonQuery(String.Format("CREATE TABLE {0} (Station_ID TEXT, Date_Time DATETIME, PCode TEXT, Result DOUBLE, Depth_M DOUBLE, RCode TEXT); CREATE TABLE Measured AS SELECT * FROM {0}; BEGIN", .AddBrackets(TableName)))
+                For Each sta As Graph.clsStation In Calibration.dictBranches.Values.SelectMany(Function(b) b.dictStations.Values)
+                    For Each prm As Graph.clsParameter In sta.dictParameters.Values
+                        Dim Rows = Function(t As clsTable, Stations As List(Of String), PCodes As List(Of String), Sql As String)
+                                       Dim n As Integer = Stations.Count + PCodes.Count
+                                       Dim Where As String = String.Format(" WHERE Result IS NOT NULL AND Station_ID IN ({0}) AND PCode IN ({1}){2} AND (Depth_M IS NULL OR Depth_M BETWEEN @p{3} AND @p{4})", Params(0, Stations.Count), Params(Stations.Count, PCodes.Count), Dates, n, n + 1)
+                                       Dim lst As New List(Of Object())
+                                       Using rdr As DbDataReader = t.Reader(Sql & Where & If(Sql.Contains("AVG"), " GROUP BY Date_Time", ""), Stations.Concat(PCodes).Cast(Of Object).Concat({prm.MinDepth, prm.MaxDepth}).ToArray)
+                                           While rdr.Read
+                                               Dim r(rdr.FieldCount - 1) As Object
+                                               rdr.GetValues(r)
+                                               lst.Add({sta.Name, CDate(r(0)).ToString(Graph.SqlDateFormat), prm.Name}.Concat(r.Skip(1)).ToArray)
+                                           End While
+                                       End Using
+                                       Return lst
+                                   End Function
+                        For Each r In Rows(Meas, prm.lstStationsMeas, prm.lstParametersMeas, "SELECT Date_Time, Result, Depth_M, RCode FROM {0}")
+                            .ExecuteParamNonQuery("INSERT INTO Measured VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", r)
+                        Next
+                        For Each r In Rows(Sim, prm.lstStationsSim, prm.lstParametersSim, "SELECT Date_Time, AVG(Result) FROM {0}")
+                            .ExecuteParamNonQuery(String.Format("INSERT INTO {0} (Station_ID, Date_Time, PCode, Result) VALUES (@p0, @p1, @p2, @p3)", .AddBrackets(TableName)), r)
+                        Next
+                    Next
+                Next
+                .ExecuteParamNonQuery("COMMIT")
+            End With
+            Calibration.MeasuredData = New clsTable With {.WRDBProject = WRDBProject, .TableName = "Measured", .TableType = enumTableType.DatabaseFile, .PCodeSupport = PCodeSupport}
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' (measured, simulated) pairs of a calibration table's station and parameter: each measured
+        ''' value with the simulated one at its time, linear between simulated times, none outside them.
+        ''' </summary>
+        Public Function GetCalibrationPairs(ByVal StationID As String, ByVal PCode As String) As List(Of Double())
+            Dim Read = Function(t As String)
+                           Dim lst As New List(Of KeyValuePair(Of Date, Double))
+                           Using rdr As DbDataReader = WRDBProject.DB.ExecuteParamReader("SELECT Date_Time, Result FROM " & t & " WHERE Station_ID=@p0 AND PCode=@p1 ORDER BY Date_Time", StationID, PCode)
+                               While rdr.Read
+                                   lst.Add(New KeyValuePair(Of Date, Double)(CDate(rdr(0)), CDbl(rdr(1))))
+                               End While
+                           End Using
+                           Return lst
+                       End Function
+            Dim Sim = Read(WRDBProject.DB.AddBrackets(TableName))
+            Dim Pairs As New List(Of Double())
+            For Each m In Read("Measured")
+                Dim i As Integer = Sim.FindIndex(Function(s) s.Key >= m.Key)
+                If i < 0 OrElse (i = 0 AndAlso Sim(0).Key > m.Key) Then Continue For
+                If Sim(i).Key = m.Key Then
+                    Pairs.Add({m.Value, Sim(i).Value})
+                Else
+                    Dim f As Double = (m.Key - Sim(i - 1).Key).TotalSeconds / (Sim(i).Key - Sim(i - 1).Key).TotalSeconds
+                    Pairs.Add({m.Value, Sim(i - 1).Value + f * (Sim(i).Value - Sim(i - 1).Value)})
+                End If
+            Next
+            Return Pairs
         End Function
 
         ''' <summary>
