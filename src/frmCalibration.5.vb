@@ -262,7 +262,8 @@ Partial Public Class frmCalibration
     Private Sub UpdateLabels()
         If ActiveParameter() Is Nothing Then Return
         For i As Integer = 1 To 4
-            Dim lbl As Label = Choose(i, lblStaMeas, lblParmMeas, lblStaSim, lblParmSim)
+            ' Windows.Forms: Imports ZedGraph makes a bare Label ZedGraph's
+            Dim lbl As Windows.Forms.Label = Choose(i, lblStaMeas, lblParmMeas, lblStaSim, lblParmSim)
             Dim clb As CheckedListBox = Choose(i, chkStationsMeas, chkParmsMeas, chkStationsSim, chkParmsSim)
             ' Odd positions (1, 3) are station lists and even positions (2, 4) are parameter
             ' lists, matching the order in the Choose calls above.

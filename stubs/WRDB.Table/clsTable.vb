@@ -267,7 +267,7 @@ Namespace Global.WRDB.Table
                                            While rdr.Read
                                                Dim r(rdr.FieldCount - 1) As Object
                                                rdr.GetValues(r)
-                                               lst.Add({sta.Name, CDate(r(0)).ToString(Graph.SqlDateFormat), prm.Name}.Concat(r.Skip(1)).ToArray)
+                                               lst.Add(New Object() {sta.Name, CDate(r(0)).ToString(Graph.SqlDateFormat), prm.Name}.Concat(r.Skip(1)).ToArray)
                                            End While
                                        End Using
                                        Return lst

@@ -1,0 +1,124 @@
+''' <summary>
+''' Issue L: calibration datasets made in the manager and frmCalibration, their graphs, report and files.
+''' </summary>
+Public Class CalibrationTests
+
+    ''' <summary>
+    ''' meas.csv: DO at S1 and S2 at noon of ten days from 2020-01-01, the days since then (+10 at S2);
+    ''' sim.csv: the same line twice a day over eleven days, shifted by 1 at S1 and 2 at S2.
+    ''' </summary>
+    Private Shared Function MakeCsvs() As String
+        Dim d As String = IO.Path.Combine(IO.Path.GetTempPath, "Calib" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(d)
+        For Each f In {"meas", "sim"}
+            Dim Rows As New List(Of String) From {"Station_ID,Date_Time,PCode,Result"}
+            For s As Integer = 1 To 2
+                For h As Integer = If(f = "meas", 12, 0) To 240 Step If(f = "meas", 24, 12)
+                    Rows.Add(String.Format("S{0},{1:yyyy-MM-dd HH:mm},DO,{2}", s, New Date(2020, 1, 1).AddHours(h), h / 24 + 10 * (s - 1) + If(f = "sim", s, 0)))
+                Next
+            Next
+            IO.File.WriteAllLines(IO.Path.Combine(d, f & ".csv"), Rows)
+        Next
+        Return d
+    End Function
+
+    ''' <summary>The main window with the two tables open.</summary>
+    Private Shared Function NewGraph() As frmGraph
+        Dim frm As New frmGraph
+        frm.Show()
+        UI.DoEvents()
+        Dim d As String = MakeCsvs()
+        For Each f In {"meas.csv", "sim.csv"}
+            Dim t As New clsTable
+            Assert.True(t.CreateDatabaseFileTable(d, f, ""))
+            OpenTables.Add(t)
+        Next
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' Answers the manager once with Mgr, frmCalibration once with Fill (then OK), InputBoxes with
+    ''' the names in turn and warnings with OK.
+    ''' </summary>
+    Private Shared Function Answer(ByVal Mgr As Action(Of frmCalibrationMgr), ByVal Fill As Action(Of frmCalibration), ByVal ParamArray Names As String()) As Func(Of Form, Boolean)
+        Dim q As New Queue(Of String)(Names)
+        Return Function(f)
+                   If f.Tag IsNot Nothing Then Return True
+                   If TypeOf f Is frmCalibrationMgr Then
+                       f.Tag = 1
+                       f.BeginInvoke(New Action(Sub() Mgr(f)))
+                   ElseIf TypeOf f Is frmCalibration Then
+                       f.Tag = 1
+                       f.BeginInvoke(New Action(Sub()
+                                                    If Fill IsNot Nothing Then Fill(f)
+                                                    CType(f, frmCalibration).btnOK.PerformClick()
+                                                End Sub))
+                   ElseIf f.GetType Is GetType(Form) Then
+                       f.Controls.OfType(Of TextBox).First.Text = q.Dequeue
+                       f.AcceptButton.PerformClick()
+                   ElseIf f.Text = "Warning" Then
+                       f.AcceptButton.PerformClick()
+                   Else
+                       Return False
+                   End If
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>
+    ''' Maps both tables in frmCalibration: branch MAIN, stations S1 and S2 with DO built from the
+    ''' checked measured ones, each mapped to the simulated station of its name and DO.
+    ''' </summary>
+    Private Shared Sub Map(ByVal f As frmCalibration)
+        f.cboTableMeas.SelectedIndex = 0
+        f.cboTableSim.SelectedIndex = 1
+        f.btnNewBranch.PerformClick()
+        For i As Integer = 0 To 1
+            f.chkStationsMeas.SetItemChecked(i, True)
+        Next
+        f.chkParmsMeas.SetItemChecked(0, True)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lnkBuildMeas, {New LinkLabelLinkClickedEventArgs(f.lnkBuildMeas.Links(0))})
+        For s As Integer = 0 To 1
+            f.lstStationsAgg.SelectedIndex = s
+            f.lstParmsAgg.SelectedIndex = 0
+            f.chkStationsSim.SetItemChecked(s, True)
+            f.chkStationsSim.SelectedIndex = s
+            f.chkParmsSim.SelectedIndex = 0
+        Next
+    End Sub
+
+    ''' <summary>File > Calibration: a new dataset, mapped and OK; edited again; removed.</summary>
+    <Fact>
+    Public Sub CalibrationIsMadeEditedAndRemoved()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph()
+                   UI.DialogHandler = Answer(Sub(m)
+                                                 m.btnNew.PerformClick()
+                                                 m.btnClose.PerformClick()
+                                             End Sub, AddressOf Map, "CAL1", "MAIN")
+                   UI.Click(frm.mnuFileCalibration)
+                   Dim tbl As clsTable = frm.CalibrationTable("CAL1")
+                   Assert.Equal({"S1", "S2"}, tbl.GetStationList(""))
+                   Assert.Equal({"DO"}, tbl.GetPCodeList(""))
+                   With tbl.Calibration.dictBranches("MAIN").dictStations("S2").dictParameters("DO")
+                       Assert.Equal({"S2", "DO", "S2", "DO"}, { .lstStationsMeas(0), .lstParametersMeas(0), .lstStationsSim(0), .lstParametersSim(0)})
+                   End With
+                   Assert.Equal(2.0, tbl.GetCalibrationPairs("S2", "DO").Average(Function(p) p(1) - p(0)), 9)
+                   UI.DialogHandler = Answer(Sub(m)
+                                                 m.btnEdit.PerformClick()
+                                                 m.btnClose.PerformClick()
+                                             End Sub, Nothing)
+                   UI.Click(frm.mnuFileCalibration)
+                   Assert.Same(tbl, frm.CalibrationTable("CAL1"))
+                   Assert.Equal(10, tbl.GetCalibrationPairs("S1", "DO").Count)
+                   UI.DialogHandler = Answer(Sub(m)
+                                                 m.btnRemove.PerformClick()
+                                                 m.btnClose.PerformClick()
+                                             End Sub, Nothing)
+                   UI.Click(frm.mnuFileCalibration)
+                   Assert.Null(frm.CalibrationTable("CAL1"))
+                   Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+End Class
