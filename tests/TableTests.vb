@@ -242,6 +242,20 @@ Public Class TableTests
                End Sub)
     End Sub
 
+    ''' <summary>A result stored as REAL in a project database is drawn with all its digits.</summary>
+    <Fact>
+    Public Sub ProjectResultsKeepAllTheirDigits()
+        Using DB As New WRDB.DBProviders.clsDB(F("digits.db"))
+            DB.ExecuteParamNonQuery("CREATE TABLE Results (Station_ID, Date_Time, PCode, Result REAL, Depth_M, LEW_Pct, CCode, LCode, SCode, QCode, RCode); INSERT INTO Results (Station_ID, Date_Time, PCode, Result) VALUES ('S1','2020-01-01 12:00:00','P1',1234.56789)")
+        End Using
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Graph("digits.db")
+                   frm.ActiveGraphTab.AddSeries(OpenTables(0), "S1", "P1", New Date(2020, 1, 1), enumTimeWindow.All, enumAggregationPeriod.None, "", "", "", clsSeries.enumYAxis.Left, clsSeries.enumYAxisIndex.Axis_1, False, Nothing)
+                   Assert.Equal(1234.56789, frm.ActiveGraphTab.Series(0).ZedCurve.Points(0).Y)
+                   Quit(frm)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub EmptyFileOrFileWithoutStationIDIsReportedAndTheProgramGoesOn()
         For Each File As String In {"empty.csv", "nostation.csv"}

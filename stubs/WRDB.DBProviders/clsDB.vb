@@ -19,6 +19,21 @@ Namespace Global.WRDB.DBProviders
         Public Property Connection As DbConnection
 
         ''' <summary>
+        ''' Mono.Data.Sqlite reads a column declared REAL as Single, which drops digits of the values
+        ''' SQLite holds as doubles; such columns are read as Double instead.
+        ''' </summary>
+        Shared Sub New()
+            Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+            Dim Names As Array = GetType(SqliteConnection).Assembly.GetType("Mono.Data.Sqlite.SqliteConvert").GetField("_typeNames", Hidden).GetValue(Nothing)
+            For i As Integer = 0 To Names.Length - 1
+                Dim Name As ValueType = Names.GetValue(i) ' not Object, which Visual Basic would copy
+                If Name.GetType.GetField("typeName", Hidden).GetValue(Name) <> "REAL" Then Continue For
+                Name.GetType.GetField("dataType", Hidden).SetValue(Name, DbType.Double)
+                Names.SetValue(Name, i)
+            Next
+        End Sub
+
+        ''' <summary>
         ''' Opens (or creates) the SQLite database file.
         ''' </summary>
         Public Sub New(ByVal DatabaseFile As String)
