@@ -242,6 +242,18 @@ Public Class TableTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub FileOpenTwiceIsRefusedTheSecondTime()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Graph("samples.csv")
+                   UI.DialogHandler = Handle(New List(Of String), AddressOf Lists, "samples.csv")
+                   frm.mnuFileOpen.PerformClick()
+                   Assert.Equal({F("samples.csv")}, OpenTables.Select(Function(t) t.ToString))
+                   Assert.Contains("more than once", UI.Messages.Single)
+                   Quit(frm)
+               End Sub)
+    End Sub
+
     ''' <summary>A result stored as REAL in a project database is drawn with all its digits.</summary>
     <Fact>
     Public Sub ProjectResultsKeepAllTheirDigits()

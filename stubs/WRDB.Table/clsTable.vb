@@ -396,6 +396,17 @@ Namespace Global.WRDB.Table
             If String.IsNullOrEmpty(DataSource) Then Return If(TableName, "")
             Return DataSource & ": " & TableName
         End Function
+
+        ''' <summary>
+        ''' Two tables are the same when they show the same file or database table.
+        ''' </summary>
+        Public Overrides Function Equals(ByVal obj As Object) As Boolean
+            Return TypeOf obj Is clsTable AndAlso obj.ToString = ToString()
+        End Function
+
+        Public Overrides Function GetHashCode() As Integer
+            Return ToString.GetHashCode
+        End Function
 #End Region
 
 #Region "Lists"
