@@ -38,7 +38,20 @@ Friend Class clsGraphTab
     Friend Shared Property CurrentAxisType As modGraph.enumAxisType
 
     Friend Property Zed As ZedGraphControl
-    Friend Property Name As String = ""
+    Private _Name As String = ""
+
+    ''' <summary>
+    ''' The tab's name, shown on its tab page (layouts find tabs by it).
+    ''' </summary>
+    Friend Property Name As String
+        Get
+            Return _Name
+        End Get
+        Set(ByVal Value As String)
+            _Name = Value
+            If TypeOf Zed.Parent Is TabPage Then Zed.Parent.Text = Value
+        End Set
+    End Property
     Friend Property GraphType As modGraph.enumGraphType = enumGraphType.TimeSeries
     Friend Property GraphOptions As clsGraphOptions
     Friend Property AnimationInfo As New clsAnimationInfo
@@ -185,6 +198,7 @@ Friend Class clsGraphTab
     ''' data; False if the table has no such station and PCode.
     ''' </summary>
     Friend Function AddSeries(ByVal Table As clsTable, ByVal StationID As String, ByVal PCode As String, ByVal DateTime As Date, ByVal TimeWindow As modGraph.enumTimeWindow, ByVal AggregationPeriod As modGraph.enumAggregationPeriod, ByVal StationList As String, ByVal PCodeList As String, ByVal DateList As String, ByVal YAxis As clsSeries.enumYAxis, ByVal YAxisIndex As clsSeries.enumYAxisIndex, ByVal AutoYAxisIndex As Boolean, ByVal MoreCriteria As clsMoreCriteria) As Boolean
+        If Table IsNot Nothing AndAlso Not Table.GetPCodeList(If(GraphType = enumGraphType.Profile, "", StationID)).Contains(PCode) Then Return False
         Dim s As clsSeries
         Select Case GraphType
             Case enumGraphType.Profile : s = New clsSeriesLongProfile(Zed)
