@@ -56,7 +56,7 @@ Public Class CalibrationTests
                    ElseIf f.GetType Is GetType(Form) Then
                        f.Controls.OfType(Of TextBox).First.Text = q.Dequeue
                        f.AcceptButton.PerformClick()
-                   ElseIf f.Text = "Warning" Then
+                   ElseIf f.Text = "Warning" OrElse TypeOf f Is frmSelectStaPCode Then
                        f.AcceptButton.PerformClick()
                    Else
                        Return False
@@ -87,16 +87,22 @@ Public Class CalibrationTests
         Next
     End Sub
 
+    ''' <summary>The main window with calibration CAL1 of the tables made in File > Calibration.</summary>
+    Private Shared Function Calibrated() As frmGraph
+        Dim frm As frmGraph = NewGraph()
+        UI.DialogHandler = Answer(Sub(m)
+                                      m.btnNew.PerformClick()
+                                      m.btnClose.PerformClick()
+                                  End Sub, AddressOf Map, "CAL1", "MAIN")
+        UI.Click(frm.mnuFileCalibration)
+        Return frm
+    End Function
+
     ''' <summary>File > Calibration: a new dataset, mapped and OK; edited again; removed.</summary>
     <Fact>
     Public Sub CalibrationIsMadeEditedAndRemoved()
         UI.Run(Sub()
-                   Dim frm As frmGraph = NewGraph()
-                   UI.DialogHandler = Answer(Sub(m)
-                                                 m.btnNew.PerformClick()
-                                                 m.btnClose.PerformClick()
-                                             End Sub, AddressOf Map, "CAL1", "MAIN")
-                   UI.Click(frm.mnuFileCalibration)
+                   Dim frm As frmGraph = Calibrated()
                    Dim tbl As clsTable = frm.CalibrationTable("CAL1")
                    Assert.Equal({"S1", "S2"}, tbl.GetStationList(""))
                    Assert.Equal({"DO"}, tbl.GetPCodeList(""))
@@ -118,6 +124,43 @@ Public Class CalibrationTests
                    UI.Click(frm.mnuFileCalibration)
                    Assert.Null(frm.CalibrationTable("CAL1"))
                    Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Build > Calibration: a time-series, probability and scatter tab a station, the
+    ''' simulated line with the measured points, on the pages of layout Calibration; the report.
+    ''' </summary>
+    <Fact>
+    Public Sub CalibrationGraphsAndReportAreBuilt()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Calibrated()
+                   UI.Click(frm.mnuToolsBuildCalib)
+                   Dim Tabs As List(Of String) = frm.TabGraph.TabPages.Cast(Of TabPage).Select(Function(t) t.Text).ToList
+                   Assert.Equal({"DO at S1", "Prob DO at S1", "Scatter DO at S1", "DO at S2"}, Tabs.Take(4))
+                   With frm.ActiveGraphTab(Tabs.IndexOf("DO at S2")).Series(0)
+                       Assert.Equal(21, .ZedCurve.Points.Count)
+                       Assert.Equal(10, .ZedCurveMeas.Points.Count)
+                       Assert.Contains(.ZedCurveMeas, frm.ActiveGraphTab(Tabs.IndexOf("DO at S2")).Zed.GraphPane.CurveList)
+                   End With
+                   With frm.ActiveGraphTab(Tabs.IndexOf("Scatter DO at S1")).Series(0).ZedCurve
+                       Assert.Equal(21, .Points.Count)
+                   End With
+                   Dim Pages = Layouts("Calibration").PageContents
+                   Assert.Equal(2, Pages.Count)
+                   Assert.Equal("Calibration|CAL1|S2|DO|Default", Pages(1)(0, 1))
+                   Dim Report As String = ""
+                   UI.DialogHandler = Answer(Sub(m)
+                                                 m.btnStats.PerformClick()
+                                                 Report = m.ReportFile
+                                                 m.btnClose.PerformClick()
+                                             End Sub, Nothing)
+                   UI.Click(frm.mnuFileCalibration)
+                   ' opened in the desktop's browser; this machine has none, so the error names the file
+                   Assert.Contains(Report, UI.Messages.Single)
+                   Report = IO.File.ReadAllText(Report)
+                   Assert.Contains("<td>S1</td><td>10</td><td>5</td><td>6</td><td>1</td><td>1</td><td>1</td><td>20</td>", Report)
+                   Assert.Contains("<td>S2</td><td>10</td><td>15</td><td>17</td><td>2</td><td>2</td><td>2</td>", Report)
                End Sub)
     End Sub
 
