@@ -36,14 +36,18 @@ Public Class CalibrationTests
         Return frm
     End Function
 
+    ''' <summary>The file that file dialogs are answered with.</summary>
+    Private Shared FileName As String
+
     ''' <summary>
-    ''' Answers the manager once with Mgr, frmCalibration once with Fill (then OK), InputBoxes with
-    ''' the names in turn and warnings with OK.
+    ''' Answers file dialogs with FileName, the manager once with Mgr, frmCalibration once with Fill
+    ''' (then OK), InputBoxes with the names in turn, warnings and build options with OK and closes
+    ''' the series manager.
     ''' </summary>
     Private Shared Function Answer(ByVal Mgr As Action(Of frmCalibrationMgr), ByVal Fill As Action(Of frmCalibration), ByVal ParamArray Names As String()) As Func(Of Form, Boolean)
         Dim q As New Queue(Of String)(Names)
         Return Function(f)
-                   If f.Tag IsNot Nothing Then Return True
+                   If UI.AnswerFile(f, FileName) OrElse f.Tag IsNot Nothing Then Return True
                    If TypeOf f Is frmCalibrationMgr Then
                        f.Tag = 1
                        f.BeginInvoke(New Action(Sub() Mgr(f)))
@@ -58,6 +62,8 @@ Public Class CalibrationTests
                        f.AcceptButton.PerformClick()
                    ElseIf f.Text = "Warning" OrElse TypeOf f Is frmSelectStaPCode Then
                        f.AcceptButton.PerformClick()
+                   ElseIf TypeOf f Is frmSeries Then
+                       CType(f, frmSeries).btnClose.PerformClick()
                    Else
                        Return False
                    End If
@@ -161,6 +167,43 @@ Public Class CalibrationTests
                    Report = IO.File.ReadAllText(Report)
                    Assert.Contains("<td>S1</td><td>10</td><td>5</td><td>6</td><td>1</td><td>1</td><td>1</td><td>20</td>", Report)
                    Assert.Contains("<td>S2</td><td>10</td><td>15</td><td>17</td><td>2</td><td>2</td><td>2</td>", Report)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' frmCalibration's Save and Load of a .GraphCalib file (Load into a new dataset), and the
+    ''' calibration in a graph file, opened again after a restart.
+    ''' </summary>
+    <Fact>
+    Public Sub CalibrationFilesAreSavedAndLoaded()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Calibrated()
+                   FileName = IO.Path.Combine(IO.Path.GetDirectoryName(OpenTables(0).OriginalDBName), "map.GraphCalib")
+                   UI.DialogHandler = Answer(Sub(m)
+                                                 m.btnEdit.PerformClick()
+                                                 m.btnNew.PerformClick()
+                                                 m.btnClose.PerformClick()
+                                             End Sub, Sub(f)
+                                                          If f.Calibration.Name = "CAL1" Then f.btnSave.PerformClick() Else f.btnLoad.PerformClick()
+                                                      End Sub, "CAL2")
+                   UI.Click(frm.mnuFileCalibration)
+                   Dim Cal2 As clsTable = frm.CalibrationTable("CAL2")
+                   Assert.Equal({"S1", "S2"}, Cal2.GetStationList(""))
+                   Assert.Same(OpenTables(1), Cal2.Calibration.tblSimulated)
+                   Assert.Equal(1.0, Cal2.GetCalibrationPairs("S1", "DO").Average(Function(p) p(1) - p(0)), 9)
+                   FileName = IO.Path.ChangeExtension(FileName, ".graph")
+                   frm.SaveSettings(FileName, False, False)
+                   frm.Close()
+                   frm = New frmGraph With {.LoadFile = FileName}
+                   frm.Show()
+                   UI.DoEvents()
+                   Assert.Equal(4, OpenTables.Count)
+                   With frm.CalibrationTable("CAL1")
+                       Assert.Same(OpenTables(0), .Calibration.tblMeasured)
+                       Assert.Equal({"MAIN"}, .Calibration.dictBranches.Keys)
+                       Assert.Equal(2.0, .GetCalibrationPairs("S2", "DO").Average(Function(p) p(1) - p(0)), 9)
+                   End With
+                   Assert.Empty(UI.Messages)
                End Sub)
     End Sub
 
