@@ -202,9 +202,8 @@ Partial Public Class frmCalibration
             Dim nJ As Integer
             Dim nK As Integer
             For n As Integer = 0 To chkStationsSim.Items.Count - 1
-                ' IIf evaluates both calls. The WASP parse runs second and overwrites nI and nJ
-                ' whenever the name holds I=, J= and K=.
-                If IIf(IsEfdc, TryGetEfdcIJ(n, nI, nJ), TryGetWaspIJK(n, nI, nJ, nK)) AndAlso nI >= minI AndAlso nI <= maxI AndAlso Not lstJ.Contains(nJ) AndAlso Not lstJ.Contains(nJ) Then
+                ' BMD2 cells are read from the segments' I, J, K metadata, in the list's order.
+                If If(IsBMD2, TryGetBMD2IJK(Calibration.tblSimulated, n, nI, nJ, nK), If(IsEfdc, TryGetEfdcIJ(n, nI, nJ), TryGetWaspIJK(n, nI, nJ, nK))) AndAlso nI >= minI AndAlso nI <= maxI AndAlso Not lstJ.Contains(nJ) AndAlso Not lstJ.Contains(nJ) Then
                     lstJ.Add(nJ)
                 End If
             Next

@@ -207,4 +207,60 @@ Public Class CalibrationTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The 3-D tools: longitudinal branches built from pasted J indices and cell widths of an EFDC
+    ''' style model (cells "I=  i J=  j", depths Surf and Bot), then the cells of a BMD2 table's I, J
+    ''' and layer range mapped to the active station.
+    ''' </summary>
+    <Fact>
+    Public Sub ModelCellsMakeBranchesAndStations()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph()
+                   Dim d As String = IO.Path.GetDirectoryName(OpenTables(0).OriginalDBName)
+                   For Each m In {"efdc", "cells"}
+                       Dim Lines As New List(Of String) From {If(m = "efdc", "Variables,Surf DO,Bot DO", "Variables,DO")}
+                       For i As Integer = 1 To 3
+                           Lines.Add(String.Format("Segment,{0},I={1},J=1,K=1", If(m = "efdc", String.Format("I={0,3} J={1,3}", i, 1), "C" & i), i))
+                           Lines.Add(String.Format("2020-01-01 00:00,{0},1{1}", If(m = "efdc", String.Format("I={0,3} J={1,3}", i, 1), "C" & i), If(m = "efdc", ",2", "")))
+                       Next
+                       IO.File.WriteAllLines(IO.Path.Combine(d, m & ".bmd2"), Lines)
+                       Dim t As New clsTable
+                       Assert.True(t.CreateBMD2Table(IO.Path.Combine(d, m & ".bmd2"), ""))
+                       OpenTables.Add(t)
+                   Next
+                   UI.DialogHandler = Answer(Sub(m)
+                                                 m.btnNew.PerformClick()
+                                                 m.btnClose.PerformClick()
+                                             End Sub, Sub(f)
+                                                          f.cboTableMeas.SelectedIndex = 0
+                                                          f.chkShow3D.Checked = True
+                                                          f.cboTableSim.SelectedIndex = 2
+                                                          f.txtEfdcIndices.Text = "1"
+                                                          f.txtEfdcParmList.Text = "do"
+                                                          f.dgEFDC.Rows.Add(1, 1, 100, 0)
+                                                          f.dgEFDC.Rows.Add(2, 1, 120, 0)
+                                                          f.tabMain.SelectedIndex = 1
+                                                          f.tabSim.SelectedTab = f.tpTools
+                                                          f.btnEfdcBuildBranches.PerformClick()
+                                                          f.cboTableSim.SelectedIndex = 3
+                                                          f.lstStationsAgg.SelectedIndex = 0
+                                                          f.lstParmsAgg.SelectedIndex = 0
+                                                          f.cboEFDCMinI.SelectedIndex = 0
+                                                          f.cboEFDCMaxI.SelectedIndex = 1
+                                                          f.cboEFDCMinJ.SelectedIndex = 0
+                                                          f.cboEFDCMaxJ.SelectedIndex = 0
+                                                          f.chkEFDCDepth.SetItemChecked(0, True)
+                                                          f.chkEFDCDepth.SelectedIndex = 0
+                                                      End Sub, "CAL1")
+                   UI.Click(frm.mnuFileCalibration)
+                   With frm.CalibrationTable("CAL1").Calibration.dictBranches("Longitudinal Profile (J=1)")
+                       Assert.Equal({"I=1, J=1", "I=2, J=1", "I=3, J=1"}, .dictStations.Keys)
+                       Assert.Equal(220.0, .dictStations("I=3, J=1").Length)
+                       Assert.Equal({"C1", "C2"}, .dictStations("I=1, J=1").dictParameters("DO").lstStationsSim)
+                       Assert.Equal({"I=  2 J=  1"}, .dictStations("I=2, J=1").dictParameters("DO").lstStationsSim)
+                   End With
+                   Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
 End Class
