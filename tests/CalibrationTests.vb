@@ -263,4 +263,36 @@ Public Class CalibrationTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The rules under the jobs: the layout cell's calibration string read back; the source of an
+    ''' aggregate station is its first measured station and PCode; an aggregate station takes all
+    ''' its measured values and the mean of its simulated stations, within the dates.
+    ''' </summary>
+    <Fact>
+    Public Sub CalibrationStringSourcesAndAggregatesFollowTheirRules()
+        Dim Name As String = "", Site As String = "", Parm As String = "", Depth As String = ""
+        Assert.True(clsCalibration.TryParseCalibrationString(clsCalibration.GetCalibrationString("C", "Default", "S1", "DO"), Name, Site, Parm, Depth))
+        Assert.Equal({"C", "S1", "DO", "Default"}, {Name, Site, Parm, Depth})
+        Assert.False(clsCalibration.TryParseCalibrationString("DO at S1", Name, Site, Parm, Depth))
+        Dim d As String = MakeCsvs()
+        Dim c As New clsCalibration("C") With {.tblMeasured = New clsTable, .tblSimulated = New clsTable, .MinDate = New Date(2020, 1, 6), .MaxDate = New Date(2020, 1, 20)}
+        c.tblMeasured.CreateDatabaseFileTable(d, "meas.csv", "")
+        c.tblSimulated.CreateDatabaseFileTable(d, "sim.csv", "")
+        Dim p As New clsParameter("DOAVG")
+        p.lstStationsMeas.AddRange({"S2", "S1"})
+        p.lstParametersMeas.Add("DO")
+        p.lstStationsSim.AddRange({"S1", "S2"})
+        p.lstParametersSim.Add("DO")
+        c.dictBranches.Add("B", New clsBranch("B"))
+        c.dictBranches("B").dictStations.Add("AGG", New clsStation("AGG"))
+        c.dictBranches("B").dictStations("AGG").dictParameters.Add("DOAVG", p)
+        Assert.Equal({"S2", "DO", "S9"}, {c.GetSourceStationID("AGG", "DOAVG"), c.GetSourcePCode("AGG", "DOAVG"), c.GetSourceStationID("S9", "DO")})
+        Dim tbl As New clsTable
+        Assert.True(tbl.CreateCalibrationTable(c))
+        ' days 6 to 10 at S1 (value v) and S2 (v + 10) against the simulated (v + 1 + v + 12) / 2
+        Dim Pairs As List(Of Double()) = tbl.GetCalibrationPairs("AGG", "DOAVG")
+        Assert.Equal(10, Pairs.Count)
+        Assert.Equal(1.5, Pairs.Average(Function(x) x(1) - x(0)), 9)
+    End Sub
+
 End Class
