@@ -150,7 +150,8 @@ Public Class CalibrationTests
                        Assert.Contains(.ZedCurveMeas, frm.ActiveGraphTab(Tabs.IndexOf("DO at S2")).Zed.GraphPane.CurveList)
                    End With
                    With frm.ActiveGraphTab(Tabs.IndexOf("Scatter DO at S1")).Series(0).ZedCurve
-                       Assert.Equal(21, .Points.Count)
+                       Assert.Equal(10, .Points.Count)
+                       Assert.Equal(.Points(2).X + 1, .Points(2).Y)
                    End With
                    Dim Pages = Layouts("Calibration").PageContents
                    Assert.Equal(2, Pages.Count)
