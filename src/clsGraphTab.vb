@@ -234,7 +234,7 @@ Friend Class clsGraphTab
                 .RemoveZedCurve()
                 .AddZedCurve()
                 With Table.Calibration.SeriesFormats
-                    .Item(Series.Where(Function(o) o.Table Is Table).Count Mod .Count).Apply(s)
+                    .Item(Series.Where(Function(o) o.Table Is Table).Count Mod .Count).Apply(s, GraphType = enumGraphType.Scatter)
                 End With
             End If
             Series.Add(s)

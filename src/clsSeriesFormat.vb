@@ -9,8 +9,8 @@ Friend Class clsSeriesFormat
     Public Property SymbolType As clsSeries.enumSymbolType = clsSeries.enumSymbolType.Circle
     Public Property SymbolSize As Single = 5
 
-    ''' <summary>Gives the series this look.</summary>
-    Friend Sub Apply(ByVal s As clsSeries)
+    ''' <summary>Gives the series this look; with Points (scatter graphs) its own values are symbols too.</summary>
+    Friend Sub Apply(ByVal s As clsSeries, ByVal Points As Boolean)
         s.LineColor = Color
         s.SymbolBorderColor = Color
         s.SymbolFillColor = Color
@@ -18,7 +18,7 @@ Friend Class clsSeriesFormat
         s.LineWidth = LineWidth
         s.SymbolType = SymbolType
         s.SymbolSize = SymbolSize
-        s.ZedCurve.Symbol.IsVisible = False
+        If Points Then s.LineType = clsSeries.enumLineType.None Else s.ZedCurve.Symbol.IsVisible = False
     End Sub
 
     ''' <summary>"colour;line type;width;symbol type;size", as Parse reads it.</summary>
