@@ -41,8 +41,8 @@ Public Class CalibrationTests
 
     ''' <summary>
     ''' Answers file dialogs with FileName, the manager once with Mgr, frmCalibration once with Fill
-    ''' (then OK), InputBoxes with the names in turn, warnings and build options with OK and closes
-    ''' the series manager.
+    ''' (then OK), InputBoxes with the names in turn, warnings and build options with OK, a table
+    ''' choice with the first and closes the series manager.
     ''' </summary>
     Private Shared Function Answer(ByVal Mgr As Action(Of frmCalibrationMgr), ByVal Fill As Action(Of frmCalibration), ByVal ParamArray Names As String()) As Func(Of Form, Boolean)
         Dim q As New Queue(Of String)(Names)
@@ -62,6 +62,9 @@ Public Class CalibrationTests
                        f.AcceptButton.PerformClick()
                    ElseIf f.Text = "Warning" OrElse TypeOf f Is frmSelectStaPCode Then
                        f.AcceptButton.PerformClick()
+                   ElseIf TypeOf f Is frmClose Then
+                       CType(f, frmClose).lstTables.SelectedIndex = 0
+                       CType(f, frmClose).btnOK.PerformClick()
                    ElseIf TypeOf f Is frmSeries Then
                        CType(f, frmSeries).btnClose.PerformClick()
                    Else
@@ -193,6 +196,7 @@ Public Class CalibrationTests
                    Assert.Same(OpenTables(1), Cal2.Calibration.tblSimulated)
                    Assert.Equal(1.0, Cal2.GetCalibrationPairs("S1", "DO").Average(Function(p) p(1) - p(0)), 9)
                    FileName = IO.Path.ChangeExtension(FileName, ".graph")
+                   frm.mnuToolsBuildCalib.PerformClick()
                    frm.SaveSettings(FileName, False, False)
                    frm.Close()
                    frm = New frmGraph With {.LoadFile = FileName}
@@ -204,6 +208,7 @@ Public Class CalibrationTests
                        Assert.Equal({"MAIN"}, .Calibration.dictBranches.Keys)
                        Assert.Equal(2.0, .GetCalibrationPairs("S2", "DO").Average(Function(p) p(1) - p(0)), 9)
                    End With
+                   Assert.Equal(10, frm.ActiveGraphTab(0).Series(0).ZedCurveMeas.Points.Count)
                    Assert.Empty(UI.Messages)
                End Sub)
     End Sub
