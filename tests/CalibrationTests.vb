@@ -183,6 +183,8 @@ Public Class CalibrationTests
         UI.Run(Sub()
                    Dim frm As frmGraph = Calibrated()
                    FileName = IO.Path.Combine(IO.Path.GetDirectoryName(OpenTables(0).OriginalDBName), "map.GraphCalib")
+                   ' the dialogs start in the folder of the graph file (one of an earlier test may be gone)
+                   GroupFileName = IO.Path.ChangeExtension(FileName, ".graph")
                    UI.DialogHandler = Answer(Sub(m)
                                                  m.btnEdit.PerformClick()
                                                  m.btnNew.PerformClick()
