@@ -54,9 +54,8 @@ Public Class TableTests
         Dim n As Integer = 0
         Dim Handled As New HashSet(Of Form)
         Return Function(frm)
-                   Dim Answered As Boolean = Equals(frm.Tag, "Answered")
                    If UI.AnswerFile(frm, If(n < Files.Length, String.Join(" ", Files(n).Split("*"c).Select(Function(x) """" & F(x) & """")), "")) Then
-                       If Not Answered AndAlso Equals(frm.Tag, "Answered") Then n += 1
+                       If frm.Tag IsNot Nothing AndAlso Handled.Add(frm) Then n += 1
                        Return True
                    End If
                    Dim Ready As Func(Of Boolean) = Function() Application.OpenForms.Cast(Of Form).Last Is frm

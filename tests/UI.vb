@@ -42,7 +42,7 @@ Friend Module UI
                             CloseAll()
                         End Try
                     End Sub))
-        If Not Pending.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3)) Then
+        If Not Pending.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then
             ' the UI thread stays busy, so the tests after this one cannot run
             Stuck = "open forms: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name))
             Throw New TimeoutException("The test did not finish; " & Stuck)
@@ -118,14 +118,14 @@ Friend Module UI
     End Function
 
     ''' <summary>
-    ''' Answers a file dialog with FileName (several each in quotes) and opens or saves, once for each
-    ''' time it is shown; with FileType (an extension) it first picks the file type that lists it.
-    ''' False for a form that is no file dialog.
+    ''' Answers a file dialog with FileName (several each in quotes) and opens or saves (again if it is
+    ''' still open two seconds later: Mono at times passes over a click); with FileType (an extension)
+    ''' it first picks the file type that lists it. False for a form that is no file dialog.
     ''' </summary>
     Friend Function AnswerFile(ByVal frm As Form, ByVal FileName As String, Optional ByVal FileType As String = "") As Boolean
         Dim dlg As FileDialog = FileDialogOf(frm)
         If dlg Is Nothing Then Return False
-        If Equals(frm.Tag, "Answered") Then Return True
+        If TypeOf frm.Tag Is Date AndAlso Now < CDate(frm.Tag).AddSeconds(2) Then Return True
         Dim Types As ComboBox = Field(dlg, "fileTypeComboBox")
         Dim i As Integer = Types.Items.Cast(Of Object).ToList.FindIndex(Function(t) FileType <> "" AndAlso t.ToString.ToLower.Contains("*" & FileType))
         If i >= 0 AndAlso Types.SelectedIndex <> i Then
@@ -133,8 +133,7 @@ Friend Module UI
             Return True
         End If
         CType(Field(dlg, "fileNameComboBox"), ComboBox).Text = FileName
-        frm.Tag = "Answered"
-        AddHandler frm.VisibleChanged, Sub() frm.Tag = Nothing
+        frm.Tag = Now
         ' from the dialog's own loop, where the dialogs that saving opens are answered
         frm.BeginInvoke(New Action(AddressOf CType(Field(dlg, "openSaveButton"), Button).PerformClick))
         Return True
