@@ -118,14 +118,22 @@ Friend Module UI
     End Function
 
     ''' <summary>
-    ''' Answers a file dialog with FileName (several each in quotes) and opens or saves (again if it is
-    ''' still open two seconds later: Mono at times passes over a click); with FileType (an extension)
-    ''' it first picks the file type that lists it. False for a form that is no file dialog.
+    ''' Answers a file dialog with FileName (several each in quotes) and opens or saves; if it is still
+    ''' open two seconds later (Mono at times passes over the click), closes it with the names and OK.
+    ''' With FileType (an extension) it first picks the file type that lists it. False for a form that
+    ''' is no file dialog.
     ''' </summary>
     Friend Function AnswerFile(ByVal frm As Form, ByVal FileName As String, Optional ByVal FileType As String = "") As Boolean
         Dim dlg As FileDialog = FileDialogOf(frm)
         If dlg Is Nothing Then Return False
-        If TypeOf frm.Tag Is Date AndAlso Now < CDate(frm.Tag).AddSeconds(2) Then Return True
+        If TypeOf frm.Tag Is Date Then
+            If Now < CDate(frm.Tag).AddSeconds(2) Then Return True
+            ' the click was passed over: the names and OK are given as the button gives them
+            GetType(FileDialog).GetField("fileNames", Hidden).SetValue(dlg, FileName.Split(""""c).Select(Function(n) n.Trim).Where(Function(n) n <> "").ToArray)
+            GetType(FileDialog).GetField("disable_form_closed_event", Hidden).SetValue(dlg, True)
+            frm.DialogResult = DialogResult.OK
+            Return True
+        End If
         Dim Types As ComboBox = Field(dlg, "fileTypeComboBox")
         Dim i As Integer = Types.Items.Cast(Of Object).ToList.FindIndex(Function(t) FileType <> "" AndAlso t.ToString.ToLower.Contains("*" & FileType))
         If i >= 0 AndAlso Types.SelectedIndex <> i Then
