@@ -14,6 +14,8 @@ set +e
 # failed run is run once more, and the second run's result counts.
 for Run in 1 2; do
   export HOME=$(mktemp -d)
+  # Mono's file dialog starts on the desktop folder and reports it missing in a new home.
+  mkdir -p "$HOME/Desktop"
   # A test that hangs may keep Mono from ending, so the run has a time limit of its own.
   timeout -k 30 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" tests/bin/Release/net48/WRDBGraph.Tests.dll -parallel none -noshadow 2>&1 | tee tests/bin/test.log
   # The runner's summary line reads "Total: T, Errors: E, Failed: F, Skipped: S, ...".
