@@ -253,17 +253,17 @@ Namespace Global.WRDB.Table
             TempFile = IO.Path.GetTempFileName
             WRDBProject = New Project.clsProject With {.DB = New DBProviders.clsDB(TempFile)}
             TableName = Calibration.Name
-            Dim Dates As String = ""
-            If Calibration.MinDate <> Now.Date OrElse Calibration.MaxDate <> Now.Date Then Dates = String.Format(" AND Date_Time >= '{0}' AND Date_Time < '{1}'", Calibration.MinDate.Date.ToString(Graph.SqlDateFormat), Calibration.MaxDate.Date.AddDays(1).ToString(Graph.SqlDateFormat))
+            Dim Dates As Object() = {"0001-01-01", "9999-12-31"}
+            If Calibration.MinDate <> Now.Date OrElse Calibration.MaxDate <> Now.Date Then Dates = {Calibration.MinDate.Date.ToString(Graph.SqlDateFormat), Calibration.MaxDate.Date.AddDays(1).ToString(Graph.SqlDateFormat)}
             With WRDBProject.DB
                 .ExecuteParamNonQuery(String.Format("CREATE TABLE {0} (Station_ID TEXT, Date_Time DATETIME, PCode TEXT, Result DOUBLE, Depth_M DOUBLE, RCode TEXT); CREATE TABLE Measured AS SELECT * FROM {0}; BEGIN", .AddBrackets(TableName)))
                 For Each sta As Graph.clsStation In Calibration.dictBranches.Values.SelectMany(Function(b) b.dictStations.Values)
                     For Each prm As Graph.clsParameter In sta.dictParameters.Values
                         Dim Rows = Function(t As clsTable, Stations As List(Of String), PCodes As List(Of String), Sql As String)
                                        Dim n As Integer = Stations.Count + PCodes.Count
-                                       Dim Where As String = String.Format(" WHERE Result IS NOT NULL AND Station_ID IN ({0}) AND PCode IN ({1}){2} AND (Depth_M IS NULL OR Depth_M BETWEEN @p{3} AND @p{4})", Params(0, Stations.Count), Params(Stations.Count, PCodes.Count), Dates, n, n + 1)
+                                       Dim Where As String = String.Format(" WHERE Result IS NOT NULL AND Station_ID IN ({0}) AND PCode IN ({1}) AND Date_Time >= @p{2} AND Date_Time < @p{3} AND (Depth_M IS NULL OR Depth_M BETWEEN @p{4} AND @p{5})", Params(0, Stations.Count), Params(Stations.Count, PCodes.Count), n, n + 1, n + 2, n + 3)
                                        Dim lst As New List(Of Object())
-                                       Using rdr As DbDataReader = t.Reader(Sql & Where & If(Sql.Contains("AVG"), " GROUP BY Date_Time", ""), Stations.Concat(PCodes).Cast(Of Object).Concat({prm.MinDepth, prm.MaxDepth}).ToArray)
+                                       Using rdr As DbDataReader = t.Reader(Sql & Where & If(Sql.Contains("AVG"), " GROUP BY Date_Time", ""), Stations.Concat(PCodes).Cast(Of Object).Concat(Dates).Concat({prm.MinDepth, prm.MaxDepth}).ToArray)
                                            While rdr.Read
                                                Dim r(rdr.FieldCount - 1) As Object
                                                rdr.GetValues(r)
