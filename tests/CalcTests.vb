@@ -212,6 +212,9 @@ Public Class CalcTests
                     Calc(frm, 2, Function(f) f.mnuCalcSine, Enter("365"))
                     Assert.Equal(3, frm.ActiveGraphTab.Series.Count)
                     Assert.Equal(2, UI.Messages.Count)
+                    ' Both show their lines, indents and bullets, not their escapes.
+                    Assert.DoesNotContain("\", String.Join("", UI.Messages))
+                    Assert.Contains(vbTab & ChrW(&H2022) & " Adjust", UI.Messages(1))
                 End Sub)
     End Sub
 

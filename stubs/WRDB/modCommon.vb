@@ -18,7 +18,7 @@ Namespace Global.WRDB
         ''' Shows an error message; the exception's message (and its inner one) follows the text.
         ''' </summary>
         Public Sub ErrorMsg(Optional ByVal Msg As String = "", Optional ByVal ex As Exception = Nothing)
-            Dim Text As String = Msg.Replace("\n", vbCrLf)
+            Dim Text As String = Unescape(Msg)
             If ex IsNot Nothing Then
                 Text &= If(Text = "", "", vbCrLf & vbCrLf) & ex.Message
                 If ex.InnerException IsNot Nothing Then Text &= vbCrLf & ex.InnerException.Message
@@ -28,11 +28,11 @@ Namespace Global.WRDB
         End Sub
 
         ''' <summary>
-        ''' Shows a formatted warning with OK and Cancel buttons; "\n" in the text starts a new line.
+        ''' Shows a formatted warning with OK and Cancel buttons; its escapes are turned as Unescape says.
         ''' </summary>
         Public Function WarningMsg(ByVal Format As String, ByVal ParamArray Args As Object()) As DialogResult
             Dim Text As String = If(Args.Length = 0, Format, String.Format(Format, Args))
-            Return MessageBox.Show(Text.Replace("\n", vbCrLf), "Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning)
+            Return MessageBox.Show(Unescape(Text), "Warning", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning)
         End Function
 
         ''' <summary>
@@ -65,7 +65,15 @@ Namespace Global.WRDB
         End Function
 
         Public Function StringFormat(ByVal Format As String, ByVal ParamArray Args As Object()) As String
-            Return String.Format(Format, Args)
+            Return Unescape(String.Format(Format, Args))
+        End Function
+
+        ''' <summary>
+        ''' Turns the escapes that messages are written with into what they stand for: "\n" a new
+        ''' line, "\t" a tab, "\b" a bullet and "\\" a backslash.
+        ''' </summary>
+        Private Function Unescape(ByVal Msg As String) As String
+            Return Text.RegularExpressions.Regex.Replace(Msg, "\\([ntb\\])", Function(m) {vbLf, vbTab, ChrW(&H2022), "\"}("ntb\".IndexOf(m.Groups(1).Value)))
         End Function
 
         ''' <summary>
