@@ -30,6 +30,9 @@ Public Class frmStats
             Dim Lines As New List(Of String) From {n.Text}
             For Each c As TreeNode In n.Nodes
                 Lines.Add(c.Text)
+                For Each g As TreeNode In c.Nodes
+                    Lines.Add(g.Text)
+                Next
             Next
             With ActiveGraphTab.GraphOptions
                 .NoteText = If(.NoteText = "", "", .NoteText & "\n") & String.Join("\n", Lines)
@@ -49,7 +52,8 @@ Public Class frmStats
 
     ''' <summary>
     ''' Refills the tree from the active tab, as the graph asks after every change: a node per
-    ''' series holding the count, minimum, maximum, mean, median and standard deviation of its values.
+    ''' series holding the count, minimum, maximum, mean, median and standard deviation of its values,
+    ''' and with several series a summary node holding them all.
     ''' </summary>
     Public Overrides Sub Refresh()
         tvStats.Nodes.Clear()
@@ -71,6 +75,12 @@ Public Class frmStats
                     n.Nodes.Add("Standard deviation: " & If(v.Count > 1, Math.Sqrt(v.Sum(Function(x) (x - Mean) ^ 2) / (v.Count - 1)), 0).ToString("G6"))
                 End If
             Next
+            If tvStats.Nodes.Count > 1 Then
+                Dim Summary As TreeNode = tvStats.Nodes.Add("Summary for All Series")
+                For Each n As TreeNode In tvStats.Nodes
+                    If n IsNot Summary Then Summary.Nodes.Add(CType(n.Clone, TreeNode))
+                Next
+            End If
             tvStats.ExpandAll()
         End If
         MyBase.Refresh()

@@ -184,7 +184,7 @@ Public Class TabTests
                    Assert.Equal({"1. DO X", "1. DO Y", "2. pH X", "2. pH Y"}, CType(Grid.DataSource, DataTable).Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
                    Assert.Equal(10.0, CType(Grid.DataSource, DataTable).Rows(2)(1))
                    Dim Stats = Function() StatsForm.tvStats.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & ": " & String.Join(", ", n.Nodes.Cast(Of TreeNode).Select(Function(c) c.Text)))
-                   Assert.Equal({"DO: Count: 3, Minimum: 1, Maximum: 10, Mean: 5, Median: 4, Standard deviation: 4.58258", "pH: Count: 2, Minimum: 7, Maximum: 8, Mean: 7.5, Median: 7.5, Standard deviation: 0.707107"}, Stats())
+                   Assert.Equal({"DO: Count: 3, Minimum: 1, Maximum: 10, Mean: 5, Median: 4, Standard deviation: 4.58258", "pH: Count: 2, Minimum: 7, Maximum: 8, Mean: 7.5, Median: 7.5, Standard deviation: 0.707107", "Summary for All Series: DO, pH"}, Stats())
                    frm.AddGraphTab()
                    AddValues(frm, "Q", 2)
                    frm.TabGraph.SelectedIndex = 0
@@ -200,6 +200,9 @@ Public Class TabTests
                    frm.TabGraph.SelectedIndex = 0
                    frm.mnuViewStats.PerformClick()
                    Assert.True(StatsForm.Visible)
+                   ' Tools > Annotate > Statistics notes every series of a tab.
+                   UI.Click(frm.mnuToolsAnnotateStats)
+                   Assert.Equal("Summary for All Series\nDO\nCount: 3\nMinimum: 1\nMaximum: 10\nMean: 5\nMedian: 4\nStandard deviation: 4.58258\npH\nCount: 2\nMinimum: 7\nMaximum: 8\nMean: 7.5\nMedian: 7.5\nStandard deviation: 0.707107", frm.ActiveGraphTab(0).GraphOptions.NoteText)
                    Assert.Empty(UI.Messages)
                    frm._IsModified = False
                    frm.Close()
