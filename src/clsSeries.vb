@@ -1320,6 +1320,11 @@ Imports WRDB.Data
 
 #Region " BOX AND WHISKER CALCULATIONS "
 
+    ''' <summary>
+    ''' The values that the boxes of a box-and-whisker series are drawn from (empty for other symbols).
+    ''' </summary>
+    Friend BoxValues As New List(Of Double)
+
     ' Performs calculations to find median, Q25, Q75, min, and max values
     '   for a box and whisker plot
     Protected Sub CalcStats(ByVal lst As List(Of Double), ByRef Median As Double, _

@@ -17,6 +17,7 @@ Friend Class clsSeriesTimeSeries
         If Table Is Nothing OrElse IsCalc OrElse Table.WRDBProject Is Nothing Then Exit Sub
         Try
             ZedCurve.Clear()
+            BoxValues = New List(Of Double)
             Dim Points As List(Of KeyValuePair(Of Date, Double)) = ReadPoints()
             If AggregationPeriod = enumAggregationPeriod.None Then
                 For Each pt As KeyValuePair(Of Date, Double) In Points
@@ -34,6 +35,7 @@ Friend Class clsSeriesTimeSeries
                     End Select
                     If SymbolType = enumSymbolType.Box_Whisker Then
                         Dim Median, Q25, Q75, Min, Max As Double
+                        BoxValues.AddRange(Values)
                         CalcStats(Values, Median, Q25, Q75, Min, Max)
                         AddBWSymbol(ZedCurve, X, (New XDate(PeriodEnd).XLDate - New XDate(grp.Key).XLDate) * SymbolSize / 100, Median, Q25, Q75, Min, Max)
                     Else

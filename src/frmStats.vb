@@ -52,17 +52,23 @@ Public Class frmStats
 
     ''' <summary>
     ''' Refills the tree from the active tab, as the graph asks after every change: a node per
-    ''' series holding the count, minimum, maximum, mean, median and standard deviation of its values,
-    ''' and with several series a summary node holding them all.
+    ''' series holding the count, minimum, maximum, mean, median and standard deviation of its values
+    ''' (of those a box-and-whisker series draws as boxes), and with several series a summary node
+    ''' holding them all.
     ''' </summary>
     Public Overrides Sub Refresh()
         tvStats.Nodes.Clear()
         If ActiveGraphTab() IsNot Nothing Then
             For Each s As clsSeries In ActiveGraphTab.Series
                 Dim v As New List(Of Double)
-                For i As Integer = 0 To s.ZedCurve.Points.Count - 1
-                    If Not s.ZedCurve.Points(i).IsInvalid Then v.Add(s.ZedCurve.Points(i).Y)
-                Next
+                ' A calculated series cloned from a box series holds that series' values but points of its own.
+                If s.BoxValues.Count > 0 And Not s.IsCalc Then
+                    v.AddRange(s.BoxValues)
+                Else
+                    For i As Integer = 0 To s.ZedCurve.Points.Count - 1
+                        If Not s.ZedCurve.Points(i).IsInvalid Then v.Add(s.ZedCurve.Points(i).Y)
+                    Next
+                End If
                 v.Sort()
                 Dim n As TreeNode = tvStats.Nodes.Add(s.Label)
                 n.Nodes.Add("Count: " & v.Count)

@@ -161,6 +161,10 @@ Public Class GraphTests
                    ' Weekly means: Jan 2-4 (Sun-Sat week of Dec 29) and Jan 5-8.
                    frm.mnuGraphAPWeek.PerformClick()
                    Assert.Equal({2.0, 5.5}, Enumerable.Range(0, s.ZedCurve.NPts).Select(Function(i) s.ZedCurve.Points(i).Y))
+                   ' Drawn as boxes, the series' statistics are still those of its 7 values.
+                   s.SymbolType = clsSeries.enumSymbolType.Box_Whisker
+                   frm.mnuViewStats.PerformClick()
+                   Assert.Equal({"Count: 7", "Minimum: 1", "Maximum: 7", "Mean: 4"}, StatsForm.tvStats.Nodes(0).Nodes.Cast(Of TreeNode).Take(4).Select(Function(n) n.Text))
                End Sub)
     End Sub
 
