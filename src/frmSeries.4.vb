@@ -104,8 +104,8 @@ Partial Public Class frmSeries
 			crv = basecrv
 
 			If GraphType = enumGraphType.TimeSeries Then
-				Dim MinLimit1 As Double
-				Dim MaxLimit1 As Double
+				Dim MinLimit1 As Double = Double.MinValue
+				Dim MaxLimit1 As Double = Double.MaxValue
 				Dim MinLimit2 As Double
 				Dim MaxLimit2 As Double
 
@@ -175,11 +175,12 @@ Partial Public Class frmSeries
 				Loop
 
 				s = ""
-				' MinLimit1 and MaxLimit1 now hold the values from the last lookup made.
+				' MinLimit1 and MaxLimit1 now hold the values from the last lookup found; with none
+				' found there is no limit, and FitStats is left unchanged.
 				If MinLimit1 <> Double.MinValue Then s = MinLimit1
 				If MaxLimit1 <> Double.MaxValue Then s += IIf(s = "", "", " and ") & MaxLimit1
 				If FoundVariable Then s = "Variable"
-				FitStats = String.Format("Criteria Limits = {0}", s)
+				If s <> "" Then FitStats = String.Format("Criteria Limits = {0}", s)
 
 			Else
 				Dim MinLimit As Double

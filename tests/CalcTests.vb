@@ -164,6 +164,9 @@ Public Class CalcTests
                     s = Calc(frm, 0, Function(f) f.mnuCalcPCodeLimit)
                     Assert.StartsWith("43831,2 43861,2 ", Points(s))
                     Assert.Equal("Criteria Limits = 2", s.StatsText)
+                    ' P2 has no criteria, so no limits either.
+                    frm.ActiveGraphTab.Series(0).PCode = "P2"
+                    Assert.Equal("", Calc(frm, 0, Function(f) f.mnuCalcPCodeLimit).StatsText)
                     Assert.Empty(UI.Messages)
                 End Sub)
     End Sub
