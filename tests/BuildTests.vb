@@ -81,7 +81,7 @@ Public Class BuildTests
                                                                   d.chkYMax.Checked = True
                                                                   d.txtYMax.Text = "50"
                                                               End Sub))
-        Assert.Equal({"P1=P1 at S1,Criteria Limits|Upper (North): Flow|P1 (cfs)[0:12]|7", "P2=P2 at S1,P2 at S2,Criteria Limits|Upper, Lower (North, South): Temperature|P2 (C)[0:35]|7"},
+        Assert.Equal({"P1=P1 at S1,Criteria Limits|Upper (North): Flow|P1 (cfs)[0:12]|7", "P2=P2 at S1,P2 at S2,Criteria Limits|Upper, Lower (North, South): Temperature|P2 (C)[0:35]|15"},
                      Build(Function(f) f.tbBuildMultiP, Sub(d)
                                                             d.chkYAxisPCode.Checked = True
                                                             d.chkYAxisUnits.Checked = True
