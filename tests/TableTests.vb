@@ -267,6 +267,38 @@ Public Class TableTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The data tables of a database file with no Stations, Branches or PCodes table, one of them
+    ''' lacking RCode and Depth_M, draw the series added in the series manager with no error.
+    ''' </summary>
+    <Fact>
+    Public Sub DataTablesOfAFileWithoutStationsOrSomeColumnsDraw()
+        Using DB As New WRDB.DBProviders.clsDB(F("multi.db"))
+            DB.ExecuteParamNonQuery("CREATE TABLE Upstream (Station_ID, Date_Time, PCode, Result, Depth_M, LEW_Pct, CCode, LCode, SCode, QCode, RCode); CREATE TABLE Downstream (Station_ID, Date_Time, PCode, Result);" &
+                "CREATE TABLE Notes (Note); INSERT INTO Upstream (Station_ID, Date_Time, PCode, Result) VALUES ('U1','2020-01-01','COND',336.372),('U1','2020-01-02','COND',340);" &
+                "INSERT INTO Downstream VALUES ('D1','2020-01-01','COND',1),('D1','2020-01-02','COND',2),('D1','2020-01-03','COND',3)")
+        End Using
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Graph("multi.db")
+                   Dim t As New clsTable
+                   Assert.True(t.CreateDatabaseFileTable(F("multi.db"), "Downstream", ""))
+                   OpenTables.Add(t)
+                   UI.DialogHandler = Handle(New List(Of String), Function(s)
+                                                                     For Each Pick In {"U1", "D1"}
+                                                                         s.lstFiles.SelectedIndex = If(Pick = "U1", 0, 1)
+                                                                         s.lstStations.SelectedItem = Pick
+                                                                         s.lstPCodes.SelectedItem = "COND"
+                                                                         s.btnAddLeft.PerformClick()
+                                                                     Next
+                                                                     Return ""
+                                                                 End Function)
+                   frm.mnuToolsManage.PerformClick()
+                   Assert.Empty(UI.Messages)
+                   Assert.Equal({"336.372 340", "1 2 3"}, frm.ActiveGraphTab.Series.Select(Function(x) String.Join(" ", CType(x.ZedCurve.Points, ZedGraph.PointPairList).Select(Function(p) p.Y))))
+                   Quit(frm)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub EmptyFileOrFileWithoutStationIDIsReportedAndTheProgramGoesOn()
         For Each File As String In {"empty.csv", "nostation.csv"}

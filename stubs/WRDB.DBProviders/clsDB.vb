@@ -82,7 +82,7 @@ Namespace Global.WRDB.DBProviders
         End Function
 
         Public Function TableExists(ByVal TableName As String) As Boolean
-            Return CLng(NewCommand("SELECT COUNT(*) FROM sqlite_master WHERE type IN ('table','view') AND name=@p0 COLLATE NOCASE", {TableName.Trim("["c, "]"c)}).ExecuteScalar) > 0
+            Return CLng(NewCommand("SELECT COUNT(*) FROM (SELECT type, name FROM sqlite_master UNION ALL SELECT type, name FROM sqlite_temp_master) WHERE type IN ('table','view') AND name=@p0 COLLATE NOCASE", {TableName.Trim("["c, "]"c)}).ExecuteScalar) > 0
         End Function
 
         ''' <summary>

@@ -9,6 +9,8 @@
 '   PCodes tables built from it.
 ' - model output (.bmd, .bmd2, in the layout of BMD.Core's clsBMD.vb): read alike (ReadModel).
 ' A database's data table is the one named, else its first table with Station_ID and Result columns.
+' What a database lacks of these (the standard columns of its data table; Stations, Branches, PCodes)
+' is made from its data table as temporary views and tables of the connection, the file left as it is.
 ' SqlString (kept in graph files) is an SQL condition choosing the rows of the data table; "" = all.
 Imports System.Data.Common
 Namespace Global.WRDB.Table
@@ -363,6 +365,9 @@ Namespace Global.WRDB.Table
                 DataSource = DatabaseFile
                 TableName = Name
                 If Type = enumTableType.DatabaseFile Then TableFile = Name
+                Dim Missing As String() = Standard.Keys.Except(Query("SELECT name FROM pragma_table_info(@p0)", Name), StringComparer.OrdinalIgnoreCase).ToArray
+                If Missing.Length > 0 Then WRDBProject.DB.ExecuteParamNonQuery(String.Format("CREATE TEMP VIEW {0} AS SELECT *, NULL AS {1} FROM main.{0}", WRDBProject.DB.AddBrackets(Name), String.Join(", NULL AS ", Missing)))
+                MakeLists()
                 FillPCodeSupport()
                 Return True
             Catch ex As Exception
@@ -410,9 +415,7 @@ Namespace Global.WRDB.Table
                 OriginalDBName = FileName
                 TableName = "[" & IO.Path.GetFileNameWithoutExtension(FileName) & "#TXT]"
                 With WRDBProject.DB
-                    .ExecuteParamNonQuery(String.Format("CREATE TABLE {0} ({1}); CREATE TABLE Stations (Station_ID TEXT, Station_Name TEXT, Branch_ID TEXT, River_Mile DOUBLE);" &
-                        "CREATE TABLE Branches (Branch_ID TEXT, Branch_Name TEXT); CREATE TABLE PCodes (PCode TEXT, Anal_Name TEXT, Units TEXT, Min_Criteria DOUBLE, Max_Criteria DOUBLE); BEGIN",
-                        TableName, String.Join(",", All.Select(Function(c) "[" & c & "] " & If(Standard.ContainsKey(c), Standard(c), "TEXT")))))
+                    .ExecuteParamNonQuery(String.Format("CREATE TABLE {0} ({1}); BEGIN", TableName, String.Join(",", All.Select(Function(c) "[" & c & "] " & If(Standard.ContainsKey(c), Standard(c), "TEXT")))))
                     Dim Sql As String = String.Format("INSERT INTO {0} VALUES ({1})", TableName, Params(0, All.Count))
                     Using Parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(FileName)
                         Parser.SetDelimiters(Delimiter)
@@ -424,9 +427,9 @@ Namespace Global.WRDB.Table
                             .ExecuteParamNonQuery(Sql, All.Select(Function(c, i) Value(c, If(i < Columns.Length AndAlso i < Fields.Length, Fields(i), ""))).ToArray)
                         End While
                     End Using
-                    .ExecuteParamNonQuery(String.Format("INSERT INTO Stations (Station_ID) SELECT DISTINCT Station_ID FROM {0} WHERE Station_ID IS NOT NULL;" &
-                        "INSERT INTO PCodes (PCode) SELECT DISTINCT PCode FROM {0} WHERE PCode IS NOT NULL; COMMIT", TableName))
+                    .ExecuteParamNonQuery("COMMIT")
                 End With
+                MakeLists()
                 FillPCodeSupport()
                 Return True
             Catch ex As Exception
@@ -449,6 +452,20 @@ Namespace Global.WRDB.Table
                 Case Else : Return Text
             End Select
         End Function
+
+        ''' <summary>
+        ''' Makes the Stations, Branches and PCodes tables the database lacks from the data table, as
+        ''' temporary tables of the connection.
+        ''' </summary>
+        Private Sub MakeLists()
+            With WRDBProject.DB
+                If Not Has("Stations") Then .ExecuteParamNonQuery(String.Format("CREATE TEMP TABLE Stations (Station_ID TEXT, Station_Name TEXT, Branch_ID TEXT, River_Mile DOUBLE);" &
+                    "INSERT INTO Stations (Station_ID) SELECT DISTINCT Station_ID FROM {0} WHERE Station_ID IS NOT NULL", .AddBrackets(TableName)))
+                If Not Has("Branches") Then .ExecuteParamNonQuery("CREATE TEMP TABLE Branches (Branch_ID TEXT, Branch_Name TEXT)")
+                If Not Has("PCodes") Then .ExecuteParamNonQuery(String.Format("CREATE TEMP TABLE PCodes (PCode TEXT, Anal_Name TEXT, Units TEXT, Min_Criteria DOUBLE, Max_Criteria DOUBLE);" &
+                    "INSERT INTO PCodes (PCode) SELECT DISTINCT PCode FROM {0} WHERE PCode IS NOT NULL", .AddBrackets(TableName)))
+            End With
+        End Sub
 
         ''' <summary>
         ''' Fills PCodeSupport from the database's PCodes table (whichever of its columns it has).
