@@ -204,8 +204,9 @@ Partial Public Class frmGraph
                     If Not ApplyToAllTabs Then .FromPage = TabGraph.SelectedIndex + 1 : .ToPage = .FromPage
                     .PrintRange = IIf(ApplyToAllTabs, System.Drawing.Printing.PrintRange.AllPages, System.Drawing.Printing.PrintRange.SomePages)
                 Else
+                    ' A manual layout of one page is asked for as the range of page 1 to 1, likewise.
                     .ToPage = Layout.PageContents.Count
-                    .PrintRange = IIf(.ToPage > 1, System.Drawing.Printing.PrintRange.AllPages, System.Drawing.Printing.PrintRange.CurrentPage)
+                    .PrintRange = IIf(.ToPage > 1, System.Drawing.Printing.PrintRange.AllPages, System.Drawing.Printing.PrintRange.SomePages)
                 End If
             End With
 

@@ -84,6 +84,38 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Print with a manual layout of one page (two panes, one a tab) prints that page with both graphs.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintOneManualPageToPdf()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph(2)
+                   Dim Layout As New clsLayout("TwoUp") With {.NumCols = 2, .AutoAssign = False}
+                   Layout.PageContents(0)(0, 0) = frm.TabGraph.TabPages(0).Text
+                   Layout.PageContents(0)(1, 0) = frm.TabGraph.TabPages(1).Text
+                   Layouts.Add(Layout.Name, Layout)
+                   Dim PdfDir As String = Path.Combine(If(Environment.GetEnvironmentVariable("REAL_HOME"), Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)), "PDF")
+                   Dim Before As String() = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir), {})
+                   UI.DialogHandler = Function(dlg)
+                                          If TypeOf dlg Is frmLayout Then CType(dlg, frmLayout).cboLayout.SelectedItem = "TwoUp"
+                                          Return Click(dlg, If(TypeOf dlg Is frmLayout, "Print", "OK"))
+                                      End Function
+                   frm.mnuFilePrint.PerformClick()
+                   Assert.Empty(UI.Messages)
+                   Dim Pdf As String = Nothing
+                   For i As Integer = 1 To 300
+                       UI.DoEvents()
+                       Pdf = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir).Except(Before).FirstOrDefault, Nothing)
+                       If Pdf IsNot Nothing AndAlso File.ReadAllText(Pdf).Contains("%%EOF") Then Exit For
+                   Next
+                   Assert.NotNull(Pdf)
+                   Assert.Contains("/Count 1" & vbLf, File.ReadAllText(Pdf).Replace(vbCr, vbLf))
+                   Assert.Equal(2, Text.RegularExpressions.Regex.Matches(File.ReadAllText(Pdf), "/Subtype\s*/Image").Count)
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Send Image: to PNG files at screen size and resized, to the clipboard, and both tabs to Word.
     ''' </summary>
     <Fact>
