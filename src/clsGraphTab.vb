@@ -358,12 +358,15 @@ Friend Class clsGraphTab
     ''' <summary>
     ''' Starts Excel with a new workbook and writes each series' points to its first worksheet,
     ''' two columns a series: X (a date on a date axis) headed "X" or "Date/Time", and Y headed by
-    ''' the series label. Missing points stay blank.
+    ''' the series label. Missing points stay blank. Beside the columns goes an XY chart with lines
+    ''' (xlXYScatterLines) of them, one chart series a series, named by its label.
     ''' </summary>
     Friend Sub SendToExcel()
         Dim xl As Object = CreateObject("Excel.Application")
         Dim ws As Object = xl.Workbooks.Add().Worksheets(1)
         Dim IsDate As Boolean = Zed.GraphPane.XAxis.Type = AxisType.Date
+        ' Left, top, width and height in points; a column is about 50 points wide.
+        Dim Chart As Object = ws.ChartObjects.Add(100 * Series.Count + 20, 10, 480, 300).Chart
         Dim Col As Integer = 1
         For Each s As clsSeries In Series
             Dim pts As IPointList = s.ZedCurve.Points
@@ -376,8 +379,14 @@ Friend Class clsGraphTab
                 Values(i + 1, 1) = pts(i).Y
             Next
             ws.Range(ws.Cells(1, Col), ws.Cells(pts.Count + 1, Col + 1)).Value = Values
+            With Chart.SeriesCollection.NewSeries
+                .Name = s.ZedCurve.Label.Text
+                .XValues = ws.Range(ws.Cells(2, Col), ws.Cells(pts.Count + 1, Col))
+                .Values = ws.Range(ws.Cells(2, Col + 1), ws.Cells(pts.Count + 1, Col + 1))
+            End With
             Col += 2
         Next
+        Chart.ChartType = 74 ' xlXYScatterLines, set once the chart has series
         xl.Visible = True
     End Sub
 

@@ -179,6 +179,24 @@ Public Class OutputTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Send to Excel also adds an XY chart with lines of the columns, one chart series a graph series,
+    ''' here written beside the saved CSV by the stand-in.
+    ''' </summary>
+    <Fact>
+    Public Sub SendToExcelAddsAChartOfTheColumns()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph(1)
+                   frm.ActiveGraphTab.AddSeries(New ZedGraph.LineItem("t", {1.0, 2}, {5.0, 6}, Color.Blue, ZedGraph.SymbolType.None), "")
+                   frm.mnuFileExcel.PerformClick()
+                   Assert.Empty(UI.Messages)
+                   Dim csv As String = Path.Combine(TempDir, "out.csv")
+                   Excel.ExcelApplication.ActiveObject.Workbooks.Last.SaveAs(csv)
+                   Assert.Equal({"ChartType 74", "=SERIES(""s1"",R2C1:R5C1,R2C2:R5C2,1)", "=SERIES(""t"",R2C3:R3C3,R2C4:R3C4,2)"}, File.ReadAllLines(Path.ChangeExtension(csv, "chart")))
+                   frm.Close()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub ArchiveZipsTheGraphFileAndItsTable()
         UI.Run(Sub()

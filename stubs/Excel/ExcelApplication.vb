@@ -2,7 +2,10 @@
 ' and drives late-bound (clsGraphTab.SendToExcel). It keeps the cell values it is given; told to
 ' save a workbook, it writes the workbook's worksheet as a CSV file: one line a row from row 1,
 ' one field a column from column 1, blank cells empty, dates as yyyy-MM-dd HH:mm:ss, numbers in
-' invariant format, text quoted when it holds a comma or quote.
+' invariant format, text quoted when it holds a comma or quote. The charts placed on the worksheet
+' are written beside it, to the same name with the extension .chart: a line "ChartType N" a chart,
+' then a line a chart series as Excel's SERIES formula shows it, =SERIES("name",X cells,Y cells,N),
+' the cells in R1C1 notation.
 ' Public: late-bound calls reach only public members.
 Imports System.Runtime.InteropServices
 
@@ -64,6 +67,15 @@ Namespace Global.Excel
                     sw.WriteLine(String.Join(",", Fields))
                 Next
             End Using
+            If Sheet.ChartObjects.Count = 0 Then Exit Sub
+            Using sw As New IO.StreamWriter(IO.Path.ChangeExtension(FileName, "chart"))
+                For Each co As ChartObject In Sheet.ChartObjects
+                    sw.WriteLine("ChartType " & co.Chart.ChartType)
+                    For Each s As Series In co.Chart.SeriesCollection
+                        sw.WriteLine("=SERIES(""{0}"",{1},{2},{3})", s.Name, s.XValues.Address, s.Values.Address, co.Chart.SeriesCollection.IndexOf(s) + 1)
+                    Next
+                Next
+            End Using
         End Sub
 
     End Class
@@ -72,6 +84,8 @@ Namespace Global.Excel
 
         ''' <summary>Values of the cells written, keyed by (column, row) from 1.</summary>
         Friend ReadOnly Property Values As New Dictionary(Of Point, Object)
+
+        Public ReadOnly Property ChartObjects As New ChartObjects
 
         Public Function Cells(ByVal Row As Integer, ByVal Column As Integer) As Range
             Return New Range(Me, New Point(Column, Row), New Point(Column, Row))
@@ -88,6 +102,13 @@ Namespace Global.Excel
 
         Private ReadOnly Sheet As Worksheet
         Friend ReadOnly First, Last As Point
+
+        ''' <summary>The block's cells in R1C1 notation.</summary>
+        Friend ReadOnly Property Address As String
+            Get
+                Return String.Format("R{0}C{1}:R{2}C{3}", First.Y, First.X, Last.Y, Last.X)
+            End Get
+        End Property
 
         Friend Sub New(ByVal Sheet As Worksheet, ByVal First As Point, ByVal Last As Point)
             Me.Sheet = Sheet
@@ -107,6 +128,47 @@ Namespace Global.Excel
             End Set
         End Property
 
+    End Class
+
+    ''' <summary>The charts placed on a worksheet.</summary>
+    Public Class ChartObjects
+        Inherits List(Of ChartObject)
+
+        ''' <summary>A new empty chart; its place and size (points) are not kept.</summary>
+        Public Overloads Function Add(ByVal Left As Double, ByVal Top As Double, ByVal Width As Double, ByVal Height As Double) As ChartObject
+            Dim co As New ChartObject
+            MyBase.Add(co)
+            Return co
+        End Function
+
+    End Class
+
+    Public Class ChartObject
+        Public ReadOnly Property Chart As New Chart
+    End Class
+
+    Public Class Chart
+        ''' <summary>An XlChartType value, e.g. 74 for xlXYScatterLines.</summary>
+        Public Property ChartType As Integer
+        Public ReadOnly Property SeriesCollection As New SeriesCollection
+    End Class
+
+    Public Class SeriesCollection
+        Inherits List(Of Series)
+
+        Public Function NewSeries() As Series
+            Dim s As New Series
+            Add(s)
+            Return s
+        End Function
+
+    End Class
+
+    ''' <summary>A chart series: its name and the cells of its X and Y values.</summary>
+    Public Class Series
+        Public Property Name As String
+        Public Property XValues As Range
+        Public Property Values As Range
     End Class
 
 End Namespace
