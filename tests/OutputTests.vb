@@ -84,6 +84,38 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Print with a manual layout of one page (two panes, one a tab) prints that page with both graphs.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintOneManualPageToPdf()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph(2)
+                   Dim Layout As New clsLayout("TwoUp") With {.NumCols = 2, .AutoAssign = False}
+                   Layout.PageContents(0)(0, 0) = frm.TabGraph.TabPages(0).Text
+                   Layout.PageContents(0)(1, 0) = frm.TabGraph.TabPages(1).Text
+                   Layouts.Add(Layout.Name, Layout)
+                   Dim PdfDir As String = Path.Combine(If(Environment.GetEnvironmentVariable("REAL_HOME"), Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)), "PDF")
+                   Dim Before As String() = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir), {})
+                   UI.DialogHandler = Function(dlg)
+                                          If TypeOf dlg Is frmLayout Then CType(dlg, frmLayout).cboLayout.SelectedItem = "TwoUp"
+                                          Return Click(dlg, If(TypeOf dlg Is frmLayout, "Print", "OK"))
+                                      End Function
+                   frm.mnuFilePrint.PerformClick()
+                   Assert.Empty(UI.Messages)
+                   Dim Pdf As String = Nothing
+                   For i As Integer = 1 To 300
+                       UI.DoEvents()
+                       Pdf = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir).Except(Before).FirstOrDefault, Nothing)
+                       If Pdf IsNot Nothing AndAlso File.ReadAllText(Pdf).Contains("%%EOF") Then Exit For
+                   Next
+                   Assert.NotNull(Pdf)
+                   Assert.Contains("/Count 1" & vbLf, File.ReadAllText(Pdf).Replace(vbCr, vbLf))
+                   Assert.Equal(2, Text.RegularExpressions.Regex.Matches(File.ReadAllText(Pdf), "/Subtype\s*/Image").Count)
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Send Image: to PNG files at screen size and resized, to the clipboard, and both tabs to Word.
     ''' </summary>
     <Fact>
@@ -143,6 +175,24 @@ Public Class OutputTests
                    Dim csv As String = Path.Combine(TempDir, "out.csv")
                    Excel.ExcelApplication.ActiveObject.Workbooks.Last.SaveAs(csv)
                    Assert.Equal({"Date/Time,s1", "2020-01-01 00:00:00,3", "2020-01-02 00:00:00,1", "2020-01-03 00:00:00,4", "2020-01-04 00:00:00,1.5"}, File.ReadAllLines(csv))
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Send to Excel also adds an XY chart with lines of the columns, one chart series a graph series,
+    ''' here written beside the saved CSV by the stand-in.
+    ''' </summary>
+    <Fact>
+    Public Sub SendToExcelAddsAChartOfTheColumns()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph(1)
+                   frm.ActiveGraphTab.AddSeries(New ZedGraph.LineItem("t", {1.0, 2}, {5.0, 6}, Color.Blue, ZedGraph.SymbolType.None), "")
+                   frm.mnuFileExcel.PerformClick()
+                   Assert.Empty(UI.Messages)
+                   Dim csv As String = Path.Combine(TempDir, "out.csv")
+                   Excel.ExcelApplication.ActiveObject.Workbooks.Last.SaveAs(csv)
+                   Assert.Equal({"ChartType 74", "=SERIES(""s1"",R2C1:R5C1,R2C2:R5C2,1)", "=SERIES(""t"",R2C3:R3C3,R2C4:R3C4,2)"}, File.ReadAllLines(Path.ChangeExtension(csv, "chart")))
                    frm.Close()
                End Sub)
     End Sub
