@@ -292,15 +292,15 @@ Friend Class clsGraphTab
 
     ''' <summary>
     ''' Moves every series to a new date (the centre of its time window) and reloads it. A
-    ''' negative time window keeps each series' own; time series always keep theirs, so their
-    ''' window moves with the date.
+    ''' negative or None time window keeps each series' own; time series always keep theirs, so
+    ''' their window moves with the date.
     ''' </summary>
     Friend Sub SetSeriesDateTime(ByVal DateTime As Date, ByVal TimeWindow As modGraph.enumTimeWindow)
         AnimationInfo.DateTime = DateTime
         For Each s As clsSeries In Series
             If s.IsCalc Then Continue For
             s.DateTime = DateTime.ToString(MyDateTimeFormat)
-            If TimeWindow >= 0 AndAlso GraphType <> enumGraphType.TimeSeries Then s.TimeWindow = TimeWindow
+            If TimeWindow > 0 AndAlso GraphType <> enumGraphType.TimeSeries Then s.TimeWindow = TimeWindow
             s.GetData()
         Next
         Zed.AxisChange()

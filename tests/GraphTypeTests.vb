@@ -70,6 +70,32 @@ Public Class GraphTypeTests
     End Sub
 
     <Fact>
+    Public Sub LongProfileAddedInTheSeriesManagerFirstDrawsTheMeansOfItsWindow()
+        UI.Run(Sub()
+                   Dim frm As New frmGraph
+                   frm.Show()
+                   frm._OpenTables.Add(MakeTable())
+                   Assert.True(frm.ChangeGraphType(enumGraphType.Profile))
+                   UI.DialogHandler = Function(f)
+                                          Dim fs As frmSeries = TryCast(f, frmSeries)
+                                          If fs Is Nothing OrElse fs.lblRefreshing.Visible OrElse fs.Tag = "Done" Then Return fs IsNot Nothing
+                                          fs.Tag = "Done"
+                                          fs.BeginInvoke(Sub()
+                                                             fs.cboBranch.SelectedItem = "B1"
+                                                             fs.lstPCodes.SelectedIndex = fs.lstPCodes.FindStringExact("P1")
+                                                             fs.btnAddLeft.PerformClick()
+                                                             fs.Close()
+                                                         End Sub)
+                                          Return True
+                                      End Function
+                   frm.mnuToolsManage.PerformClick()
+                   ' Window All: each station's mean over the ten days.
+                   Assert.Equal("0,34.5 5,24.5 10,14.5", String.Join(" ", CType(frm.ActiveGraphTab.Series(0).ZedCurve.Points, PointPairList).Select(Function(p) p.X & "," & p.Y)))
+                   Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DepthProfilePlotsTheMeanAtEachDepthAgainstDepth()
         ' 2 January with a 3-day window: days 1-3.
         Plot(enumGraphType.Depth, "S2", "P1", 2, enumTimeWindow._3_Days, Sub(frm, Points) Assert.Equal("21,0 21,1", Points()))
