@@ -127,6 +127,25 @@ Public Class GraphTests
     End Sub
 
     <Fact>
+    Public Sub MouseDragZoomsToTheDraggedDatesAndTheWheelZooms()
+        UI.Run(Sub()
+                   Dim Zed As ZedGraph.ZedGraphControl = GraphWithSeries().ActiveGraphTab.Zed, frm As frmGraph = Zed.FindForm
+                   Dim Pane As ZedGraph.GraphPane = Zed.GraphPane, Full As Double = Pane.XAxis.Scale.Max - Pane.XAxis.Scale.Min
+                   Dim Pt = Function(d As Date) Point.Round(Pane.GeneralTransform(New ZedGraph.XDate(d).XLDate, Pane.YAxis.Scale.Min, ZedGraph.CoordType.AxisXYScale))
+                   ' A left-button drag from noon on 3 January to noon on 6 January, as the mouse gives it.
+                   For Each m In {("OnMouseDown", #1/3/2020 12:00:00 PM#), ("OnMouseMove", #1/6/2020 12:00:00 PM#), ("OnMouseUp", #1/6/2020 12:00:00 PM#)}
+                       GetType(Control).GetMethod(m.Item1, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Zed, {New MouseEventArgs(MouseButtons.Left, 1, Pt(m.Item2).X, Pt(m.Item2).Y - If(m.Item1 = "OnMouseDown", 10, 200), 0)})
+                   Next
+                   Assert.Equal({New ZedGraph.XDate(#1/3/2020 12:00:00 PM#).XLDate, New ZedGraph.XDate(#1/6/2020 12:00:00 PM#).XLDate}, {Math.Round(Pane.XAxis.Scale.Min, 1), Math.Round(Pane.XAxis.Scale.Max, 1)})
+                   frm.mnuViewZoomPrev.PerformClick()
+                   Assert.Equal(Full, Pane.XAxis.Scale.Max - Pane.XAxis.Scale.Min, 6)
+                   GetType(Control).GetMethod("OnMouseWheel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Zed, {New MouseEventArgs(MouseButtons.None, 0, Pt(#1/5/2020#).X, Pt(#1/5/2020#).Y - 100, 120)})
+                   Assert.InRange(Pane.XAxis.Scale.Max - Pane.XAxis.Scale.Min, 1, Full - 1)
+                   Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PropertiesPanelHidesSeriesAndRetitles()
         UI.Run(Sub()
                    Dim frm As frmGraph = GraphWithSeries()
