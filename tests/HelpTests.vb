@@ -40,7 +40,7 @@ Public Class HelpTests
                                       End Function
                    frm.mnuHelpAbout.PerformClick()
                    Assert.Contains("WRDBGraph", About)
-                   Assert.Contains("Version " & GetType(frmGraph).Assembly.GetName.Version.ToString, About)
+                   Assert.Contains("Version 6.0.0.0", About)
                    Assert.Empty(UI.Messages)
                    frm.Close()
                End Sub)
@@ -52,7 +52,7 @@ Public Class HelpTests
         Directory.CreateDirectory(Dir)
         File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 0_9.exe"), "")
         ' A name with five version parts is skipped, not taken as a failed check.
-        File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 1_0_0_0_1.exe"), "")
+        File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 6_0_0_0_1.exe"), "")
         ' The program reads a location holding "/" as a web address, so the folder is given Windows style.
         SaveSetting(REGAPP, "General", "UpdateLocation", Dir.Replace("/", "\"))
         Try
@@ -63,7 +63,7 @@ Public Class HelpTests
                        Assert.Contains("up-to-date", UI.Messages.Distinct.Single)
                        Assert.True(frm.Visible)
 
-                       File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 1_0_0_5.exe"), "new")
+                       File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 6_0_0_5.exe"), "new")
                        UI.DialogHandler = Function(d)
                                               d.DialogResult = DialogResult.OK
                                               d.Close()
@@ -78,13 +78,53 @@ Public Class HelpTests
                        frm.mnuHelpUpdates.PerformClick()
                        Dim Script As String = Path.Combine(Path.GetTempPath, "Install.vbs")
                        Assert.Equal("""" & Script & """", Command.Replace("\", "/"))
-                       Assert.Contains("Setup WRDBGraph 1_0_0_5.exe"""" /SP /SILENT", File.ReadAllText(Script))
-                       Assert.Equal("new", File.ReadAllText(Path.Combine(AppDir, "Setup Files", "Setup WRDBGraph 1_0_0_5.exe")))
+                       Assert.Contains("Setup WRDBGraph 6_0_0_5.exe"""" /SP /SILENT", File.ReadAllText(Script))
+                       Assert.Equal("new", File.ReadAllText(Path.Combine(AppDir, "Setup Files", "Setup WRDBGraph 6_0_0_5.exe")))
                        Assert.True(frm.IsDisposed)
                    End Sub)
         Finally
             DeleteSetting(REGAPP, "General", "UpdateLocation")
             Directory.Delete(Dir, True)
+            If Directory.Exists(Path.Combine(AppDir, "Setup Files")) Then Directory.Delete(Path.Combine(AppDir, "Setup Files"), True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CheckForUpdatesDownloadsTheSetupOfThisVersionFromAWebSite()
+        ' A web server on this machine lists the setup file and serves it, on a free port.
+        Dim Port As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Port.Start()
+        Dim Server As New Net.HttpListener, Setup As String = "Setup WRDBGraph 6_0_0_1.exe"
+        Server.Prefixes.Add(String.Format("http://127.0.0.1:{0}/", CType(Port.LocalEndpoint, Net.IPEndPoint).Port))
+        Port.Stop()
+        Server.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     Do
+                                         Dim c As Net.HttpListenerContext = Server.GetContext
+                                         Dim Body As Byte() = Text.Encoding.UTF8.GetBytes(If(c.Request.Url.AbsolutePath = "/", String.Format("<a href=""{0}"">{1}</a>", Uri.EscapeDataString(Setup), Setup), "6.0.0.1"))
+                                         If c.Request.HttpMethod <> "HEAD" Then c.Response.OutputStream.Write(Body, 0, Body.Length)
+                                         c.Response.Close()
+                                     Loop
+                                 End Sub)
+        SaveSetting(REGAPP, "General", "UpdateLocation", Server.Prefixes.Single)
+        Try
+            UI.Run(Sub()
+                       Dim frm As New frmGraph
+                       frm.Show()
+                       Dim Offer As String = ""
+                       UI.DialogHandler = Function(d)
+                                              Offer = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d)
+                                              d.DialogResult = DialogResult.OK
+                                              Return True
+                                          End Function
+                       AddHandler frm.FormClosing, Sub() frm.ShutdownCommandline = ""
+                       frm.mnuHelpUpdates.PerformClick()
+                       Assert.Contains("(Version 6.0.0.1)", Offer)
+                       Assert.Equal("6.0.0.1", File.ReadAllText(Path.Combine(AppDir, "Setup Files", Setup)))
+                   End Sub)
+        Finally
+            Server.Close()
+            DeleteSetting(REGAPP, "General", "UpdateLocation")
             If Directory.Exists(Path.Combine(AppDir, "Setup Files")) Then Directory.Delete(Path.Combine(AppDir, "Setup Files"), True)
         End Try
     End Sub
