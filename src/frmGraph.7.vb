@@ -450,12 +450,12 @@ Partial Public Class frmGraph
                                     End If
                                 Case clsTable.enumTableType.DatabaseFile
                                     If Not .CreateDatabaseFileTable(DataSource(i), TableFile(i), RelativePath(i)) Then
-                                        NotFoundList &= DataSource(i) & TableFile(i) & "\n"
+                                        NotFoundList &= Path.Combine(DataSource(i), TableFile(i)) & "\n"
                                         Continue For
                                     End If
                                 Case clsTable.enumTableType.Folder
                                     If Not .CreateDatabaseFileTable(DataSource(i), TableFile(i), RelativePath(i)) Then
-                                        NotFoundList &= DataSource(i) & TableFile(i) & "\n"
+                                        NotFoundList &= Path.Combine(DataSource(i), TableFile(i)) & "\n"
                                         Continue For
                                     End If
                                 Case clsTable.enumTableType.Calibration

@@ -175,6 +175,23 @@ Public Class GraphFileTests
     End Sub
 
     <Fact>
+    Public Sub OpenOfAGraphWhoseTableIsGoneNamesItsPath()
+        Dim FileName As String = IO.Path.Combine(Dir, "gone.graph"), Csv As String = IO.Path.Combine(Dir, "data", "river.csv")
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph()
+                   frm.SaveSettings(FileName, False, False)
+                   frm.Close()
+                   IO.File.Delete(Csv)
+                   frm = New frmGraph
+                   frm.Show()
+                   UI.DialogHandler = Answer(FileName)
+                   frm.mnuFileOpenGroup.PerformClick()
+                   Assert.Contains("could not be loaded:" & vbCrLf & vbCrLf & Csv & vbCr, UI.Messages.Single)
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OpenLastAndAutoLoadReopenTheRecentFileAfterARestart()
         Dim FileName As String = IO.Path.Combine(Dir, "last.graph")
         UI.Run(Sub()
