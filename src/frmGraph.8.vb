@@ -458,7 +458,8 @@ Partial Class frmGraph
 
         Try
 
-            If CheckAnimationBMDSeries() = False Then Exit Sub
+            ' Pausing and closing the bar need no series that can be animated.
+            If e.ClickedItem IsNot tbAnimPause AndAlso e.ClickedItem IsNot tbAnimClose AndAlso CheckAnimationBMDSeries() = False Then Exit Sub
 
             With trkAnim
                 If e.ClickedItem Is tbAnimBeg Then

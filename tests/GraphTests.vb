@@ -164,4 +164,18 @@ Public Class GraphTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ToolbarAndMenusRunWithoutAnAnimationWarningButPlayWarns()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = GraphWithSeries()
+                   UI.Click(frm.tbCopy)
+                   frm.mnuView.ShowDropDown()
+                   frm.mnuView.HideDropDown()
+                   Assert.Empty(UI.Messages)
+                   UI.Click(frm.tbAnimPlay)
+                   UI.DoEvents(10)
+                   Assert.Contains(UI.Messages, Function(m) m.Contains("can be animated"))
+               End Sub)
+    End Sub
+
 End Class
