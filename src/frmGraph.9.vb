@@ -12,7 +12,7 @@ Partial Public Class frmGraph
 
 #Region "Toolbar & Trackbar"
 
-    Private Sub tbMain_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tbMain.ItemClicked
+    Private Sub tbMain_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tbMain.ItemClicked, tbRefresh.DropDownItemClicked
         ' Every toolbar command pauses the animation first, so no command runs while the graphs
         ' are still stepping.
         tbAnimPause.PerformClick()

@@ -178,4 +178,19 @@ Public Class GraphTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ToolbarRefreshSavePriorAddsAGreyCopyOfEachSeries()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = GraphWithSeries()
+                   UI.DialogHandler = Function(f)
+                                          If f.GetType IsNot GetType(Form) Then Return False
+                                          f.AcceptButton.PerformClick()
+                                          Return True
+                                      End Function
+                   UI.Click(frm.tbRefreshSave)
+                   Assert.Equal({"TEMP at S1 - Prior", "TEMP at S2 - Prior", "DO at S1 - Prior"}, frm.ActiveGraphTab.Series.Skip(3).Select(Function(s) s.ZedCurve.Label.Text))
+                   Assert.Equal(Color.Gray, frm.ActiveGraphTab.Series(3).ZedCurve.Color)
+               End Sub)
+    End Sub
+
 End Class
