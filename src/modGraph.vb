@@ -203,6 +203,8 @@ Public Module modGraph
         Next
         If frm IsNot Nothing Then frm.Cursor = If(Text = "", Cursors.Default, Cursors.WaitCursor)
         ss.Refresh()
+        ' Lets a click on the status bar through, which cancels the loop that writes the progress.
+        Application.DoEvents()
     End Sub
 
     ''' <summary>

@@ -253,4 +253,20 @@ Public Class TabTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StatusBarClickStopsRefreshAllData()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph()
+                   For i As Integer = 1 To 2
+                       AddValues(frm, "Q", i)
+                       frm.AddGraphTab()
+                   Next
+                   frm.BeginInvoke(New Action(AddressOf frm.Statusbar.PerformClick))
+                   frm.mnuViewRefresh.PerformClick()
+                   Assert.Equal(0, frm.ProgressBar.Value)
+                   frm._IsModified = False
+                   frm.Close()
+               End Sub)
+    End Sub
+
 End Class
