@@ -254,6 +254,22 @@ Public Class TabTests
     End Sub
 
     <Fact>
+    Public Sub RemovingTheSelectedTabShowsTheFirstTab()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph()
+                   AddValues(frm, "DO", 4)
+                   frm.AddGraphTab()
+                   AddValues(frm, "Q", 2)
+                   UI.DialogHandler = Answer("")
+                   frm.mnuTabRemove.PerformClick()
+                   Assert.Equal("DO", frm.ActiveGraphTab.Series(0).Label)
+                   Assert.Equal({"DO"}, frm.lstSeries.Items.Cast(Of String))
+                   frm._IsModified = False
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StatusBarClickStopsRefreshAllData()
         UI.Run(Sub()
                    Dim frm As frmGraph = NewGraph()

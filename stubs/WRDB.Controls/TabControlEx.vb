@@ -51,6 +51,31 @@ Namespace Global.WRDB.Controls
             If Not Reselecting Then MyBase.OnSelectedIndexChanged(e)
         End Sub
 
+        Protected Overrides Function CreateControlsInstance() As Control.ControlCollection
+            Return New PageCollection(Me)
+        End Function
+
+        ''' <summary>
+        ''' The pages: removing the selected one selects the first page and raises SelectedIndexChanged,
+        ''' as on Windows (under Mono the index stays, now on the next page, and nothing is raised).
+        ''' </summary>
+        Private Class PageCollection
+            Inherits TabControl.ControlCollection
+
+            Public Sub New(ByVal owner As TabControlEx)
+                MyBase.New(owner)
+            End Sub
+
+            Public Overrides Sub Remove(ByVal value As Control)
+                Dim tc As TabControlEx = Owner
+                Dim WasSelected As Boolean = value IsNot Nothing AndAlso value Is tc.SelectedTab
+                MyBase.Remove(value)
+                If Not WasSelected OrElse Count = 0 Then Return
+                If tc.SelectedIndex = 0 Then tc.OnSelectedIndexChanged(EventArgs.Empty) Else tc.SelectedIndex = 0
+            End Sub
+
+        End Class
+
     End Class
 
 End Namespace
