@@ -203,8 +203,8 @@ Public Module modGraph
         Next
         If frm IsNot Nothing Then frm.Cursor = If(Text = "", Cursors.Default, Cursors.WaitCursor)
         ss.Refresh()
-        ' Lets a click on the status bar through, which cancels the loop that writes the progress.
-        Application.DoEvents()
+        ' Lets a click on the status bar through, which cancels the loop that counts its progress.
+        If MaxValue > 0 Then Application.DoEvents()
     End Sub
 
     ''' <summary>
