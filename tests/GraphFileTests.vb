@@ -186,7 +186,7 @@ Public Class GraphFileTests
                    frm.Show()
                    UI.DialogHandler = Answer(FileName)
                    frm.mnuFileOpenGroup.PerformClick()
-                   Assert.Contains("could not be loaded:" & vbCrLf & vbCrLf & Csv & vbCr, UI.Messages.Single)
+                   Assert.Contains("could not be loaded:" & vbLf & vbLf & Csv & vbCr, UI.Messages.Single)
                    frm.Close()
                End Sub)
     End Sub
