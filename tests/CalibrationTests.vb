@@ -41,8 +41,9 @@ Public Class CalibrationTests
 
     ''' <summary>
     ''' Answers file dialogs with FileName, the manager once with Mgr, frmCalibration once with Fill
-    ''' (then OK), InputBoxes with the names in turn, warnings and build options with OK, a table
-    ''' choice with the first and closes the series manager.
+    ''' (then OK unless Fill closed it; an error of Fill is kept in Messages), InputBoxes with the
+    ''' names in turn, warnings and build options with OK, a table choice with the first and closes
+    ''' the series manager.
     ''' </summary>
     Private Shared Function Answer(ByVal Mgr As Action(Of frmCalibrationMgr), ByVal Fill As Action(Of frmCalibration), ByVal ParamArray Names As String()) As Func(Of Form, Boolean)
         Dim q As New Queue(Of String)(Names)
@@ -54,8 +55,12 @@ Public Class CalibrationTests
                    ElseIf TypeOf f Is frmCalibration Then
                        f.Tag = 1
                        f.BeginInvoke(New Action(Sub()
-                                                    If Fill IsNot Nothing Then Fill(f)
-                                                    CType(f, frmCalibration).btnOK.PerformClick()
+                                                    Try
+                                                        If Fill IsNot Nothing Then Fill(f)
+                                                    Catch ex As Exception
+                                                        UI.Messages.Add(ex.Message)
+                                                    End Try
+                                                    If f.DialogResult = DialogResult.None Then CType(f, frmCalibration).btnOK.PerformClick()
                                                 End Sub))
                    ElseIf f.GetType Is GetType(Form) Then
                        f.Controls.OfType(Of TextBox).First.Text = q.Dequeue
@@ -268,6 +273,35 @@ Public Class CalibrationTests
                        Assert.Equal({"I=  2 J=  1"}, .dictStations("I=2, J=1").dictParameters("DO").lstStationsSim)
                    End With
                    Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A new dataset CAL1 of the main window edited in frmCalibration with Fill, the input boxes
+    ''' after its name answered with Names.
+    ''' </summary>
+    Private Shared Function Edited(ByVal frm As frmGraph, ByVal Fill As Action(Of frmCalibration), ByVal ParamArray Names As String()) As frmGraph
+        UI.DialogHandler = Answer(Sub(m)
+                                      m.btnNew.PerformClick()
+                                      m.btnClose.PerformClick()
+                                  End Sub, Fill, {"CAL1"}.Concat(Names).ToArray)
+        UI.Click(frm.mnuFileCalibration)
+        Return frm
+    End Function
+
+    ''' <summary>The aggregate station list shows its stations, clear of the cumulative length box.</summary>
+    <Fact>
+    Public Sub AggregateStationListShows()
+        UI.Run(Sub()
+                   Dim Sta, Length As Rectangle
+                   Dim Rows As Integer
+                   Edited(NewGraph(), Sub(f)
+                                          Map(f)
+                                          Sta = f.lstStationsAgg.Bounds
+                                          Length = f.TableLayoutPanel4.Bounds
+                                          Rows = f.lstStationsAgg.ClientSize.Height \ f.lstStationsAgg.ItemHeight
+                                      End Sub, "MAIN")
+                   Assert.True(Rows >= 2 AndAlso Length.Height > 0 AndAlso Not Sta.IntersectsWith(Length), Sta.ToString & Length.ToString)
                End Sub)
     End Sub
 
