@@ -305,7 +305,7 @@ Partial Public Class frmCalibration
 
     'Aggregate parameters button clicked - call new parameter to create aggregate parameter from selected parameters
     Private Sub btnParmsAgg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnParmsAgg.Click
-        mnuNewParm.PerformClick()
+        mnuParmList_ItemClicked(mnuParmList, New ToolStripItemClickedEventArgs(mnuNewParm)) ' PerformClick of a context menu item raises no ItemClicked under Mono
     End Sub
 
     'Show3D option changed, so refresh the simulated tab

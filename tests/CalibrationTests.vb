@@ -305,6 +305,20 @@ Public Class CalibrationTests
                End Sub)
     End Sub
 
+    ''' <summary>New Parameter... adds an aggregate parameter, as the list's menu New... does.</summary>
+    <Fact>
+    Public Sub NewParameterButtonAddsParameter()
+        UI.Run(Sub()
+                   Dim Parms As String() = Nothing
+                   Edited(NewGraph(), Sub(f)
+                                          Map(f)
+                                          f.btnParmsAgg.PerformClick()
+                                          Parms = f.lstParmsAgg.Items.Cast(Of String).ToArray
+                                      End Sub, "MAIN", "WTEMP")
+                   Assert.Equal({"DO", "WTEMP"}, Parms)
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' The rules under the jobs: the layout cell's calibration string read back; the source of an
     ''' aggregate station is its first measured station and PCode; an aggregate station takes all
