@@ -319,6 +319,22 @@ Public Class CalibrationTests
                End Sub)
     End Sub
 
+    ''' <summary>Grouping: two groups added, the first deleted, the second stays.</summary>
+    <Fact>
+    Public Sub GroupIsAddedAndDeleted()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Edited(NewGraph(), Sub(f)
+                                                                Map(f)
+                                                                f.tabMain.SelectedIndex = 3
+                                                                f.btnAddGroup.PerformClick()
+                                                                f.btnAddGroup.PerformClick()
+                                                                f.lstGroup.SelectedIndex = 0
+                                                                f.btnDeleteGroup.PerformClick()
+                                                            End Sub, "MAIN")
+                   Assert.Equal({"Group 2"}, frm.CalibrationTable("CAL1").Calibration.SeriesGroups.Select(Function(g) g.GroupName))
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' The rules under the jobs: the layout cell's calibration string read back; the source of an
     ''' aggregate station is its first measured station and PCode; an aggregate station takes all
