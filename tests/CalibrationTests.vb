@@ -336,6 +336,31 @@ Public Class CalibrationTests
     End Sub
 
     ''' <summary>
+    ''' The station split button pressed with the mouse: on its arrow it opens the station menu
+    ''' only, elsewhere it asks for a new station.
+    ''' </summary>
+    <Fact>
+    Public Sub SplitButtonArrowOpensMenuOnly()
+        UI.Run(Sub()
+                   Dim Menu As Boolean
+                   Dim Count As New List(Of Integer)
+                   Edited(NewGraph(), Sub(f)
+                                          Map(f)
+                                          For Each x As Integer In {f.btnStationsAgg.Width - 5, 5}
+                                              For Each Msg As Integer In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
+                                                  GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.btnStationsAgg, {Message.Create(f.btnStationsAgg.Handle, Msg, New IntPtr(If(Msg = &H201, 1, 0)), New IntPtr(f.btnStationsAgg.Height \ 2 << 16 Or x))})
+                                              Next
+                                              Menu = Menu OrElse f.mnuStaList.Visible
+                                              f.mnuStaList.Close()
+                                              Count.Add(f.lstStationsAgg.Items.Count)
+                                          Next
+                                      End Sub, "MAIN", "S3")
+                   Assert.True(Menu)
+                   Assert.Equal({2, 3}, Count)
+               End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The rules under the jobs: the layout cell's calibration string read back; the source of an
     ''' aggregate station is its first measured station and PCode; an aggregate station takes all
     ''' its measured values and the mean of its simulated stations, within the dates.

@@ -16,6 +16,7 @@ Namespace Global.WRDB.Controls
         Protected Overrides Sub OnMouseDown(ByVal mevent As MouseEventArgs)
             If SplitMenuStrip IsNot Nothing AndAlso mevent.X >= Width - SPLIT_WIDTH Then
                 SplitMenuStrip.Show(Me, 0, Height)
+                Capture = False ' under Mono the button clicks on the mouse-up that ends its capture
             Else
                 MyBase.OnMouseDown(mevent)
             End If
