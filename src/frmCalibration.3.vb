@@ -643,6 +643,7 @@ Partial Public Class frmCalibration
 #Region " Buttons On Right Side "
 
     Private Sub txtLength_Validated(sender As Object, e As EventArgs) Handles txtLength.Validated
+        If ActiveStation() Is Nothing Then Return
         ' Val reads leading numeric text and returns 0 when there is none. For example, "12.5
         ' km" gives 12.5 and "abc" gives 0.
         ActiveStation.Length = Val(txtLength.Text)

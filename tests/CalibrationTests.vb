@@ -360,6 +360,20 @@ Public Class CalibrationTests
                End Sub)
     End Sub
 
+    ''' <summary>Delete Branch, then Cancel: the editor closes with no error.</summary>
+    <Fact>
+    Public Sub BranchIsDeletedAndEditCancelled()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Edited(NewGraph(), Sub(f)
+                                                                Map(f)
+                                                                f.btnDeleteBranch.PerformClick()
+                                                                f.btnCancel.PerformClick()
+                                                            End Sub, "MAIN")
+                   Assert.Empty(UI.Messages)
+                   Assert.Null(frm.CalibrationTable("CAL1"))
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' The rules under the jobs: the layout cell's calibration string read back; the source of an
     ''' aggregate station is its first measured station and PCode; an aggregate station takes all
