@@ -58,8 +58,8 @@ Partial Public Class frmCalibration
                 ' ALL spans every index on the chosen axis, and "3-5" builds branches 3, 4 and 5.
                 ' Non-numeric text reads as 0 through Val. A reversed range builds nothing.
                 If strIndex.Trim.ToUpper = "ALL" Then
-                    iLow = IIf(IsLongitudinal, lowI, lowJ)
-                    iHigh = IIf(IsLongitudinal, highI, highJ)
+                    iLow = IIf(IsLongitudinal, lowJ, lowI)
+                    iHigh = IIf(IsLongitudinal, highJ, highI)
                 ElseIf strIndex.Contains("-") Then
                     iLow = Val(strIndex.Split("-")(0))
                     iHigh = Val(strIndex.Split("-")(1))

@@ -360,6 +360,42 @@ Public Class CalibrationTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Build New Branches with ALL on an EFDC style grid of three I by two J values: the
+    ''' longitudinal branches J=1 and J=2, each of the three cells along I.
+    ''' </summary>
+    <Fact>
+    Public Sub AllBuildsEveryLongitudinalBranch()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph()
+                   Dim Lines As New List(Of String) From {"Variables,Surf DO,Bot DO"}
+                   For i As Integer = 1 To 3
+                       For j As Integer = 1 To 2
+                           Lines.Add(String.Format("Segment,I={0,3} J={1,3},I={0},J={1},K=1", i, j))
+                           Lines.Add(String.Format("2020-01-01 00:00,I={0,3} J={1,3},1,2", i, j))
+                       Next
+                   Next
+                   Dim d As String = IO.Path.Combine(IO.Path.GetDirectoryName(OpenTables(0).OriginalDBName), "grid.bmd2")
+                   IO.File.WriteAllLines(d, Lines)
+                   OpenTables.Add(New clsTable)
+                   Assert.True(OpenTables(2).CreateBMD2Table(d, ""))
+                   Dim Branches As String() = Nothing
+                   Edited(frm, Sub(f)
+                                   f.chkShow3D.Checked = True
+                                   f.cboTableSim.SelectedIndex = 2
+                                   f.txtEfdcIndices.Text = "ALL"
+                                   f.txtEfdcParmList.Text = "do"
+                                   f.tabMain.SelectedIndex = 1
+                                   f.tabSim.SelectedTab = f.tpTools
+                                   f.btnEfdcBuildBranches.PerformClick()
+                                   Branches = f.cboBranch.Items.Cast(Of String).Select(Function(b) b & ": " & String.Join(" ", f.Calibration.dictBranches(b).dictStations.Keys)).ToArray
+                                   f.btnCancel.PerformClick()
+                               End Sub)
+                   Assert.Equal({"Longitudinal Profile (J=1): I=1, J=1 I=2, J=1 I=3, J=1", "Longitudinal Profile (J=2): I=1, J=2 I=2, J=2 I=3, J=2"}, Branches)
+                   Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
     ''' <summary>Delete Branch, then Cancel: the editor closes with no error.</summary>
     <Fact>
     Public Sub BranchIsDeletedAndEditCancelled()
