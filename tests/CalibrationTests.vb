@@ -41,8 +41,9 @@ Public Class CalibrationTests
 
     ''' <summary>
     ''' Answers file dialogs with FileName, the manager once with Mgr, frmCalibration once with Fill
-    ''' (then OK), InputBoxes with the names in turn, warnings and build options with OK, a table
-    ''' choice with the first and closes the series manager.
+    ''' (then OK unless Fill closed it; an error of Fill is kept in Messages), InputBoxes with the
+    ''' names in turn, warnings and build options with OK, a table choice with the first and closes
+    ''' the series manager.
     ''' </summary>
     Private Shared Function Answer(ByVal Mgr As Action(Of frmCalibrationMgr), ByVal Fill As Action(Of frmCalibration), ByVal ParamArray Names As String()) As Func(Of Form, Boolean)
         Dim q As New Queue(Of String)(Names)
@@ -54,8 +55,12 @@ Public Class CalibrationTests
                    ElseIf TypeOf f Is frmCalibration Then
                        f.Tag = 1
                        f.BeginInvoke(New Action(Sub()
-                                                    If Fill IsNot Nothing Then Fill(f)
-                                                    CType(f, frmCalibration).btnOK.PerformClick()
+                                                    Try
+                                                        If Fill IsNot Nothing Then Fill(f)
+                                                    Catch ex As Exception
+                                                        UI.Messages.Add(ex.Message)
+                                                    End Try
+                                                    If f.DialogResult = DialogResult.None Then CType(f, frmCalibration).btnOK.PerformClick()
                                                 End Sub))
                    ElseIf f.GetType Is GetType(Form) Then
                        f.Controls.OfType(Of TextBox).First.Text = q.Dequeue
@@ -268,6 +273,140 @@ Public Class CalibrationTests
                        Assert.Equal({"I=  2 J=  1"}, .dictStations("I=2, J=1").dictParameters("DO").lstStationsSim)
                    End With
                    Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A new dataset CAL1 of the main window edited in frmCalibration with Fill, the input boxes
+    ''' after its name answered with Names.
+    ''' </summary>
+    Private Shared Function Edited(ByVal frm As frmGraph, ByVal Fill As Action(Of frmCalibration), ByVal ParamArray Names As String()) As frmGraph
+        UI.DialogHandler = Answer(Sub(m)
+                                      m.btnNew.PerformClick()
+                                      m.btnClose.PerformClick()
+                                  End Sub, Fill, {"CAL1"}.Concat(Names).ToArray)
+        UI.Click(frm.mnuFileCalibration)
+        Return frm
+    End Function
+
+    ''' <summary>The aggregate station list shows its stations, clear of the cumulative length box.</summary>
+    <Fact>
+    Public Sub AggregateStationListShows()
+        UI.Run(Sub()
+                   Dim Sta, Length As Rectangle
+                   Dim Rows As Integer
+                   Edited(NewGraph(), Sub(f)
+                                          Map(f)
+                                          Sta = f.lstStationsAgg.Bounds
+                                          Length = f.TableLayoutPanel4.Bounds
+                                          Rows = f.lstStationsAgg.ClientSize.Height \ f.lstStationsAgg.ItemHeight
+                                      End Sub, "MAIN")
+                   Assert.True(Rows >= 2 AndAlso Length.Height > 0 AndAlso Not Sta.IntersectsWith(Length), Sta.ToString & Length.ToString)
+               End Sub)
+    End Sub
+
+    ''' <summary>New Parameter... adds an aggregate parameter, as the list's menu New... does.</summary>
+    <Fact>
+    Public Sub NewParameterButtonAddsParameter()
+        UI.Run(Sub()
+                   Dim Parms As String() = Nothing
+                   Edited(NewGraph(), Sub(f)
+                                          Map(f)
+                                          f.btnParmsAgg.PerformClick()
+                                          Parms = f.lstParmsAgg.Items.Cast(Of String).ToArray
+                                      End Sub, "MAIN", "WTEMP")
+                   Assert.Equal({"DO", "WTEMP"}, Parms)
+               End Sub)
+    End Sub
+
+    ''' <summary>Grouping: two groups added, the first deleted, the second stays.</summary>
+    <Fact>
+    Public Sub GroupIsAddedAndDeleted()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Edited(NewGraph(), Sub(f)
+                                                                Map(f)
+                                                                f.tabMain.SelectedIndex = 3
+                                                                f.btnAddGroup.PerformClick()
+                                                                f.btnAddGroup.PerformClick()
+                                                                f.lstGroup.SelectedIndex = 0
+                                                                f.btnDeleteGroup.PerformClick()
+                                                            End Sub, "MAIN")
+                   Assert.Equal({"Group 2"}, frm.CalibrationTable("CAL1").Calibration.SeriesGroups.Select(Function(g) g.GroupName))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The station split button pressed with the mouse: on its arrow it opens the station menu
+    ''' only, elsewhere it asks for a new station.
+    ''' </summary>
+    <Fact>
+    Public Sub SplitButtonArrowOpensMenuOnly()
+        UI.Run(Sub()
+                   Dim Menu As Boolean
+                   Dim Count As New List(Of Integer)
+                   Edited(NewGraph(), Sub(f)
+                                          Map(f)
+                                          For Each x As Integer In {f.btnStationsAgg.Width - 5, 5}
+                                              For Each Msg As Integer In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
+                                                  GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.btnStationsAgg, {Message.Create(f.btnStationsAgg.Handle, Msg, New IntPtr(If(Msg = &H201, 1, 0)), New IntPtr(f.btnStationsAgg.Height \ 2 << 16 Or x))})
+                                              Next
+                                              Menu = Menu OrElse f.mnuStaList.Visible
+                                              f.mnuStaList.Close()
+                                              Count.Add(f.lstStationsAgg.Items.Count)
+                                          Next
+                                      End Sub, "MAIN", "S3")
+                   Assert.True(Menu)
+                   Assert.Equal({2, 3}, Count)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Build New Branches with ALL on an EFDC style grid of three I by two J values: the
+    ''' longitudinal branches J=1 and J=2, each of the three cells along I.
+    ''' </summary>
+    <Fact>
+    Public Sub AllBuildsEveryLongitudinalBranch()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = NewGraph()
+                   Dim Lines As New List(Of String) From {"Variables,Surf DO,Bot DO"}
+                   For i As Integer = 1 To 3
+                       For j As Integer = 1 To 2
+                           Lines.Add(String.Format("Segment,I={0,3} J={1,3},I={0},J={1},K=1", i, j))
+                           Lines.Add(String.Format("2020-01-01 00:00,I={0,3} J={1,3},1,2", i, j))
+                       Next
+                   Next
+                   Dim d As String = IO.Path.Combine(IO.Path.GetDirectoryName(OpenTables(0).OriginalDBName), "grid.bmd2")
+                   IO.File.WriteAllLines(d, Lines)
+                   OpenTables.Add(New clsTable)
+                   Assert.True(OpenTables(2).CreateBMD2Table(d, ""))
+                   Dim Branches As String() = Nothing
+                   Edited(frm, Sub(f)
+                                   f.chkShow3D.Checked = True
+                                   f.cboTableSim.SelectedIndex = 2
+                                   f.txtEfdcIndices.Text = "ALL"
+                                   f.txtEfdcParmList.Text = "do"
+                                   f.tabMain.SelectedIndex = 1
+                                   f.tabSim.SelectedTab = f.tpTools
+                                   f.btnEfdcBuildBranches.PerformClick()
+                                   Branches = f.cboBranch.Items.Cast(Of String).Select(Function(b) b & ": " & String.Join(" ", f.Calibration.dictBranches(b).dictStations.Keys)).ToArray
+                                   f.btnCancel.PerformClick()
+                               End Sub)
+                   Assert.Equal({"Longitudinal Profile (J=1): I=1, J=1 I=2, J=1 I=3, J=1", "Longitudinal Profile (J=2): I=1, J=2 I=2, J=2 I=3, J=2"}, Branches)
+                   Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    ''' <summary>Delete Branch, then Cancel: the editor closes with no error.</summary>
+    <Fact>
+    Public Sub BranchIsDeletedAndEditCancelled()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Edited(NewGraph(), Sub(f)
+                                                                Map(f)
+                                                                f.btnDeleteBranch.PerformClick()
+                                                                f.btnCancel.PerformClick()
+                                                            End Sub, "MAIN")
+                   Assert.Empty(UI.Messages)
+                   Assert.Null(frm.CalibrationTable("CAL1"))
                End Sub)
     End Sub
 
