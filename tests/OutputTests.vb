@@ -7,6 +7,9 @@ Public Class OutputTests
 
     Private ReadOnly TempDir As String = Path.Combine(Path.GetTempPath, "OutputTests")
 
+    ''' <summary>Where cups-pdf writes the pages printed (~/PDF of the real home).</summary>
+    Private ReadOnly PdfDir As String = Path.Combine(If(Environment.GetEnvironmentVariable("REAL_HOME"), Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)), "PDF")
+
     ''' <summary>
     ''' A shown main window whose tabs each hold one calculated series (four daily points).
     ''' </summary>
@@ -30,6 +33,18 @@ Public Class OutputTests
         Next
         frm.EnableMenus()
         Return frm
+    End Function
+
+    ''' <summary>The PDF file that the printer adds to PdfDir beside those Before, once it is whole.</summary>
+    Private Function NewPdf(ByVal Before As String()) As String
+        Dim Pdf As String = Nothing
+        For i As Integer = 1 To 300
+            UI.DoEvents()
+            Pdf = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir).Except(Before).FirstOrDefault, Nothing)
+            If Pdf IsNot Nothing AndAlso File.ReadAllText(Pdf).Contains("%%EOF") Then Exit For
+        Next
+        Assert.NotNull(Pdf)
+        Return Pdf
     End Function
 
     ''' <summary>Clicks the button of that text on the form (or in its containers).</summary>
@@ -58,7 +73,6 @@ Public Class OutputTests
         UI.Run(Sub()
                    Dim frm As frmGraph = NewGraph(2)
                    Layouts.Add("Two", New clsLayout("Two") With {.NumCols = 2})
-                   Dim PdfDir As String = Path.Combine(If(Environment.GetEnvironmentVariable("REAL_HOME"), Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)), "PDF")
                    For Each c In {Tuple.Create(False, "Default", 1), Tuple.Create(True, "Default", 2), Tuple.Create(True, "Two", 1)}
                        frm.ApplyToAllTabs = c.Item1
                        UI.DialogHandler = Function(dlg)
@@ -70,13 +84,7 @@ Public Class OutputTests
                        UI.DialogHandler = Function(dlg) Click(dlg, If(TypeOf dlg Is frmLayout, "Print", "OK"))
                        frm.mnuFilePrint.PerformClick()
                        Assert.Empty(UI.Messages)
-                       Dim Pdf As String = Nothing
-                       For i As Integer = 1 To 300
-                           UI.DoEvents()
-                           Pdf = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir).Except(Before).FirstOrDefault, Nothing)
-                           If Pdf IsNot Nothing AndAlso File.ReadAllText(Pdf).Contains("%%EOF") Then Exit For
-                       Next
-                       Assert.NotNull(Pdf)
+                       Dim Pdf As String = NewPdf(Before)
                        Assert.Contains("/Count " & c.Item3 & vbLf, File.ReadAllText(Pdf).Replace(vbCr, vbLf))
                    Next
                    frm.Close()
@@ -94,7 +102,6 @@ Public Class OutputTests
                    Layout.PageContents(0)(0, 0) = frm.TabGraph.TabPages(0).Text
                    Layout.PageContents(0)(1, 0) = frm.TabGraph.TabPages(1).Text
                    Layouts.Add(Layout.Name, Layout)
-                   Dim PdfDir As String = Path.Combine(If(Environment.GetEnvironmentVariable("REAL_HOME"), Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)), "PDF")
                    Dim Before As String() = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir), {})
                    UI.DialogHandler = Function(dlg)
                                           If TypeOf dlg Is frmLayout Then CType(dlg, frmLayout).cboLayout.SelectedItem = "TwoUp"
@@ -102,13 +109,7 @@ Public Class OutputTests
                                       End Function
                    frm.mnuFilePrint.PerformClick()
                    Assert.Empty(UI.Messages)
-                   Dim Pdf As String = Nothing
-                   For i As Integer = 1 To 300
-                       UI.DoEvents()
-                       Pdf = If(Directory.Exists(PdfDir), Directory.GetFiles(PdfDir).Except(Before).FirstOrDefault, Nothing)
-                       If Pdf IsNot Nothing AndAlso File.ReadAllText(Pdf).Contains("%%EOF") Then Exit For
-                   Next
-                   Assert.NotNull(Pdf)
+                   Dim Pdf As String = NewPdf(Before)
                    Assert.Contains("/Count 1" & vbLf, File.ReadAllText(Pdf).Replace(vbCr, vbLf))
                    Assert.Equal(2, Text.RegularExpressions.Regex.Matches(File.ReadAllText(Pdf), "/Subtype\s*/Image").Count)
                    frm.Close()
