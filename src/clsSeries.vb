@@ -469,6 +469,7 @@ Imports WRDB.Data
             ' Table.NumExceed
 
             ' Reset value everytime this is called (a calculated series has no table)
+            DataValues = New List(Of Double)
             If Table Is Nothing Then Exit Sub
             Table.NumNonCalc = 0
             Table.NumNonDetect = 0
@@ -1321,9 +1322,10 @@ Imports WRDB.Data
 #Region " BOX AND WHISKER CALCULATIONS "
 
     ''' <summary>
-    ''' The values that the boxes of a box-and-whisker series are drawn from (empty for other symbols).
+    ''' The data values the series graphs, whatever its graph and line type (those the boxes of a
+    ''' box-and-whisker series are drawn from), for its statistics; GetData refills them.
     ''' </summary>
-    Friend BoxValues As New List(Of Double)
+    Friend DataValues As New List(Of Double)
 
     ' Performs calculations to find median, Q25, Q75, min, and max values
     '   for a box and whisker plot

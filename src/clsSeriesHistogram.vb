@@ -17,6 +17,7 @@ Friend Class clsSeriesHistogram
         Try
             ZedCurve.Clear()
             Dim Results As List(Of Double) = ReadResultsDescending(Me)
+            DataValues.AddRange(Results)
             If Results.Count > 0 Then
                 Dim N As Integer = Math.Max(1, NumIntervals)
                 Dim Min As Double = Results.Last

@@ -17,7 +17,6 @@ Friend Class clsSeriesTimeSeries
         If Table Is Nothing OrElse IsCalc OrElse Table.WRDBProject Is Nothing Then Exit Sub
         Try
             ZedCurve.Clear()
-            BoxValues = New List(Of Double)
             Dim Points As List(Of KeyValuePair(Of Date, Double)) = ReadPoints()
             If AggregationPeriod = enumAggregationPeriod.None Then
                 For Each pt As KeyValuePair(Of Date, Double) In Points
@@ -35,7 +34,7 @@ Friend Class clsSeriesTimeSeries
                     End Select
                     If SymbolType = enumSymbolType.Box_Whisker Then
                         Dim Median, Q25, Q75, Min, Max As Double
-                        BoxValues.AddRange(Values)
+                        DataValues.AddRange(Values)
                         CalcStats(Values, Median, Q25, Q75, Min, Max)
                         AddBWSymbol(ZedCurve, X, (New XDate(PeriodEnd).XLDate - New XDate(grp.Key).XLDate) * SymbolSize / 100, Median, Q25, Q75, Min, Max)
                     Else
@@ -52,9 +51,10 @@ Friend Class clsSeriesTimeSeries
     End Sub
 
     ''' <summary>
-    ''' Adds a point, or for the Bars line type a vertical bar from zero.
+    ''' Keeps the value and adds a point, or for the Bars line type a vertical bar from zero.
     ''' </summary>
     Private Sub AddValue(ByVal X As Double, ByVal Y As Double)
+        DataValues.Add(Y)
         If LineType = enumLineType.Bars Then
             ZedCurve.AddPoint(X, 0)
             ZedCurve.AddPoint(X, Y)

@@ -52,8 +52,8 @@ Public Class frmStats
 
     ''' <summary>
     ''' Refills the tree from the active tab, as the graph asks after every change: a node per
-    ''' series holding the count, minimum, maximum, mean, median and standard deviation of its values
-    ''' (of those a box-and-whisker series draws as boxes), and with several series a summary node
+    ''' series holding the count, minimum, maximum, mean, median and standard deviation of the data
+    ''' values it graphs (not the points of bars, outlines or boxes), and with several series a summary node
     ''' holding them all.
     ''' </summary>
     Public Overrides Sub Refresh()
@@ -62,8 +62,8 @@ Public Class frmStats
             For Each s As clsSeries In ActiveGraphTab.Series
                 Dim v As New List(Of Double)
                 ' A calculated series cloned from a box series holds that series' values but points of its own.
-                If s.BoxValues.Count > 0 And Not s.IsCalc Then
-                    v.AddRange(s.BoxValues)
+                If s.DataValues.Count > 0 And Not s.IsCalc Then
+                    v.AddRange(s.DataValues)
                 Else
                     For i As Integer = 0 To s.ZedCurve.Points.Count - 1
                         If Not s.ZedCurve.Points(i).IsInvalid Then v.Add(s.ZedCurve.Points(i).Y)

@@ -58,9 +58,11 @@ Friend Module modSeriesData
     End Function
 
     ''' <summary>
-    ''' Adds a point, or for the Bars line type a bar from zero (horizontal ones for values on X).
+    ''' Keeps the value (Y, or X where horizontal) and adds a point, or for the Bars line type a bar
+    ''' from zero (horizontal ones for values on X).
     ''' </summary>
     Friend Sub AddValue(ByVal s As clsSeries, ByVal X As Double, ByVal Y As Double, Optional ByVal Horizontal As Boolean = False)
+        s.DataValues.Add(If(Horizontal, X, Y))
         With s.ZedCurve
             If s.LineType = clsSeries.enumLineType.Bars Then
                 If Horizontal Then .AddPoint(0, Y) Else .AddPoint(X, 0)

@@ -335,6 +335,31 @@ Public Class CalibrationTests
                End Sub)
     End Sub
 
+    ''' <summary>A left button press and release at X, Y of the control, as the mouse sends them.</summary>
+    Private Shared Sub Press(ByVal c As Control, ByVal X As Integer, ByVal Y As Integer)
+        For Each Msg As Integer In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, Msg, New IntPtr(If(Msg = &H201, 1, 0)), New IntPtr(Y << 16 Or X))})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Formatting: after Add, a click on Series 1 in its list shows that series' format, and a colour
+    ''' set there is kept for Series 1 alone.
+    ''' </summary>
+    <Fact>
+    Public Sub SeriesFormatIsPickedInItsList()
+        UI.Run(Sub()
+                   Dim frm As frmGraph = Edited(NewGraph(), Sub(f)
+                                                                Map(f)
+                                                                f.tabMain.SelectedIndex = 2
+                                                                f.btnAddSeries.PerformClick()
+                                                                Press(f.lstSeries, 5, f.lstSeries.ItemHeight \ 2)
+                                                                CType(f.pgFormat.SelectedObject, clsSeriesFormat).Color = Color.Red
+                                                            End Sub, "MAIN")
+                   Assert.Equal({Color.Red, Color.Blue}, frm.CalibrationTable("CAL1").Calibration.SeriesFormats.Select(Function(s) s.Color))
+               End Sub)
+    End Sub
+
     ''' <summary>
     ''' The station split button pressed with the mouse: on its arrow it opens the station menu
     ''' only, elsewhere it asks for a new station.
@@ -347,9 +372,7 @@ Public Class CalibrationTests
                    Edited(NewGraph(), Sub(f)
                                           Map(f)
                                           For Each x As Integer In {f.btnStationsAgg.Width - 5, 5}
-                                              For Each Msg As Integer In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
-                                                  GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.btnStationsAgg, {Message.Create(f.btnStationsAgg.Handle, Msg, New IntPtr(If(Msg = &H201, 1, 0)), New IntPtr(f.btnStationsAgg.Height \ 2 << 16 Or x))})
-                                              Next
+                                              Press(f.btnStationsAgg, x, f.btnStationsAgg.Height \ 2)
                                               Menu = Menu OrElse f.mnuStaList.Visible
                                               f.mnuStaList.Close()
                                               Count.Add(f.lstStationsAgg.Items.Count)

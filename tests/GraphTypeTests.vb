@@ -137,6 +137,28 @@ Public Class GraphTypeTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' View > Statistics counts the data values a series graphs: a depth profile's values (on X), a
+    ''' histogram's results (not its outline) and the values of bars (not their bases).
+    ''' </summary>
+    <Fact>
+    Public Sub StatisticsAreOfTheValuesGraphedWhateverTheGraphAndLineType()
+        Dim Stats = Function(frm As frmGraph)
+                        frm.EnableMenus()
+                        frm.mnuViewStats.PerformClick()
+                        Return String.Join(", ", StatsForm.tvStats.Nodes(0).Nodes.Cast(Of TreeNode).Take(4).Select(Function(n) n.Text))
+                    End Function
+        ' S2's P1 by depth: the means of 20, 22, ..., 28 at 0 m and of 21, 23, ..., 29 at 1 m.
+        Plot(enumGraphType.Depth, "S2", "P1", 1, enumTimeWindow.All, Sub(frm, Points) Assert.Equal("Count: 2, Minimum: 24, Maximum: 25, Mean: 24.5", Stats(frm)))
+        Plot(enumGraphType.Histogram, "S1", "P1", 1, enumTimeWindow.All, Sub(frm, Points) Assert.Equal("Count: 10, Minimum: 10, Maximum: 19, Mean: 14.5", Stats(frm)))
+        Plot(enumGraphType.TimeSeries, "S1", "P1", 1, enumTimeWindow.All,
+             Sub(frm, Points)
+                 frm.ActiveGraphTab.Series(0).LineType = clsSeries.enumLineType.Bars
+                 frm.ActiveGraphTab.Series(0).GetData()
+                 Assert.Equal("Count: 10, Minimum: 10, Maximum: 19, Mean: 14.5", Stats(frm))
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub ProbabilityPlotsResultsAtTheirExceedanceProbabilityAsTheNormalFitDoes()
         Plot(enumGraphType.Probability, "S1", "P1", 1, enumTimeWindow.All,
