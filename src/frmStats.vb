@@ -61,7 +61,7 @@ Public Class frmStats
         If ActiveGraphTab() IsNot Nothing Then
             For Each s As clsSeries In ActiveGraphTab.Series
                 Dim v As New List(Of Double)
-                ' A calculated series cloned from a box series holds that series' values but points of its own.
+                ' A calculated series cloned from another holds that series' values but points of its own.
                 If s.DataValues.Count > 0 And Not s.IsCalc Then
                     v.AddRange(s.DataValues)
                 Else
