@@ -75,7 +75,7 @@ Friend Class clsGraphOptions
             LineWidth = 1
             SymbolSize = 4
             SymbolFill = True
-            ShowPoints = True
+            ShowPoints = GetSetting(REGAPP, "GraphOptions", "ShowPoints", CStr(True))
             With Zed
                 .PointDateFormat = MyDateTimeFormat()
                 .PointValueFormat = "N3"
@@ -186,8 +186,8 @@ Friend Class clsGraphOptions
                     .LabelFont = .LabelFont
                     For J As Int32 = 0 To 4
                         ' At most five Y axes are visited. An index is used only when it exists in
-                        ' YAxisList.
-                        If J <= Zed.GraphPane.YAxisList.Count - 1 Then
+                        ' YAxisList or Y2AxisList.
+                        If J <= If(I = 1, Zed.GraphPane.YAxisList.Count, Zed.GraphPane.Y2AxisList.Count) - 1 Then
                             Dim y As New clsAxis(Zed, Choose(I, clsAxis.enumAxis.YAxis, clsAxis.enumAxis.Y2Axis), J, _FontScaleFactor)
                             With y
                                 .TitleFont = .TitleFont
