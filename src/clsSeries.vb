@@ -173,8 +173,8 @@ Imports WRDB.Data
                 AutoLabel = True
             Else
                 AutoLabel = False
+                ZedCurve.Label.Text = Value
             End If
-            ZedCurve.Label.Text = Value
         End Set
     End Property
 
@@ -797,8 +797,7 @@ Imports WRDB.Data
         End Get
         Set(ByVal Value As String)
             _StatsText = Value
-            If _StatsText <> "" And _StatsVisible Then
-                _StatsPosition = modGraph.enumNotePosition.TopRight
+            If _StatsText <> "" And Not _StatsVisible Then
                 _StatsVisible = True
             End If
             SetStats()
@@ -1354,8 +1353,8 @@ Imports WRDB.Data
             Q25 = lst(0)
             Q75 = lst(0)
         ElseIf lst.Count Mod 4 = 0 Then
-            Q25 = lst((lst.Count - 1) / 4)
-            Q75 = lst((lst.Count - 1) * 3 / 4)
+            Q25 = lst(lst.Count / 4 - 1) + (lst(lst.Count / 4) - lst(lst.Count / 4 - 1)) * 0.75
+            Q75 = lst(lst.Count * 3 / 4 - 1) + (lst(lst.Count * 3 / 4) - lst(lst.Count * 3 / 4 - 1)) * 0.25
         Else
             ' Quartiles interpolate between the two elements around rank (n - 1) / 4. With 6
             ' values the rank is 1.25, so Q25 = lst(1) + 0.25 * (lst(2) - lst(1)). Q75 uses
