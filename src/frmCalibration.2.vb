@@ -348,7 +348,7 @@ Partial Public Class frmCalibration
                                 If Not SimParm.Contains(prm) Then SimParm.Add(prm)
                             Next
                             SimParm.Sort()
-                            IsBMD2 = SimParm.Count > 0
+                            IsBMD2 = IsBMD2 AndAlso SimParm.Count > 0
                         End If
 
                     End If
