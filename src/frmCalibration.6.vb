@@ -43,7 +43,7 @@ Partial Public Class frmCalibration
                 For Each s As String In tb.GetStationList("")
                     ' Both sides are uppercased so matching ignores case; empty text keeps every
                     ' station, and typed *, ?, # or [ act as Like pattern characters.
-                    If s.ToUpper Like "*" & txtSegments.Text.ToUpper & "*" Then
+                    If MatchesPattern(s.ToUpper, "*" & txtSegments.Text.ToUpper & "*") Then
                         chkStationsSim.Items.Add(s)
                     End If
                 Next
@@ -59,7 +59,7 @@ Partial Public Class frmCalibration
         For Each tb As clsTable In OpenTables
             If tb.TableName = cboTableSim.Text Then
                 For Each s As String In tb.GetPCodeList("")
-                    If s.ToUpper Like "*" & txtVariables.Text.ToUpper & "*" Then
+                    If MatchesPattern(s.ToUpper, "*" & txtVariables.Text.ToUpper & "*") Then
                         chkParmsSim.Items.Add(s)
                     End If
                 Next

@@ -297,6 +297,17 @@ Public Module modGraph
     ''' </summary>
     Friend Const SqlDateFormat As String = "yyyy-MM-dd HH:mm:ss"
 
+    ''' <summary>
+    ''' Text Like Pattern; an incomplete pattern, such as an unclosed bracket, matches nothing.
+    ''' </summary>
+    Friend Function MatchesPattern(ByVal Text As String, ByVal Pattern As String) As Boolean
+        Try
+            Return Text Like Pattern
+        Catch ex As ArgumentException
+            Return False
+        End Try
+    End Function
+
 #End Region
 
 End Module
