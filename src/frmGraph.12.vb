@@ -193,12 +193,11 @@ Partial Public Class frmGraph
             WriteProgress(Me, "Building graphs...")
             For Each cal As clsSeriesGroup In lstCalibration
 
-                ' With more than one group, a multi-station or calibration build makes one tab per
-                ' group. With a single group, it makes one tab per parameter for MultiP, or one
-                ' per station and parameter below.
+                ' With more than one group, a multi-station build makes one tab per group, and a
+                ' calibration build makes one main tab per matching pair. With a single group, it
+                ' makes one tab per parameter for MultiP, or one per station and parameter below.
                 If lstCalibration.Count > 1 Then
-                    If sender Is mnuToolsBuildMultiSP OrElse sender Is mnuToolsBuildCalib OrElse
-                           sender Is tbBuildMultiSP OrElse sender Is tbBuildCalib Then
+                    If sender Is mnuToolsBuildMultiSP OrElse sender Is tbBuildMultiSP Then
                         AddGraphTab(ini)
                     End If
                 End If
@@ -225,6 +224,9 @@ Partial Public Class frmGraph
                         If String.IsNullOrEmpty(cal.StationFilter) OrElse strStationAtPCode Like cal.StationFilter Then
                             If String.IsNullOrEmpty(cal.ParameterFilter) OrElse strParameterAtPCode Like cal.ParameterFilter _
                                             Then
+                                If lstCalibration.Count > 1 AndAlso (sender Is mnuToolsBuildCalib OrElse sender Is tbBuildCalib) Then
+                                    AddGraphTab(ini)
+                                End If
                                 Dim lytCont As New clsPaneContents
                                 'SINGLE SERIES
                                 With ActiveGraphTab()
