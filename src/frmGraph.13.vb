@@ -108,8 +108,8 @@ Partial Public Class frmGraph
         'redo series titles
         Dim TitlePrefix As String = GetSetting(REGAPP, Me.Name, "TitlePrefix", "Branch ID: ~")
         TitlePrefix = _
-            InputBox("This routine will reset the graph titles for each tab using the template you specify. The following placeholders have special meaning:\n\n" & _
-                     "~B - Branch ID\n~b - Branch Name\n~S - Station ID\n~s - Station Name\n~P - PCode\n~p - Parameter Name:".Replace("\n", vbNewLine), _
+            InputBox(("This routine will reset the graph titles for each tab using the template you specify. The following placeholders have special meaning:\n\n" & _
+                     "~B - Branch ID\n~b - Branch Name\n~S - Station ID\n~s - Station Name\n~P - PCode\n~p - Parameter Name:").Replace("\n", vbNewLine), _
                      "Annotate Titles", TitlePrefix)
         ' A cancelled InputBox returns an empty string, so an empty template cannot be applied.
         If TitlePrefix = "" Then Exit Sub
@@ -374,7 +374,9 @@ Partial Public Class frmGraph
       End With
     Else
       'quick and dirty
-      timeindex = CInt(([DateTime].Subtract(ai.MinDate).TotalMinutes / ai.MaxDate.Subtract(ai.MinDate).TotalMinutes) * trkAnim.Maximum)
+      timeindex = trkAnim.Minimum + CInt(([DateTime].Subtract(ai.MinDate).TotalMinutes / ai.MaxDate.Subtract(ai.MinDate).TotalMinutes) * (trkAnim.Maximum - trkAnim.Minimum))
+      trkAnim.Value = Math.Max(trkAnim.Minimum, Math.Min(trkAnim.Maximum, timeindex))
+      Exit Sub
     End If
 
     SetAnimationTrackbar(timeindex)
