@@ -257,7 +257,7 @@ Partial Public Class frmGraph
 
             If Not GraphForm Is Nothing Then
                 GraphForm.Dispose()
-                TableForm = Nothing
+                GraphForm = Nothing
             End If
 
             GC.Collect()
