@@ -97,7 +97,10 @@ Partial Public Class frmGraph
 
     Private Sub PrintGraphPane(ByVal GraphTab As clsGraphTab, ByVal BaseDimension As Double, ByVal PrintWidth As Double, ByVal PrintHeight As Double, ByVal XOffset As Double, ByVal YOffset As Double, ByVal g As System.Drawing.Graphics)
 
-        Dim ScreenDpi As Integer = CInt(Me.CreateGraphics.DpiX())
+        Dim ScreenDpi As Integer
+        Using sg As System.Drawing.Graphics = Me.CreateGraphics()
+            ScreenDpi = CInt(sg.DpiX())
+        End Using
         Dim PrintDpi As Integer = CInt(g.DpiX)
         Dim ps As System.Drawing.Printing.PageSettings = PrintDoc.DefaultPageSettings
         With GraphTab
@@ -135,7 +138,10 @@ Partial Public Class frmGraph
 
     Private Sub PrintGraphPane(ByVal Html As String, ByVal BaseDimension As Double, ByVal PrintWidth As Double, ByVal PrintHeight As Double, ByVal XOffset As Double, ByVal YOffset As Double, ByVal g As System.Drawing.Graphics)
 
-        Dim ScreenDpi As Integer = CInt(Me.CreateGraphics.DpiX())
+        Dim ScreenDpi As Integer
+        Using sg As System.Drawing.Graphics = Me.CreateGraphics()
+            ScreenDpi = CInt(sg.DpiX())
+        End Using
         Dim PrintDpi As Integer = CInt(g.DpiX)
         Dim ps As System.Drawing.Printing.PageSettings = PrintDoc.DefaultPageSettings
         Dim br As New WebBrowser()
@@ -180,7 +186,10 @@ Partial Public Class frmGraph
                 frm.DefaultLayoutName = ActiveLayoutName
                 frm.chkHide.Visible = True
                 frm.btnClose.Text = "Print"
-                If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                If frm.ShowDialog(Me) <> DialogResult.OK Then
+                    frm.Dispose()
+                    Exit Sub
+                End If
                 ActiveLayoutName = frm.DefaultLayoutName
                 frm.Dispose()
                 frm = Nothing
@@ -220,6 +229,7 @@ Partial Public Class frmGraph
                         Case System.Drawing.Printing.PrintRange.CurrentPage
                             ' Current page means the selected tab's position, one-based.
                             MinPageNum = TabGraph.SelectedIndex + 1
+                            If Not Layout.AutoAssign AndAlso MinPageNum > Layout.PageContents.Count Then MinPageNum = 1
                             MaxPageNum = MinPageNum
                         Case System.Drawing.Printing.PrintRange.SomePages
                             MinPageNum = .FromPage
@@ -282,6 +292,7 @@ Partial Public Class frmGraph
             If .ShowDialog(Me) = DialogResult.OK AndAlso .FileName <> "" Then
                 GroupFileName = .FileName
                 SaveSetting(REGAPP, "General", "LastOpenDir", IO.Path.GetDirectoryName(GroupFileName))
+                .Dispose()
             Else
                 .Dispose()
                 ' False tells PromptSave that the user cancelled, so the close or switch is
