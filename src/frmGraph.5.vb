@@ -105,6 +105,7 @@ Partial Public Class frmGraph
     Private Sub mnuToolsOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuToolsOptions.Click
         Dim SubForm As New frmOptions
         SubForm.ShowDialog(Me)
+        SubForm.Dispose()
     End Sub
 
     Private Sub mnuView_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnuView.DropDownItemClicked
@@ -314,13 +315,17 @@ Partial Public Class frmGraph
                               2.4, 3, 4.8, 8, 12, 24, 48))
                             ' The first image both creates the stream and becomes its first frame.
                             ' Later images are appended by AddFrame.
-                            VideoStream = Manager.AddVideoStream(False, Frames, CType(ActiveGraphTab.Zed.GetImage, Drawing.Bitmap))
+                            Using FirstFrame As Drawing.Bitmap = CType(ActiveGraphTab.Zed.GetImage, Drawing.Bitmap)
+                                VideoStream = Manager.AddVideoStream(False, Frames, FirstFrame)
+                            End Using
                         Catch ex As Exception
                             ErrorMsg("Unable to create new video stream" & Hint, ex)
                             Exit Sub
                         End Try
                     Else
-                        VideoStream.AddFrame(CType(ActiveGraphTab.Zed.GetImage, Drawing.Bitmap))
+                        Using Frame As Drawing.Bitmap = CType(ActiveGraphTab.Zed.GetImage, Drawing.Bitmap)
+                            VideoStream.AddFrame(Frame)
+                        End Using
                     End If
 
                     ' Stops once the next tick would pass Maximum. For example, with Maximum 100,
@@ -377,8 +382,8 @@ Partial Public Class frmGraph
                 ' Starts inverted so the first series found sets both bounds.
                 Dim MinDate As DateTime = DateTime.MaxValue
                 Dim MaxDate As DateTime = DateTime.MinValue
-                ' Step in minutes used when no series sets one.
-                Dim MinInc As Integer = 60
+                ' Smallest step in minutes; 60 is used when no series sets one.
+                Dim MinInc As Integer = Integer.MaxValue
                 For Each Series As clsSeries In ActiveGraphTab.Series
                     If Not Series.IsCalc Then
                         Select Case Series.Table.TableType
@@ -392,20 +397,23 @@ Partial Public Class frmGraph
                                 ' The step is the gap between the first two stored times, so at
                                 ' least two are needed. For example, 00:00 and 01:00 give 60.
                                 Dim IncLen As TimeSpan = Series.Table.dsBMD.Time(1).Subtract(Series.Table.dsBMD.Time(0))
-                                MinInc = CInt(IncLen.TotalMinutes)
+                                MinInc = Math.Min(MinInc, CInt(IncLen.TotalMinutes))
                             Case clsTable.enumTableType.BMD2
                                 ' BMD2 files are reopened for these reads and closed again
                                 ' afterwards.
                                 Series.Table.dsBMD2.Reopen()
-                                Dim tmpMinDate As DateTime = Series.Table.dsBMD2.NthMoment(0)
-                                If tmpMinDate < MinDate Then MinDate = tmpMinDate
+                                Try
+                                    Dim tmpMinDate As DateTime = Series.Table.dsBMD2.NthMoment(0)
+                                    If tmpMinDate < MinDate Then MinDate = tmpMinDate
 
-                                Dim tmpMaxDate As DateTime = Series.Table.dsBMD2.NthMoment(Series.Table.dsBMD2.NumMoments - 1)
-                                If tmpMaxDate > MaxDate Then MaxDate = tmpMaxDate
+                                    Dim tmpMaxDate As DateTime = Series.Table.dsBMD2.NthMoment(Series.Table.dsBMD2.NumMoments - 1)
+                                    If tmpMaxDate > MaxDate Then MaxDate = tmpMaxDate
 
-                                Dim IncLen As TimeSpan = Series.Table.dsBMD2.NthMoment(1).Subtract(Series.Table.dsBMD2.NthMoment(0))
-                                MinInc = CInt(IncLen.TotalMinutes)
-                                Series.Table.dsBMD2.Close()
+                                    Dim IncLen As TimeSpan = Series.Table.dsBMD2.NthMoment(1).Subtract(Series.Table.dsBMD2.NthMoment(0))
+                                    MinInc = Math.Min(MinInc, CInt(IncLen.TotalMinutes))
+                                Finally
+                                    Series.Table.dsBMD2.Close()
+                                End Try
 
                             Case clsTable.enumTableType.WRDB4, clsTable.enumTableType.WRDB5, clsTable.enumTableType.WRDB6, clsTable.enumTableType.DatabaseFile
                                 ' Single quotes in PCode and StationID are doubled so they stay
@@ -429,25 +437,38 @@ Partial Public Class frmGraph
                                             Not DbReader.IsDBNull(0) AndAlso Not DbReader.IsDBNull(1) Then
                                     tmpMinDate = DbReader.GetDateTime(0)
                                     tmpMaxDate = DbReader.GetDateTime(1)
+                                    If tmpMinDate < MinDate Then MinDate = tmpMinDate
+                                    If tmpMaxDate > MaxDate Then MaxDate = tmpMaxDate
                                 End If
                                 DbReader.Close()
-                                If tmpMinDate < MinDate Then MinDate = tmpMinDate
-                                If tmpMaxDate > MaxDate Then MaxDate = tmpMaxDate
                                 If .GraphType = enumGraphType.Profile Then
                                     ' For database series the step comes from the series' own time
                                     ' window, looked up in TimeWindow.
-                                    MinInc = CInt(TimeWindow(CType(DirectCast(Series, clsSeriesLongProfile).TimeWindow, enumTimeWindow)))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesLongProfile).TimeWindow, enumTimeWindow))))
                                 ElseIf .GraphType = enumGraphType.Depth Then
-                                    MinInc = CInt(TimeWindow(CType(DirectCast(Series, clsSeriesDepthProfile).TimeWindow, enumTimeWindow)))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesDepthProfile).TimeWindow, enumTimeWindow))))
                                 ElseIf .GraphType = enumGraphType.Width Then
-                                    MinInc = CInt(TimeWindow(CType(DirectCast(Series, clsSeriesWidthProfile).TimeWindow, enumTimeWindow)))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesWidthProfile).TimeWindow, enumTimeWindow))))
                                 ElseIf .GraphType = enumGraphType.Scatter Then
-                                    MinInc = CInt(TimeWindow(CType(DirectCast(Series, clsSeriesScatter).TimeWindow, enumTimeWindow)))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesScatter).TimeWindow, enumTimeWindow))))
                                 End If
 
                             Case clsTable.enumTableType.Calibration
-                                If Series.Table.Calibration.tblSimulated.TableType = clsTable.enumTableType.BMD Or
-                                    Series.Table.Calibration.tblSimulated.TableType = clsTable.enumTableType.BMD2 Then
+                                If Series.Table.Calibration.tblSimulated.TableType = clsTable.enumTableType.BMD2 Then
+                                    Series.Table.Calibration.tblSimulated.dsBMD2.Reopen()
+                                    Try
+                                        Dim tmpMinDate As DateTime = Series.Table.Calibration.tblSimulated.dsBMD2.NthMoment(0)
+                                        If tmpMinDate < MinDate Then MinDate = tmpMinDate
+
+                                        Dim tmpMaxDate As DateTime = Series.Table.Calibration.tblSimulated.dsBMD2.NthMoment(Series.Table.Calibration.tblSimulated.dsBMD2.NumMoments - 1)
+                                        If tmpMaxDate > MaxDate Then MaxDate = tmpMaxDate
+
+                                        Dim IncLen As TimeSpan = Series.Table.Calibration.tblSimulated.dsBMD2.NthMoment(1).Subtract(Series.Table.Calibration.tblSimulated.dsBMD2.NthMoment(0))
+                                        MinInc = Math.Min(MinInc, CInt(IncLen.TotalMinutes))
+                                    Finally
+                                        Series.Table.Calibration.tblSimulated.dsBMD2.Close()
+                                    End Try
+                                ElseIf Series.Table.Calibration.tblSimulated.TableType = clsTable.enumTableType.BMD Then
                                     Dim tmpMinDate As DateTime = Series.Table.Calibration.tblSimulated.dsBMD.Time(0)
                                     If tmpMinDate < MinDate Then MinDate = tmpMinDate
 
@@ -455,11 +476,12 @@ Partial Public Class frmGraph
                                     If tmpMaxDate > MaxDate Then MaxDate = tmpMaxDate
 
                                     Dim IncLen As TimeSpan = Series.Table.Calibration.tblSimulated.dsBMD.Time(1).Subtract(Series.Table.Calibration.tblSimulated.dsBMD.Time(0))
-                                    MinInc = CInt(IncLen.TotalMinutes)
+                                    MinInc = Math.Min(MinInc, CInt(IncLen.TotalMinutes))
                                 End If
                         End Select
                     End If
                 Next
+                If MinInc = Integer.MaxValue Then MinInc = 60
                 With .AnimationInfo
                     .MinDate = MinDate
                     .MaxDate = MaxDate
