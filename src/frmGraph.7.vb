@@ -397,6 +397,7 @@ Partial Public Class frmGraph
                                 AddGraphTab(.TabPages(0), Nothing)
                                 .SelectedIndex = 0
                             End With
+                            frmVerify.Dispose()
                             Exit Sub
                         End If
                         frmVerify.Dispose()
