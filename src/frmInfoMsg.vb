@@ -59,12 +59,14 @@ Public Class frmInfoMsg
                  New System.Drawing.Size(lblInfo.Width, Int32.MaxValue), _
                  TextFormatFlags.WordBreak Or TextFormatFlags.WordEllipsis).Height
 
-    newHeight = CInt(lblInfo.CreateGraphics().MeasureString(lblInfo.Text, lblInfo.Font, lblInfo.Width).Height + 5)
+    Using g As System.Drawing.Graphics = lblInfo.CreateGraphics()
+      newHeight = CInt(g.MeasureString(lblInfo.Text, lblInfo.Font, lblInfo.Width).Height + 5)
+    End Using
     lblInfo.Height = newHeight
     ' This leaves three button heights below the label for the checkbox and button.
     Me.ClientSize = New Size(Me.Width, newHeight + (btnClose.Height * 3))
     ' The form moves up by half its growth to stay centred.
-    Me.Location = New Point(Me.Location.X, CInt(Me.Location.Y - ((newHeight - orgHeight) / 2)))
+    Me.Location = New Point(Me.Location.X, CInt(Me.Location.Y - ((Me.Size.Height - orgHeight) / 2)))
 
     Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedDialog
     Me.Opacity = 100
@@ -79,7 +81,7 @@ Public Class frmInfoMsg
 
     Me.Text = Caption
     ' Literal "\n" sequences become line breaks.
-    lblInfo.Text = StringFormat(MessageTextFormat.Replace(Chr(13), Chr(13) & Chr(10)).Replace("\n", Chr(13) & Chr(10)), Args)
+    lblInfo.Text = StringFormat(MessageTextFormat.Replace(Chr(13) & Chr(10), Chr(13)).Replace(Chr(13), Chr(13) & Chr(10)).Replace("\n", Chr(13) & Chr(10)), Args)
 
     ' The form stays invisible until Load has resized it.
     Me.Opacity = 0
