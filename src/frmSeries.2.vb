@@ -58,7 +58,7 @@ Partial Public Class frmSeries
                     ' Starts at 1 to skip item 0, which AddSeries treats as the entry for cycling
                     ' through every branch.
                     For a = 1 To .Items.Count - 1
-                        sb.Append(IIf(a = 0, "", ";") & .Items(a))
+                        sb.Append(IIf(a = 1, "", ";") & .Items(a))
                     Next
                     stns = sb.ToString
                 End With
@@ -228,6 +228,11 @@ Partial Public Class frmSeries
                 dgSeries.RowCount += 1
                 Dim x As Integer = dgSeries.Rows.Count - 1
 
+                Dim dtStr As String = .DateTime
+                ' The current date is appended when it is missing from the list, so the date cell
+                ' shows a value that is in its choices.
+                If .DateList Is Nothing OrElse Array.IndexOf(.DateList.Split(";"), dtStr) = -1 Then .DateList += ";" & dtStr
+
                 ' The order of this array must match grid columns 0 to 6.
                 dgvSeries.SetCellFormatList(x, New String() {.StationList, pcl, .StationList, .PCodeList, .DateList, twStr, apStr})
 
@@ -236,10 +241,6 @@ Partial Public Class frmSeries
                 dgSeries.Item(2, x).Value = .StationID
                 dgSeries.Item(3, x).Value = .PCode
 
-                Dim dtStr As String = .DateTime
-                ' The current date is appended when it is missing from the list, so the date cell
-                ' shows a value that is in its choices.
-                If .DateList Is Nothing OrElse Array.IndexOf(.DateList.Split(";"), dtStr) = -1 Then .DateList += ";" & dtStr
                 dgSeries.Item(4, x).Value = dtStr
                 dgSeries.Item(5, x).Value = System.Enum.GetName(GetType(enumTimeWindow), .TimeWindow).Replace("_", " ").Trim
                 dgSeries.Item(6, x).Value = System.Enum.GetName(GetType(enumAggregationPeriod), .AggregationPeriod).Replace("_", " ").Trim
