@@ -26,6 +26,7 @@ Partial Public Class frmSeries
 
             '----- create curve
             zStep = (zMax - zMin) / 100
+            If zStep = 0 Then zStep = 1
             For z = zMin To zMax Step zStep
                 p = modProbability.Normal(z)
                 ' For the greater-than options, the x value plotted is the exceedance probability
