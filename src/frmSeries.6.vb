@@ -281,36 +281,39 @@ Partial Public Class frmSeries
         Dim strHoldPcode As String = lstPCodes.Text
 
         lstPCodes.BeginUpdate()
-        lstPCodes.Items.Clear()
+        Try
+            lstPCodes.Items.Clear()
 
-        ' This branch never runs because the condition starts with False, so the PCode list is
-        ' always queried from the table.
-        If False And lstFiles.Text = GraphForm.SeriesLists.TableName And cboBranch.SelectedIndex = 0 And lstStations.SelectedIndex = 0 And lstStations.SelectedItems.Count = 1 Then  'no need to re-query data namelist from table
-            For Each str As String In GraphForm.SeriesLists.PCodes
-                ' Like is made case-insensitive by upper-casing both sides; an empty filter
-                ' matches everything, and ?, # or [ in the filter act as wildcards.
-                If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)
-            Next
-        Else
-            'Restricted List of stations used to limit PCode list to in common between the selected station list
-            Dim lstStaIDs As List(Of String) = New List(Of String)
-            For Each itm As String In lstStations.SelectedItems
-                ' Station items read "ID - name"; only the part before the first " - " is passed
-                ' to the PCode query.
-                lstStaIDs.Add(StringSplit(itm, " - ")(0))
-            Next
+            ' This branch never runs because the condition starts with False, so the PCode list is
+            ' always queried from the table.
+            If False And lstFiles.Text = GraphForm.SeriesLists.TableName And cboBranch.SelectedIndex = 0 And lstStations.SelectedIndex = 0 And lstStations.SelectedItems.Count = 1 Then  'no need to re-query data namelist from table
+                For Each str As String In GraphForm.SeriesLists.PCodes
+                    ' Like is made case-insensitive by upper-casing both sides; an empty filter
+                    ' matches everything, and ?, # or [ in the filter act as wildcards.
+                    If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)
+                Next
+            Else
+                'Restricted List of stations used to limit PCode list to in common between the selected station list
+                Dim lstStaIDs As List(Of String) = New List(Of String)
+                For Each itm As String In lstStations.SelectedItems
+                    ' Station items read "ID - name"; only the part before the first " - " is passed
+                    ' to the PCode query.
+                    lstStaIDs.Add(StringSplit(itm, " - ")(0))
+                Next
 
-            For Each str As String In OpenTables(lstFiles.SelectedIndex).GetPCodeList(lstStaIDs.ToArray)
-                ' Like is made case-insensitive by upper-casing both sides; an empty filter
-                ' matches everything, and ?, # or [ in the filter act as wildcards.
-                If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)
-            Next
-        End If
+                For Each str As String In OpenTables(lstFiles.SelectedIndex).GetPCodeList(lstStaIDs.ToArray)
+                    ' Like is made case-insensitive by upper-casing both sides; an empty filter
+                    ' matches everything, and ?, # or [ in the filter act as wildcards.
+                    If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)
+                Next
+            End If
 
-        ' The first item is selected by default; the loop below replaces it with the held PCode if
-        ' that is still present.
-        If lstPCodes.Items.Count > 0 Then lstPCodes.SelectedIndex = 0
-        lstPCodes.EndUpdate()
+            ' The first item is selected by default; the loop below replaces it with the held PCode if
+            ' that is still present.
+            If lstPCodes.Items.Count > 0 Then lstPCodes.SelectedIndex = 0
+        Finally
+            lstPCodes.EndUpdate()
+        End Try
         'restore selected parameter of interest
         For i As Integer = 0 To lstPCodes.Items.Count - 1
             If lstPCodes.Items(i) = strHoldPcode Then
