@@ -143,12 +143,14 @@ Partial Public Class frmSeries
                             ActiveGraphTab.Zed.Refresh()
                             ' Editing changes the selected series in place and leaves here, so no
                             ' new series is added and the grid is not rebuilt.
+                            frmT.Dispose()
                             Exit Sub
                         Else
                             ComputeVariable(dt, selSeries.ZedCurve, newCurve, newUnit)
                             newCurve.Label.Text &= " - Variable"
                         End If
                     Else
+                        frmT.Dispose()
                         Exit Sub
                     End If
                     frmT.Dispose()
@@ -191,6 +193,7 @@ Partial Public Class frmSeries
                         Dim enterStr As String = dlgCalc.txtTime.Text
                         If Not IsDate(enterStr) Then
                             WarningMsg("You must enter a valid time!")
+                            dlgCalc.Dispose()
                             Exit Sub
                         End If
                         Dim calcOpt As enumAvgMinMax = enumAvgMinMax.Avg
@@ -202,8 +205,10 @@ Partial Public Class frmSeries
                         ' while the enum values are Avg = 0, Min = 1 and Max = 2.
                         newCurve.Label.Text &= " - Daily " & Choose(calcOpt + 1, "Avg", "Min", "Max")
                     Else
+                        dlgCalc.Dispose()
                         Exit Sub
                     End If
+                    dlgCalc.Dispose()
                     dlgCalc = Nothing
                 ElseIf sender Is mnuCalcMovingAvg Then
                     Dim enterStr As String = InputBox(String.Format("Enter the number of periods in the moving average to be associated with {0}:", selSeries.Label), "Moving Average Curve Fit", 7)
