@@ -99,6 +99,14 @@ Partial Public Class frmSeries
                     Next
                 Next
 
+                ' keep the range taken from the data
+                Dim myDataStartDate As DateTime = myStartDate
+                Dim myDataEndDate As DateTime = myEndDate
+                Dim myDataMinDepth As Double = myMinDepth
+                Dim myDataMaxDepth As Double = myMaxDepth
+                Dim myDataMinWidth As Double = myMinWidth
+                Dim myDataMaxWidth As Double = myMaxWidth
+
                 ' set values
                 With MoreCriteria
                     ' MinValue and MaxValue mean that no criterion is set. Only criteria the user
@@ -113,7 +121,7 @@ Partial Public Class frmSeries
                         Dim objListBox As ListBox = DirectCast(Choose(i, oFrm.lstCCodes, oFrm.lstLCodes, oFrm.lstSCodes, oFrm.lstQCodes), ListBox)
                         Dim myList As List(Of String) = DirectCast(Choose(i, .lstCCodes, .lstLCodes, .lstSCodes, .lstQCodes), List(Of String))
                         For x As Integer = 0 To objListBox.Items.Count - 1
-                            If myList.Contains(objListBox.Items(x)) Then objListBox.SetSelected(x, True)
+                            If myList.Contains(If(CStr(objListBox.Items(x)) = "<null>", "", CStr(objListBox.Items(x)))) Then objListBox.SetSelected(x, True)
                         Next
                     Next
                 End With
@@ -131,19 +139,19 @@ Partial Public Class frmSeries
 
                 If oFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     ' A fresh object is built, and a field is written only when it differs from
-                    ' the value shown. Leaving a value at the data range therefore stores no
+                    ' the range taken from the data. Leaving a value at the data range therefore stores no
                     ' criterion for it.
                     MoreCriteria = New clsMoreCriteria
 
                     With oFrm
-                        If .dtStart.Value <> myStartDate Then MoreCriteria.MinDate = .dtStart.Value
-                        If .dtEnd.Value <> myEndDate Then MoreCriteria.MaxDate = .dtEnd.Value
+                        If .dtStart.Value <> myDataStartDate Then MoreCriteria.MinDate = .dtStart.Value
+                        If .dtEnd.Value <> myDataEndDate Then MoreCriteria.MaxDate = .dtEnd.Value
                         ' Empty text is skipped. Val reads a leading number and gives 0 for text
                         ' that is not numeric.
-                        If .txtDepthMin.Text <> "" AndAlso Val(.txtDepthMin.Text) <> myMinDepth Then MoreCriteria.MinDepth = Val(.txtDepthMin.Text)
-                        If .txtDepthMax.Text <> "" AndAlso Val(.txtDepthMax.Text) <> myMaxDepth Then MoreCriteria.MaxDepth = Val(.txtDepthMax.Text)
-                        If .txtWidthMin.Text <> "" AndAlso Val(.txtWidthMin.Text) <> myMinWidth Then MoreCriteria.MinWidth = Val(.txtWidthMin.Text)
-                        If .txtWidthMax.Text <> "" AndAlso Val(.txtWidthMax.Text) <> myMaxWidth Then MoreCriteria.MaxWidth = Val(.txtWidthMax.Text)
+                        If .txtDepthMin.Text <> "" AndAlso Val(.txtDepthMin.Text) <> myDataMinDepth Then MoreCriteria.MinDepth = Val(.txtDepthMin.Text)
+                        If .txtDepthMax.Text <> "" AndAlso Val(.txtDepthMax.Text) <> myDataMaxDepth Then MoreCriteria.MaxDepth = Val(.txtDepthMax.Text)
+                        If .txtWidthMin.Text <> "" AndAlso Val(.txtWidthMin.Text) <> myDataMinWidth Then MoreCriteria.MinWidth = Val(.txtWidthMin.Text)
+                        If .txtWidthMax.Text <> "" AndAlso Val(.txtWidthMax.Text) <> myDataMaxWidth Then MoreCriteria.MaxWidth = Val(.txtWidthMax.Text)
 
                         With MoreCriteria
                             For i As Integer = 1 To 4
