@@ -45,6 +45,7 @@ Module modNLFit
   Private ab As Double
   Private ac As Double
   Private ad As Double
+  Private FitPeriod As Double
 
   ''' <summary>
   ''' Fits Value against Date_Time to Y = mean + amplitude * sin(2*Pi/Period * T + phase). CM, CA,
@@ -118,9 +119,10 @@ Module modNLFit
       PL(3) = 0
       PU(3) = CDbl(2 * Math.PI)
 
-      ' The fit uses the period rounded to Integer (365.25 becomes 365), while the residuals below
-      ' use the Double Period.
+      ' The fit and the residuals below both use the Double Period. SineCurvePeriod keeps the
+      ' rounded value.
       SineCurvePeriod = CInt(Period)
+      FitPeriod = Period
       NLFIT(3, M, Date_TimeNew, ValueNew, P, PU, PL, PSTAR, G, NITER)
 
       Dim RecommendMsg As String
@@ -235,14 +237,14 @@ Module modNLFit
   End Function
 
   ''' <summary>
-  ''' Model for point k: p(1) + p(2) * sin(2*Pi/SineCurvePeriod * x(k) + p(3)).
+  ''' Model for point k: p(1) + p(2) * sin(2*Pi/FitPeriod * x(k) + p(3)).
   ''' </summary>
   Private Sub USERFUNC(ByRef k As Integer, ByRef x() As Double, _
                            ByRef p() As Double, ByRef Y As Double)
     ad = p(1)
     ab = p(2)
     aa = p(3)
-    ac = 2 * Math.PI / SineCurvePeriod
+    ac = 2 * Math.PI / FitPeriod
     '				SINE CURVE
     Y = ad + ab * CDbl(Math.Sin(ac * x(k) + aa))
   End Sub
@@ -657,8 +659,8 @@ Module modNLFit
     End If
     'COMPUTE STANDARD DEVIATIONS
     If IRESP <> 0 Then
-      ' XINV here includes the current BMARQ damping, and PHOLD is overwritten.
-      FIND(N, EMATRIX, BMATRIX, d, XINV, GMATRIX, p, PHOLD, BMARQ)
+      ' XINV here is formed without damping, and PHOLD is overwritten.
+      FIND(N, EMATRIX, BMATRIX, d, XINV, GMATRIX, p, PHOLD, 0.0#)
 
       If M > N Then
         For I = 1 To N
