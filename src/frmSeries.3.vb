@@ -314,7 +314,7 @@ Partial Public Class frmSeries
             For Each sta As String In tbl.GetStationList(cboBranch.Text)
                 ' Case-insensitive substring match; ?, # and [ typed in the filter keep their Like
                 ' meaning.
-                If sta.ToUpper Like "*" & txtStations.Text.ToUpper & "*" Then _
+                If MatchesPattern(sta.ToUpper, "*" & txtStations.Text.ToUpper & "*") Then _
                     lstStations.Items.Add(sta)
             Next
         End If

@@ -290,7 +290,7 @@ Partial Public Class frmSeries
                 For Each str As String In GraphForm.SeriesLists.PCodes
                     ' Like is made case-insensitive by upper-casing both sides; an empty filter
                     ' matches everything, and ?, # or [ in the filter act as wildcards.
-                    If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)
+                    If MatchesPattern(str.ToUpper, "*" & txtPCodes.Text.ToUpper & "*") Then lstPCodes.Items.Add(str)
                 Next
             Else
                 'Restricted List of stations used to limit PCode list to in common between the selected station list
@@ -304,7 +304,7 @@ Partial Public Class frmSeries
                 For Each str As String In OpenTables(lstFiles.SelectedIndex).GetPCodeList(lstStaIDs.ToArray)
                     ' Like is made case-insensitive by upper-casing both sides; an empty filter
                     ' matches everything, and ?, # or [ in the filter act as wildcards.
-                    If str.ToUpper Like "*" & txtPCodes.Text.ToUpper & "*" Then lstPCodes.Items.Add(str)
+                    If MatchesPattern(str.ToUpper, "*" & txtPCodes.Text.ToUpper & "*") Then lstPCodes.Items.Add(str)
                 Next
             End If
 
