@@ -263,6 +263,10 @@ Public Class CalcTests
                     s = Calc(frm, 0, Function(f) f.mnuCalcProbLogPearson)
                     Assert.Contains("\n10%: 18.57\n", s.StatsText)
                     Assert.Contains("\n50%: 14.35\n", s.StatsText)
+                    ' A series of one point is fitted at that point.
+                    Source(frm, New clsSeriesProbability(frm.ActiveGraphTab.Zed), 0.5, 7)
+                    s = Calc(frm, 4, Function(f) f.mnuCalcProbNormal)
+                    Assert.Equal(1, s.ZedCurve.NPts)
                     Assert.Empty(UI.Messages)
                 End Sub)
     End Sub

@@ -164,6 +164,13 @@ Public Class CalibrationTests
                    Dim Pages = Layouts("Calibration").PageContents
                    Assert.Equal(2, Pages.Count)
                    Assert.Equal("Calibration|CAL1|S2|DO|Default", Pages(1)(0, 1))
+                   ' With groups, each matching pair still gets its own three tabs: group All makes
+                   ' S1's and S2's, then group S2 S2's.
+                   frm.CalibrationTable("CAL1").Calibration.SeriesGroups.AddRange({New clsSeriesGroup("All", "", ""), New clsSeriesGroup("S2", "S2", "")})
+                   Dim Before As Integer = frm.TabGraph.TabCount
+                   UI.Click(frm.mnuToolsBuildCalib)
+                   Assert.Equal({"DO at S1", "Prob DO at S1", "Scatter DO at S1", "DO at S2", "Prob DO at S2", "Scatter DO at S2", "DO at S2", "Prob DO at S2", "Scatter DO at S2"},
+                                frm.TabGraph.TabPages.Cast(Of TabPage).Skip(Before - 1).Take(9).Select(Function(t) t.Text))
                    Dim Report As String = ""
                    UI.DialogHandler = Answer(Sub(m)
                                                  m.btnStats.PerformClick()

@@ -153,6 +153,11 @@ Public Class GraphTests
                    frm.lstSeries.SetItemChecked(1, False)
                    Assert.True(frm.ActiveGraphTab.Series(0).Visible)
                    Assert.False(frm.ActiveGraphTab.Series(1).Visible)
+                   ' A series label cleared in the grid goes back to the automatic one.
+                   With frm.ActiveGraphTab.Series(1)
+                       .Label = ""
+                       Assert.Equal(.PCode & " at " & .StationID, .ZedCurve.Label.Text)
+                   End With
                    frm.ActiveGraphTab.GraphOptions.GraphTitle = "River"
                    Assert.Equal("River", frm.ActiveGraphTab.Zed.GraphPane.Title.Text)
                    frm.cboAxis.SelectedIndex = 3
@@ -184,6 +189,10 @@ Public Class GraphTests
                    s.SymbolType = clsSeries.enumSymbolType.Box_Whisker
                    frm.mnuViewStats.PerformClick()
                    Assert.Equal({"Count: 7", "Minimum: 1", "Maximum: 7", "Mean: 4"}, StatsForm.tvStats.Nodes(0).Nodes.Cast(Of TreeNode).Take(4).Select(Function(n) n.Text))
+                   ' The box of 4, 5, 6 and 7 spans their quartiles 4.75 and 6.25.
+                   Dim Ys = Enumerable.Range(0, s.ZedCurve.NPts).Select(Function(i) s.ZedCurve.Points(i).Y)
+                   Assert.Contains(4.75, Ys)
+                   Assert.Contains(6.25, Ys)
                End Sub)
     End Sub
 

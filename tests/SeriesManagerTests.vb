@@ -209,6 +209,9 @@ Public Class SeriesManagerTests
                Sub(frm, fs)
                    fs.btnStations.PerformClick()
                    Assert.Equal({"S1"}, fs.lstStations.Items.Cast(Of String).Select(Function(x) x.Split(" "c)(0)))
+                   ' Typed in the search box, an unclosed bracket matches no station.
+                   fs.txtStations.Text = "["
+                   Assert.Empty(fs.lstStations.Items)
                    Assert.Empty(UI.Messages)
                End Sub,
                Function(f)
@@ -225,6 +228,9 @@ Public Class SeriesManagerTests
                Sub(frm, fs)
                    fs.btnCriteria.PerformClick()
                    Assert.Equal("Additional criteria: Date >= " & New Date(2020, 2, 1) & "; Depth <= 2", fs.ToolTip1.GetToolTip(fs.btnCriteria))
+                   ' Opened again and OK'd unchanged, the dialog keeps the criteria.
+                   fs.btnCriteria.PerformClick()
+                   Assert.Equal("Additional criteria: Date >= " & New Date(2020, 2, 1) & "; Depth <= 2", fs.ToolTip1.GetToolTip(fs.btnCriteria))
                    AddSeries(fs, "S1", "DO")
                    ' 1-29 February at depths 1 and 2 m: the days not 2 more than a multiple of 3.
                    Assert.Equal(Enumerable.Range(32, 29).Where(Function(d) d Mod 3 <> 2).Select(Function(d) CDbl(d)),
@@ -234,8 +240,10 @@ Public Class SeriesManagerTests
                Function(f)
                    If Not TypeOf f Is frmSeriesCriteria Then Return False
                    With CType(f, frmSeriesCriteria)
-                       .dtStart.Value = New Date(2020, 2, 1)
-                       .txtDepthMax.Text = "2"
+                       If .txtDepthMax.Text <> "2" Then
+                           .dtStart.Value = New Date(2020, 2, 1)
+                           .txtDepthMax.Text = "2"
+                       End If
                        .btnOK.PerformClick()
                    End With
                    Return True
