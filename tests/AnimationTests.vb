@@ -90,7 +90,7 @@ Public Class AnimationTests
     End Sub
 
     <Fact>
-    Public Sub J1_StartUpModelFileGraphsASegmentTimeSeriesAndAMovingWindow()
+    Public Sub StartUpModelFileGraphsASegmentTimeSeriesAndAMovingWindow()
         Dim Seen As New List(Of String)
         UI.DialogHandler = Answer("", "S2", Seen)
         Dim frm As New frmGraph With {.LoadFile = ModelFile(".bmd")}
@@ -110,7 +110,7 @@ Public Class AnimationTests
     End Sub
 
     <Fact>
-    Public Sub J2_ProfileOfABmd2FileAnimatesThroughEveryTime()
+    Public Sub ProfileOfABmd2FileAnimatesThroughEveryTime()
         Dim frm As New frmGraph, Seen As New List(Of String)
         Run(frm, Sub()
                      Assert.Equal({"All Branches;Main|S1;S2;S3|DO;TEMP"}, Seen)
@@ -134,7 +134,7 @@ Public Class AnimationTests
     End Sub
 
     <Fact>
-    Public Sub J3_MovieAtTurboSpeedIsAnAviWithAFramePerTime()
+    Public Sub MovieAtTurboSpeedIsAnAviWithAFramePerTime()
         Dim frm As New frmGraph, Model As String = ModelFile(".bmd")
         Run(frm, Sub()
                      frm.tbAnimSpeed.DropDownItems(6).PerformClick()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue L: calibration datasets made in the manager and frmCalibration, their graphs, report and files.
+''' Calibration datasets made in the manager and frmCalibration, their graphs, report and files.
 ''' </summary>
 Public Class CalibrationTests
 

@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Issue M: the Help menu, updates, the GIS map, the BMD utility and the information messages.
+''' The Help menu, updates, the GIS map, the BMD utility and the information messages.
 ''' </summary>
 Public Class HelpTests
 

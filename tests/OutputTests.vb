@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Output (issue I): page setup and print, send image, copy, Send to Excel and archive.
+''' Output: page setup and print, send image, copy, Send to Excel and archive.
 ''' </summary>
 Public Class OutputTests
 

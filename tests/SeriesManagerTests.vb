@@ -120,7 +120,7 @@ Public Class SeriesManagerTests
     End Function
 
     <Fact>
-    Public Sub J1_GridShowsEverySeries()
+    Public Sub GridShowsEverySeries()
         Dim tbl As clsTable = OpenCsv()
         Manage({tbl},
                Sub(frm, fs)
@@ -139,7 +139,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J9_GridEditsRedrawTheGraph()
+    Public Sub GridEditsRedrawTheGraph()
         Manage({OpenCsv()},
                Sub(frm, fs)
                    AddSeries(fs, "S1", "DO")
@@ -164,7 +164,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J9_ScatterTimeWindowKeepsItsNameWhenTheTableChanges()
+    Public Sub ScatterTimeWindowKeepsItsNameWhenTheTableChanges()
         Dim Two As clsTable = OpenCsv()
         Manage({OpenCsv(), Two},
                Sub(frm, fs)
@@ -185,7 +185,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J11_MovesSeriesToTheTopAndBehind()
+    Public Sub MovesSeriesToTheTopAndBehind()
         Manage({OpenCsv()},
                Sub(frm, fs)
                    AddSeries(fs, "S1", "DO")
@@ -204,7 +204,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J5_FiltersStationsByName()
+    Public Sub FiltersStationsByName()
         Manage({OpenProject()},
                Sub(frm, fs)
                    fs.btnStations.PerformClick()
@@ -223,7 +223,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J6_MoreCriteriaKeepOnlyTheRowsInside()
+    Public Sub MoreCriteriaKeepOnlyTheRowsInside()
         Manage({OpenProject()},
                Sub(frm, fs)
                    fs.btnCriteria.PerformClick()
@@ -251,7 +251,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J12_GraphTypeBoxChangesTheGraphType()
+    Public Sub GraphTypeBoxChangesTheGraphType()
         Manage({OpenCsv()},
                Sub(frm, fs)
                    AddSeries(fs, "S1", "DO")
@@ -267,7 +267,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J18_CloseSavesTheLayout()
+    Public Sub CloseSavesTheLayout()
         Dim Distance As Integer
         Manage({OpenCsv()},
                Sub(frm, fs)
@@ -280,7 +280,7 @@ Public Class SeriesManagerTests
     End Sub
 
     <Fact>
-    Public Sub J3_OpenTablesMenuClosesTheTable()
+    Public Sub OpenTablesMenuClosesTheTable()
         Dim One As clsTable = OpenCsv()
         Manage({One, OpenCsv()},
                Sub(frm, fs)

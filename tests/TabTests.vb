@@ -1,7 +1,7 @@
 Imports ZedGraph
 
 ''' <summary>
-''' Issue K1 through the main window: graph tabs, toolbars, drawings, the data and statistics
+''' Through the main window: graph tabs, toolbars, drawings, the data and statistics
 ''' windows, Options and the status bar.
 ''' </summary>
 Public Class TabTests
