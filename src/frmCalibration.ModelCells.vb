@@ -235,8 +235,7 @@ Partial Public Class frmCalibration
     End Sub
 
     Private Sub chkEFDCDepth_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEFDCDepth.SelectedIndexChanged
-        Dim chk As CheckedListBox = chkEFDCDepth
-        With chk
+        With chkEFDCDepth
             If .SelectedIndex = -1 Then
                 'do nothing
             ElseIf IsEfdc Then

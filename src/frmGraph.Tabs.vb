@@ -254,7 +254,7 @@ Partial Class frmGraph
                     If (iDragIndex = iDropIndex) = False And iDropIndex <> TabGraph.TabCount - 1 Then
 
                         Dim al As New ArrayList
-                        For i As Integer = 0 To CType(TabGraph.TabPages.Count - 1, Integer)
+                        For i As Integer = 0 To TabGraph.TabPages.Count - 1
 
                             If i <> iDragIndex Then
                                 al.Add(TabGraph.TabPages.Item(i))
@@ -381,7 +381,7 @@ Partial Class frmGraph
 
                 .Clear()
 
-                For i As Integer = 0 To CType(ActiveGraphTab.Series.Count - 1, Integer)
+                For i As Integer = 0 To ActiveGraphTab.Series.Count - 1
                     Dim ser As clsSeries = ActiveGraphTab.Series(i)
                     If (ser.Table IsNot Nothing) AndAlso (ser.Table.TableType = clsTable.enumTableType.Calibration) Then
                         ' Calibration series are listed by calibration name, parameter and station

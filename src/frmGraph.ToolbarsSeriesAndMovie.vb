@@ -444,13 +444,13 @@ Partial Public Class frmGraph
                                 If .GraphType = enumGraphType.Profile Then
                                     ' For database series the step comes from the series' own time
                                     ' window, looked up in TimeWindow.
-                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesLongProfile).TimeWindow, enumTimeWindow))))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(DirectCast(Series, clsSeriesLongProfile).TimeWindow)))
                                 ElseIf .GraphType = enumGraphType.Depth Then
-                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesDepthProfile).TimeWindow, enumTimeWindow))))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(DirectCast(Series, clsSeriesDepthProfile).TimeWindow)))
                                 ElseIf .GraphType = enumGraphType.Width Then
-                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesWidthProfile).TimeWindow, enumTimeWindow))))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(DirectCast(Series, clsSeriesWidthProfile).TimeWindow)))
                                 ElseIf .GraphType = enumGraphType.Scatter Then
-                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(CType(DirectCast(Series, clsSeriesScatter).TimeWindow, enumTimeWindow))))
+                                    MinInc = Math.Min(MinInc, CInt(TimeWindow(DirectCast(Series, clsSeriesScatter).TimeWindow)))
                                 End If
 
                             Case clsTable.enumTableType.Calibration

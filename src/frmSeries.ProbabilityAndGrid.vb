@@ -135,7 +135,7 @@ Partial Public Class frmSeries
 
             '----- compute sums
             For i As Integer = 0 To SourceCurve.NPts - 1
-                Dim y As Double = CType(SourceCurve.Points(i), ZedGraph.PointPair).Y
+                Dim y As Double = SourceCurve.Points(i).Y
                 ymin = Math.Min(ymin, y)
                 ymax = Math.Max(ymax, y)
                 SumY += y
