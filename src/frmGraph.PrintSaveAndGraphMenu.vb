@@ -181,7 +181,7 @@ Partial Public Class frmGraph
             Dim frm As frmLayout
             ' The layout dialog is skipped once the user has hidden it. Cancelling it cancels
             ' printing; the layout chosen becomes the active one.
-            If GetSetting(REGAPP, "InfoMsgHidden", "Page Setup", "False") = False Then
+            If GetSetting(REGAPP, frmInfoMsg.SECTIONNAME, "Page Setup", "False") = False Then
                 frm = New frmLayout()
                 frm.DefaultLayoutName = ActiveLayoutName
                 frm.chkHide.Visible = True
