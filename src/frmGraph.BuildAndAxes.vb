@@ -34,7 +34,7 @@ Partial Public Class frmGraph
             Else
                 ' With no calibration groups, a single placeholder group keeps the group loop
                 ' running exactly once.
-                lstCalibration.Add(New clsSeriesGroup("GARVOVEL GROUP", "", ""))
+                lstCalibration.Add(New clsSeriesGroup("All", "", ""))
             End If
 
             'Get list of stations
