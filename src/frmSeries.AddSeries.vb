@@ -157,7 +157,7 @@ Partial Public Class frmSeries
             If g.Series.Count = 1 Then Call ActiveGraphTab.ZoomExtents(Nothing, Nothing)
 
             If dgSeries.RowCount > 0 Then
-                dgSeries.CurrentCell = dgSeries.Item(2, dgSeries.RowCount - 1)
+                dgSeries.CurrentCell = dgSeries.Item(enumCol.StaID, dgSeries.RowCount - 1)
                 dgSeries.HorizontalScrollingOffset = 0
 
             End If
@@ -236,37 +236,37 @@ Partial Public Class frmSeries
                 ' The order of this array must match grid columns 0 to 6.
                 dgvSeries.SetCellFormatList(x, New String() {.StationList, pcl, .StationList, .PCodeList, .DateList, twStr, apStr})
 
-                dgSeries.Item(0, x).Value = sID
-                dgSeries.Item(1, x).Value = pc
-                dgSeries.Item(2, x).Value = .StationID
-                dgSeries.Item(3, x).Value = .PCode
+                dgSeries.Item(enumCol.StaIX, x).Value = sID
+                dgSeries.Item(enumCol.PCodX, x).Value = pc
+                dgSeries.Item(enumCol.StaID, x).Value = .StationID
+                dgSeries.Item(enumCol.PCode, x).Value = .PCode
 
-                dgSeries.Item(4, x).Value = dtStr
-                dgSeries.Item(5, x).Value = System.Enum.GetName(GetType(enumTimeWindow), .TimeWindow).Replace("_", " ").Trim
-                dgSeries.Item(6, x).Value = System.Enum.GetName(GetType(enumAggregationPeriod), .AggregationPeriod).Replace("_", " ").Trim
+                dgSeries.Item(enumCol.Dates, x).Value = dtStr
+                dgSeries.Item(enumCol.TmWin, x).Value = System.Enum.GetName(GetType(enumTimeWindow), .TimeWindow).Replace("_", " ").Trim
+                dgSeries.Item(enumCol.TmAgg, x).Value = System.Enum.GetName(GetType(enumAggregationPeriod), .AggregationPeriod).Replace("_", " ").Trim
                 If .IsCalc Then
-                    dgSeries.Item(7, x).Value = "Calculated: " & .Label
+                    dgSeries.Item(enumCol.TblNm, x).Value = "Calculated: " & .Label
                 Else
-                    dgSeries.Item(7, x).Value = .Table.ToString
+                    dgSeries.Item(enumCol.TblNm, x).Value = .Table.ToString
                 End If
-                dgSeries.Item(8, x).Value = .Visible
-                dgSeries.Item(9, x).Value = XAxisList(CInt(.XAxis))
-                dgSeries.Item(10, x).Value = YAxisList(CInt(.YAxis))
-                dgSeries.Item(11, x).Value = IndexList(CInt(.YAxisIndex))
-                dgSeries.Item(12, x).Value = .LineColor.Name
+                dgSeries.Item(enumCol.Visbl, x).Value = .Visible
+                dgSeries.Item(enumCol.XAxis, x).Value = XAxisList(CInt(.XAxis))
+                dgSeries.Item(enumCol.YAxis, x).Value = YAxisList(CInt(.YAxis))
+                dgSeries.Item(enumCol.YIndx, x).Value = IndexList(CInt(.YAxisIndex))
+                dgSeries.Item(enumCol.LColr, x).Value = .LineColor.Name
                 ' LineType and SymbolType are offset by one, so enum value 0 maps to list entry 1.
-                dgSeries.Item(13, x).Value = StyleList(CInt(.LineType) + 1)
-                dgSeries.Item(14, x).Value = CStr(.LineWidth)
-                dgSeries.Item(15, x).Value = SymbolList.Item(CInt(.SymbolType) + 1)
-                dgSeries.Item(16, x).Value = CStr(CInt(.SymbolSize))
-                dgSeries.Item(17, x).Value = .SymbolFill
-                dgSeries.Item(18, x).Value = .Label
+                dgSeries.Item(enumCol.LStyl, x).Value = StyleList(CInt(.LineType) + 1)
+                dgSeries.Item(enumCol.LWdth, x).Value = CStr(.LineWidth)
+                dgSeries.Item(enumCol.SType, x).Value = SymbolList.Item(CInt(.SymbolType) + 1)
+                dgSeries.Item(enumCol.SSize, x).Value = CStr(CInt(.SymbolSize))
+                dgSeries.Item(enumCol.SFill, x).Value = .SymbolFill
+                dgSeries.Item(enumCol.Label, x).Value = .Label
 
                 dgSeries.ResumeLayout(True)
 
             End With
 
-            dgSeries.CurrentCell = dgSeries.Item(2, dgSeries.Rows.Count - 1)
+            dgSeries.CurrentCell = dgSeries.Item(enumCol.StaID, dgSeries.Rows.Count - 1)
 
         Catch ex As Exception
             ErrorMsg("", ex)

@@ -56,7 +56,7 @@ Partial Public Class frmSeries
                         ' Names are added in grid row order, so a list index equals the index into
                         ' ActiveGraphTab.Series. This holds only while the grid is rebuilt from
                         ' Series in order, as it is below.
-                        Dim seriesName As String = row.Cells(18).Value
+                        Dim seriesName As String = row.Cells(enumCol.Label).Value
                         dlgSel.lstSeries1.Items.Add(seriesName)
                         dlgSel.lstSeries2.Items.Add(seriesName)
                     Next
@@ -299,12 +299,12 @@ Partial Public Class frmSeries
                 Dim us As clsSeries = ActiveGraphTab.Series(i)
                 If us.IsCalc Then
                     Dim s As String = "Calculated: " & us.Label
-                    dgSeries.Item(7, i).Value = s
+                    dgSeries.Item(enumCol.TblNm, i).Value = s
                     ' A calculated series has no source table, so its table cell gets a one-item
                     ' list holding its own label instead of the table names.
                     dgvSeries.SetCellFormatList(7, i, s, "", False)
                 Else
-                    dgSeries.Item(7, i).Value = us.Table.ToString
+                    dgSeries.Item(enumCol.TblNm, i).Value = us.Table.ToString
                 End If
                 us = Nothing
             Next

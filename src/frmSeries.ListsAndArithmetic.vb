@@ -368,34 +368,34 @@ Partial Public Class frmSeries
                 'Show or hide specific columns depending on graph type:
                 Select Case GraphType
                     Case enumGraphType.Scatter
-                        .Columns(0).Visible = True
-                        .Columns(1).Visible = True
+                        .Columns(enumCol.StaIX).Visible = True
+                        .Columns(enumCol.PCodX).Visible = True
                     Case Else
-                        .Columns(0).Visible = False
-                        .Columns(1).Visible = False
+                        .Columns(enumCol.StaIX).Visible = False
+                        .Columns(enumCol.PCodX).Visible = False
                 End Select
                 ' Hidden for every type here and shown again only for Profile, Depth and Width.
                 ActiveGraphTab.AnimationInfo.ToolbarVisible = False
 
                 Select Case GraphType
                     Case enumGraphType.Profile, enumGraphType.Depth, enumGraphType.Width
-                        .Columns(4).Visible = True
-                        .Columns(5).Visible = True
-                        .Columns(6).Visible = False
+                        .Columns(enumCol.Dates).Visible = True
+                        .Columns(enumCol.TmWin).Visible = True
+                        .Columns(enumCol.TmAgg).Visible = False
                         ActiveGraphTab.AnimationInfo.ToolbarVisible = True
                         GraphForm.ResetAnimationLimits()
                     Case enumGraphType.Scatter
-                        .Columns(4).Visible = False
-                        .Columns(5).Visible = True
-                        .Columns(6).Visible = False
+                        .Columns(enumCol.Dates).Visible = False
+                        .Columns(enumCol.TmWin).Visible = True
+                        .Columns(enumCol.TmAgg).Visible = False
                     Case enumGraphType.TimeSeries
-                        .Columns(4).Visible = False
-                        .Columns(5).Visible = False
-                        .Columns(6).Visible = True
+                        .Columns(enumCol.Dates).Visible = False
+                        .Columns(enumCol.TmWin).Visible = False
+                        .Columns(enumCol.TmAgg).Visible = True
                     Case Else
-                        .Columns(4).Visible = False
-                        .Columns(5).Visible = False
-                        .Columns(6).Visible = False
+                        .Columns(enumCol.Dates).Visible = False
+                        .Columns(enumCol.TmWin).Visible = False
+                        .Columns(enumCol.TmAgg).Visible = False
                 End Select
 
                 Dim Header1 As String = "Station ID"
@@ -407,8 +407,8 @@ Partial Public Class frmSeries
                         Header1 = "Station ID Y"
                         Header2 = "PCode Y"
                 End Select
-                .Columns(2).HeaderText = Header1
-                .Columns(3).HeaderText = Header2
+                .Columns(enumCol.StaID).HeaderText = Header1
+                .Columns(enumCol.PCode).HeaderText = Header2
 
             End With
 
