@@ -138,7 +138,7 @@ Partial Public Class frmGraph
                             .ZoomOption = CType(CInt(ini.GetKeyText(sec, "ZoomOption", CStr(enumZoomOptions.Both))), enumZoomOptions)
                             .ScrollBars = CBool(ini.GetKeyText(sec, "ScrollBars", CStr(False)))
                             .ShowPoints = CBool(ini.GetKeyText(sec, "ShowPoints", CStr(True)))
-                            .LineType = CType(CInt(ini.GetKeyText(sec, "LineType", CStr(-2))), clsGraphOptions.enumLineType)
+                            .LineType = CType(CInt(ini.GetKeyText(sec, "LineType", CStr(clsGraphOptions.enumLineType.Auto))), clsGraphOptions.enumLineType)
                             .LineWidth = CSng(ini.GetKeyText(sec, "LineWidth", CStr(1)))
                             .SymbolSize = CSng(ini.GetKeyText(sec, "SymbolSize", CStr(4)))
                             .SymbolFill = CBool(ini.GetKeyText(sec, "SymbolFill", CStr(True)))
