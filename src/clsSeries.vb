@@ -1352,9 +1352,6 @@ Imports WRDB.Data
         If lst.Count = 1 Then
             Q25 = lst(0)
             Q75 = lst(0)
-        ElseIf lst.Count Mod 4 = 0 Then
-            Q25 = lst(lst.Count / 4 - 1) + (lst(lst.Count / 4) - lst(lst.Count / 4 - 1)) * 0.75
-            Q75 = lst(lst.Count * 3 / 4 - 1) + (lst(lst.Count * 3 / 4) - lst(lst.Count * 3 / 4 - 1)) * 0.25
         Else
             ' Quartiles interpolate between the two elements around rank (n - 1) / 4. With 6
             ' values the rank is 1.25, so Q25 = lst(1) + 0.25 * (lst(2) - lst(1)). Q75 uses

@@ -139,8 +139,8 @@ Partial Public Class frmSeries
 
                 If oFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     ' A fresh object is built, and a field is written only when it differs from
-                    ' the range taken from the data. Leaving a value at the data range therefore stores no
-                    ' criterion for it.
+                    ' the range taken from the data. Leaving a value at the data range therefore
+                    ' stores no criterion for it.
                     MoreCriteria = New clsMoreCriteria
 
                     With oFrm
