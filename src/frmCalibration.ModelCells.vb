@@ -95,7 +95,7 @@ Partial Public Class frmCalibration
                             ' that I,J. A station without parameters is dropped, and so is a
                             ' branch without stations.
                             If (IsLongitudinal AndAlso TryGetEfdcStationIndex(m, n, iStaIndex)) OrElse (Not IsLongitudinal AndAlso TryGetEfdcStationIndex(n, m, iStaIndex)) Then
-                                parm.lstStationsSim.Add(chkStationsSim.Items.Item(iStaIndex))
+                                parm.lstStationsSim.Add(StringSplit(chkStationsSim.Items.Item(iStaIndex), " - ", False, True)(0))
                                 ' A parameter listed twice makes Add throw. The outer handler
                                 ' reports it, and branches stored before that point stay.
                                 station.dictParameters.Add(parm.Name, parm)
@@ -286,6 +286,7 @@ Partial Public Class frmCalibration
 
     Private Sub lnkEfdcBuildParmSim_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         'add for all stations
+        If ActiveParameter() Is Nothing Then Exit Sub
         For Each station As clsStation In ActiveBranch.dictStations.Values
             For Each parm As clsParameter In station.dictParameters.Values
                 Dim lst As List(Of String) = parm.lstParametersSim

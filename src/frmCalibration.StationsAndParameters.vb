@@ -427,6 +427,10 @@ Partial Public Class frmCalibration
             '-- get the new name for the current station
             strName = InputBox("Enter new name for this aggregate station:", "Rename Station", .Text)
             If strName = "" Then Exit Sub
+            If strName <> .Text AndAlso ActiveBranch.dictStations.ContainsKey(strName) Then
+                Call WarningMsg("Station name already exists; please specify unique name.")
+                Exit Sub
+            End If
 
             '-- rename the station
             objStation = ActiveBranch.dictStations.Item(.Text)
@@ -575,6 +579,10 @@ Partial Public Class frmCalibration
             '-- get the new name for the current station
             strName = InputBox("Enter new name for this aggregate parameter:", "Rename Parameter", .Text)
             If strName = "" Then Exit Sub
+            If strName <> .Text AndAlso ActiveBranch.dictStations.Values.Any(Function(sta) sta.dictParameters.ContainsKey(.Text) AndAlso sta.dictParameters.ContainsKey(strName)) Then
+                Call WarningMsg("Parameter name already exists; please specify unique name.")
+                Exit Sub
+            End If
 
             '-- find the temporary variable with the same name, remove it and add it back with a new name
             For Each objStation As clsStation In ActiveBranch.dictStations.Values
@@ -595,6 +603,7 @@ Partial Public Class frmCalibration
     End Sub
 
     Private Sub AssignParm()
+        If ActiveParameter() Is Nothing Then Exit Sub
         ' The values are copied into fresh lists before the loop because the active
         ' parameter's own lists are among those cleared below; without the copy, Clear would
         ' empty the source before AddRange could read it.

@@ -183,6 +183,12 @@ Public Class CalibrationTests
                    Report = IO.File.ReadAllText(Report)
                    Assert.Contains("<td>S1</td><td>10</td><td>5</td><td>6</td><td>1</td><td>1</td><td>1</td><td>20</td>", Report)
                    Assert.Contains("<td>S2</td><td>10</td><td>15</td><td>17</td><td>2</td><td>2</td><td>2</td>", Report)
+                   ' With the measured table alone open, the build warns that there is no calibration dataset.
+                   OpenTables.RemoveRange(1, OpenTables.Count - 1)
+                   UI.Messages.Clear()
+                   UI.DialogHandler = Nothing
+                   UI.Click(frm.mnuToolsBuildCalib)
+                   Assert.Contains("No calibration datasets", UI.Messages.Single)
                End Sub)
     End Sub
 
@@ -237,17 +243,23 @@ Public Class CalibrationTests
         UI.Run(Sub()
                    Dim frm As frmGraph = NewGraph()
                    Dim d As String = IO.Path.GetDirectoryName(OpenTables(0).OriginalDBName)
-                   For Each m In {"efdc", "cells"}
-                       Dim Lines As New List(Of String) From {If(m = "efdc", "Variables,Surf DO,Bot DO", "Variables,DO")}
+                   ' The EFDC cells have names, so their list items read "I=  1 J=  1 - Cell 1".
+                   Using DB As New WRDB.DBProviders.clsDB(IO.Path.Combine(d, "efdc.db"))
+                       DB.ExecuteParamNonQuery("CREATE TABLE Model (Station_ID, Date_Time, PCode, Result); CREATE TABLE Stations (Station_ID, Station_Name, Branch_ID, River_Mile)")
                        For i As Integer = 1 To 3
-                           Lines.Add(String.Format("Segment,{0},I={1},J=1,K=1", If(m = "efdc", String.Format("I={0,3} J={1,3}", i, 1), "C" & i), i))
-                           Lines.Add(String.Format("2020-01-01 00:00,{0},1{1}", If(m = "efdc", String.Format("I={0,3} J={1,3}", i, 1), "C" & i), If(m = "efdc", ",2", "")))
+                           DB.ExecuteParamNonQuery("INSERT INTO Model VALUES (@p0,'2020-01-01 00:00','Surf DO',1),(@p0,'2020-01-01 00:00','Bot DO',2); INSERT INTO Stations (Station_ID, Station_Name) VALUES (@p0,@p1)", String.Format("I={0,3} J={1,3}", i, 1), "Cell " & i)
                        Next
-                       IO.File.WriteAllLines(IO.Path.Combine(d, m & ".bmd2"), Lines)
-                       Dim t As New clsTable
-                       Assert.True(t.CreateBMD2Table(IO.Path.Combine(d, m & ".bmd2"), ""))
-                       OpenTables.Add(t)
+                   End Using
+                   OpenTables.Add(New clsTable)
+                   Assert.True(OpenTables(2).CreateDatabaseFileTable(IO.Path.Combine(d, "efdc.db"), "Model", ""))
+                   Dim Lines As New List(Of String) From {"Variables,DO"}
+                   For i As Integer = 1 To 3
+                       Lines.Add(String.Format("Segment,C{0},I={0},J=1,K=1", i))
+                       Lines.Add(String.Format("2020-01-01 00:00,C{0},1", i))
                    Next
+                   IO.File.WriteAllLines(IO.Path.Combine(d, "cells.bmd2"), Lines)
+                   OpenTables.Add(New clsTable)
+                   Assert.True(OpenTables(3).CreateBMD2Table(IO.Path.Combine(d, "cells.bmd2"), ""))
                    UI.DialogHandler = Answer(Sub(m)
                                                  m.btnNew.PerformClick()
                                                  m.btnClose.PerformClick()
@@ -423,6 +435,34 @@ Public Class CalibrationTests
                                End Sub)
                    Assert.Equal({"Longitudinal Profile (J=1): I=1, J=1 I=2, J=1 I=3, J=1", "Longitudinal Profile (J=2): I=1, J=2 I=2, J=2 I=3, J=2"}, Branches)
                    Assert.Empty(UI.Messages)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A station or parameter renamed to a name it already meets, and Assign to All Stations with no
+    ''' parameter selected, keep the mapping and raise no error.
+    ''' </summary>
+    <Fact>
+    Public Sub RenameToATakenNameAndAssignWithoutParameterKeepTheMapping()
+        UI.Run(Sub()
+                   ' a context menu's item chosen, as the menu reports it
+                   Dim Choose = Sub(m As ToolStripItem) GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m.Owner, {New ToolStripItemClickedEventArgs(m)})
+                   Dim frm As frmGraph = Edited(NewGraph(), Sub(f)
+                                                                Map(f)
+                                                                f.lstStationsAgg.SelectedIndex = 1
+                                                                Choose(f.mnuRenameSta)
+                                                                f.lstStationsAgg.SelectedIndex = 0
+                                                                f.btnParmsAgg.PerformClick()
+                                                                f.lstParmsAgg.SelectedIndex = 1
+                                                                Choose(f.mnuRenameParm)
+                                                                f.lstParmsAgg.SelectedIndex = -1
+                                                                Choose(f.mnuAssignParm)
+                                                            End Sub, "MAIN", "S1", "WTEMP", "DO")
+                   Assert.Empty(UI.Messages)
+                   With frm.CalibrationTable("CAL1").Calibration.dictBranches("MAIN")
+                       Assert.Equal({"S1", "S2"}, .dictStations.Keys)
+                       Assert.Equal({"DO", "WTEMP"}, .dictStations("S1").dictParameters.Keys)
+                   End With
                End Sub)
     End Sub
 
