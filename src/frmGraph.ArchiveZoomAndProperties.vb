@@ -197,6 +197,7 @@ Partial Public Class frmGraph
 
     ''' <summary>shows the properties of the selected series in the series property grid</summary>
     Private Sub lstSeries_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstSeries.SelectedIndexChanged
+        If lstSeries.SelectedIndex = -1 Then Return
         pgSeries.SelectedObject = ActiveGraphTab.Series(lstSeries.SelectedIndex)
         pgGraphOptions.SelectedObject = ActiveGraphTab.GraphOptions
     End Sub
@@ -255,9 +256,9 @@ Partial Public Class frmGraph
             frmSel = Nothing
         End If
 
-        If OpenTables.Count = 1 Then
-            ' With exactly one open table it is returned as is; the CalibrationOnly filter applies
-            ' only when several are open.
+        If OpenTables.Count = 1 AndAlso (Not CalibrationOnly OrElse OpenTables(0).TableType = clsTable.enumTableType.Calibration) Then
+            ' With exactly one open table that passes the CalibrationOnly filter, it is returned as
+            ' is.
             Return OpenTables(0)
         Else
             'let user select from the list of open tables

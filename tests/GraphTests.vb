@@ -153,6 +153,9 @@ Public Class GraphTests
                    frm.lstSeries.SetItemChecked(1, False)
                    Assert.True(frm.ActiveGraphTab.Series(0).Visible)
                    Assert.False(frm.ActiveGraphTab.Series(1).Visible)
+                   ' A series deselected in the list (Ctrl+click) leaves the grid as it is.
+                   frm.lstSeries.SelectedIndex = -1
+                   Assert.Same(frm.ActiveGraphTab.Series(0), frm.pgSeries.SelectedObject)
                    ' A series label cleared in the grid goes back to the automatic one.
                    With frm.ActiveGraphTab.Series(1)
                        .Label = ""
