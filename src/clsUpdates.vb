@@ -37,7 +37,7 @@ Public Class clsUpdates
 
                 'check to see if url address
                 sUpdateLocation = UpdateLocation
-                If sUpdateLocation.ToUpper.StartsWith("HTTP://") = False Then sUpdateLocation = "http://" + sUpdateLocation
+                If sUpdateLocation.Contains("://") = False Then sUpdateLocation = "https://" + sUpdateLocation
                 If sUpdateLocation.EndsWith("/") = False Then sUpdateLocation &= "/"
 
                 'get the Html from the website
@@ -119,7 +119,7 @@ Public Class clsUpdates
                                 dVersionLatest = dVersionNumber
                                 sInstallFile = sSetupFile
                             End If
-                            If dVersionNumber.CompareTo(dVersionInstall) > 0 AndAlso dVersionNumber.ToString(2) > dVersionCurrent.ToString(2) Then
+                            If dVersionNumber.CompareTo(dVersionInstall) > 0 AndAlso New Version(dVersionNumber.ToString(2)).CompareTo(New Version(dVersionCurrent.ToString(2))) > 0 Then
                                 dVersionInstall = dVersionNumber
                                 bShowNewVersionFlag = True
                             End If
@@ -255,7 +255,7 @@ Public Class clsUpdates
 
                 'check to see if url address
                 Dim sUpdateLocation As String = SourcePath
-                If sUpdateLocation.ToUpper.StartsWith("HTTP://") = False Then sUpdateLocation = "http://" + sUpdateLocation
+                If sUpdateLocation.Contains("://") = False Then sUpdateLocation = "https://" + sUpdateLocation
                 If sUpdateLocation.EndsWith("/") = False Then sUpdateLocation &= "/"
 
                 Dim request As System.Net.HttpWebRequest = DirectCast(System.Net.HttpWebRequest.Create(sUpdateLocation + FileName), System.Net.HttpWebRequest)

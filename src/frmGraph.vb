@@ -96,7 +96,7 @@ Partial Public Class frmGraph
     ''' and offers it; when it is taken, the form closes and ShutdownCommandline runs the install script.
     ''' </summary>
     Friend Function UpdatesInstalled(ByVal ShowIsUpdatedMsg As Boolean) As Boolean
-        Const WebSite As String = "http://www.vendor.example"
+        Const WebSite As String = "https://www.vendor.example"
         Dim Updates As New clsUpdates(My.Application.Info.AssemblyName, WebSite)
         AddHandler Updates.Progress, Sub(Value, MaxValue, Text) WriteProgress(Me, CInt(Value), CInt(MaxValue), Text)
         AddHandler Updates.ProgressComplete, Sub() WriteProgress(Me)

@@ -53,6 +53,8 @@ Public Class HelpTests
         File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 0_9.exe"), "")
         ' A name with five version parts is skipped, not taken as a failed check.
         File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 6_0_0_0_1.exe"), "")
+        ' A new major version is offered for a manual install; the answer Cancel stops the reminders.
+        File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 10.exe"), "")
         ' The program reads a location holding "/" as a web address, so the folder is given Windows style.
         SaveSetting(REGAPP, "General", "UpdateLocation", Dir.Replace("/", "\"))
         Try
@@ -60,7 +62,8 @@ Public Class HelpTests
                        Dim frm As New frmGraph
                        frm.Show()
                        frm.mnuHelpUpdates.PerformClick()
-                       Assert.Contains("up-to-date", UI.Messages.Distinct.Single)
+                       Assert.Contains("up-to-date", UI.Messages(0))
+                       Assert.Contains("major upgrade for WRDBGraph is available (Version 10.0)", UI.Messages.Last)
                        Assert.True(frm.Visible)
 
                        File.WriteAllText(Path.Combine(Dir, "Setup WRDBGraph 6_0_0_5.exe"), "new")
@@ -84,6 +87,7 @@ Public Class HelpTests
                    End Sub)
         Finally
             DeleteSetting(REGAPP, "General", "UpdateLocation")
+            If GetSetting(REGAPP, "IgnoreUpgrade", "10.0") <> "" Then DeleteSetting(REGAPP, "IgnoreUpgrade")
             Directory.Delete(Dir, True)
             If Directory.Exists(Path.Combine(AppDir, "Setup Files")) Then Directory.Delete(Path.Combine(AppDir, "Setup Files"), True)
         End Try
