@@ -95,22 +95,33 @@ Public Class HelpTests
 
     <Fact>
     Public Sub CheckForUpdatesDownloadsTheSetupOfThisVersionFromAWebSite()
-        ' A web server on this machine lists the setup file and serves it, on a free port.
-        Dim Port As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Port.Start()
-        Dim Server As New Net.HttpListener, Setup As String = "Setup WRDBGraph 6_0_0_1.exe"
-        Server.Prefixes.Add(String.Format("http://127.0.0.1:{0}/", CType(Port.LocalEndpoint, Net.IPEndPoint).Port))
-        Port.Stop()
+        ' A web server on this machine, over https with a certificate made here, lists the setup file and
+        ' serves it, on a free port.
+        Dim Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, "WRDBGraphTls" & Guid.NewGuid.ToString("N"))).FullName
+        For Each Args In {"req -x509 -newkey rsa:2048 -nodes -keyout k.pem -out c.pem -days 1 -subj /CN=127.0.0.1",
+                          "pkcs12 -export -in c.pem -inkey k.pem -out c.pfx -passout pass: -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1"}
+            Process.Start(New ProcessStartInfo("openssl", Args) With {.WorkingDirectory = Dir, .UseShellExecute = False, .RedirectStandardError = True}).WaitForExit()
+        Next
+        Dim Cert As New Security.Cryptography.X509Certificates.X509Certificate2(Path.Combine(Dir, "c.pfx"), "")
+        Dim Server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0), Setup As String = "Setup WRDBGraph 6_0_0_1.exe"
         Server.Start()
         Threading.Tasks.Task.Run(Sub()
                                      Do
-                                         Dim c As Net.HttpListenerContext = Server.GetContext
-                                         Dim Body As Byte() = Text.Encoding.UTF8.GetBytes(If(c.Request.Url.AbsolutePath = "/", String.Format("<a href=""{0}"">{1}</a>", Uri.EscapeDataString(Setup), Setup), "6.0.0.1"))
-                                         If c.Request.HttpMethod <> "HEAD" Then c.Response.OutputStream.Write(Body, 0, Body.Length)
-                                         c.Response.Close()
+                                         Using c As Net.Sockets.TcpClient = Server.AcceptTcpClient, s As New Net.Security.SslStream(c.GetStream)
+                                             s.AuthenticateAsServer(Cert)
+                                             Dim r As New StreamReader(s), Request As String() = r.ReadLine.Split(" "c)
+                                             Do While r.ReadLine <> ""
+                                             Loop
+                                             Dim Body As Byte() = Text.Encoding.UTF8.GetBytes(If(Request(1) = "/", String.Format("<a href=""{0}"">{1}</a>", Uri.EscapeDataString(Setup), Setup), "6.0.0.1"))
+                                             Dim Head As Byte() = Text.Encoding.ASCII.GetBytes(String.Format("HTTP/1.1 200 OK{0}Content-Length: {1}{0}Connection: close{0}{0}", vbCrLf, Body.Length))
+                                             s.Write(Head, 0, Head.Length)
+                                             If Request(0) <> "HEAD" Then s.Write(Body, 0, Body.Length)
+                                         End Using
                                      Loop
                                  End Sub)
-        SaveSetting(REGAPP, "General", "UpdateLocation", Server.Prefixes.Single)
+        ' The test trusts the certificate it made.
+        Net.ServicePointManager.ServerCertificateValidationCallback = Function() True
+        SaveSetting(REGAPP, "General", "UpdateLocation", String.Format("https://127.0.0.1:{0}/", CType(Server.LocalEndpoint, Net.IPEndPoint).Port))
         Try
             UI.Run(Sub()
                        Dim frm As New frmGraph
@@ -127,7 +138,9 @@ Public Class HelpTests
                        Assert.Equal("6.0.0.1", File.ReadAllText(Path.Combine(AppDir, "Setup Files", Setup)))
                    End Sub)
         Finally
-            Server.Close()
+            Server.Stop()
+            Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+            Directory.Delete(Dir, True)
             DeleteSetting(REGAPP, "General", "UpdateLocation")
             If Directory.Exists(Path.Combine(AppDir, "Setup Files")) Then Directory.Delete(Path.Combine(AppDir, "Setup Files"), True)
         End Try
